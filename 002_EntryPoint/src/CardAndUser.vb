@@ -1,0 +1,391 @@
+Imports GraficLogic
+Imports Reports
+Partial Public Class CardAndUser
+    Inherits System.Windows.Forms.Form
+#Region "Variabili"
+    ''' <summary>
+    ''' Builds the per-state behaviour of every field on the member form. Each control is registered
+    ''' with addDataLogic(0, control), and then gets one Properties set for each of the slots 1 to
+    ''' 6. Slots left out are simply not given a set for that control.
+    ''' </summary>
+    Private Sub logic_UserList()
+        ' A new WorksProperty replaces any earlier one, so calling this again rebuilds the whole
+        ' configuration from scratch.
+        logicUserList = New WorksProperty
+        ' The states and the strip menu are registered before any control, so they exist when the
+        ' controls below are attached.
+        logicUserList.addRangeState(AllFormState)
+        logicUserList.addDefaultStripMenu(StripFormState, stripMenuUser)
+        logicUserList.sameDataLogic(0, SaveUser, UploadImage)
+        logicUserList.sameDataLogic(0, SaveUser, RemoveImage)
+        ' This set locks the field. It clears the text, makes it read-only and disabled, and gives
+        ' it the grey ScrollBar background. The one instance is handed to every text field down to
+        ' MaritalStatus.
+        Dim eReadOnlyFalse As Properties = New Properties
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.FillText, "")
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        ' This set opens the field for input. It clears the text, makes it writable and enabled,
+        ' and gives it the Window background.
+        Dim eReadOnlyTrue As Properties = New Properties
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.FillText, "")
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.ReadOnly_, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, True)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        ' Same as the previous set but with no FillText entry, so the current text is left in
+        ' place while the field becomes editable.
+        Dim eTabStopFalse As Properties = New Properties
+        eTabStopFalse.addSetProperty(Properties.ManProperties.ReadOnly_, False)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        Dim currentPosition As SqlTBUserList.Table_UserList.ColumnsPosition
+        Dim eText As Properties
+        Dim sText As Properties
+        Dim tStrip As Properties
+
+        ' currentPosition must be set before eText and sText are built, because both capture the
+        ' column position at the moment addProperty is called.
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.cf
+        eText = New Properties
+        ' Slot 4 uses Get on this column of allUserString. Slot 5 below uses Set on the same
+        ' column, so both must name the column that matches the control they are attached to.
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        ' Besides moving the value, slot 5 also locks the field, with the same read-only, disabled
+        ' and grey settings as the locking set.
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        ' This tStrip instance is built once and reused for cf, Name, Surname and Birthday. The
+        ' other text fields get no slot 6 set.
+        tStrip = New Properties
+        tStrip.addSetProperty(Properties.ManProperties.FillText, "")
+        tStrip.addSetProperty(Properties.ManProperties.Enabled_, True)
+        tStrip.addSetProperty(Properties.ManProperties.ReadOnly_, False)
+        tStrip.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        ' The updateDataLogic calls name no control, so they belong directly after the
+        ' addDataLogic of the control they configure. Moving them would attach the sets to a
+        ' different field.
+        logicUserList.addDataLogic(0, cf)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Name
+        ' eText and sText are rebuilt rather than altered. A change made to the existing objects
+        ' would reach the sets already handed to the previous field.
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, namee)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Surname
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, surname)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Residence
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        ' From here to MaritalStatus, slot 6 is not given, so these fields get no set for that
+        ' state.
+        logicUserList.addDataLogic(0, indirizzoText)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Phone
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, telText)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.MobilePhone
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, cellText)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Email
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, postaText)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Birthplace
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, birthplace)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Birthday
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, birthday)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        ' city gets only slots 1 to 3 and no column binding, so it neither reads from nor writes
+        ' to allUserString.
+        logicUserList.addDataLogic(0, city)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Qualification
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, qualification)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Occupation
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, occupation)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.MaritalStatus
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        logicUserList.addDataLogic(0, maritalStatus)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+
+        ' From here on the controls are check and radio boxes, so the sets use Checked_ instead of
+        ' FillText and ReadOnly_. New instances keep the text-field sets unchanged for the
+        ' controls already registered.
+        eReadOnlyFalse = New Properties
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Checked_, False)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eReadOnlyTrue = New Properties
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Checked_, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, True)
+        ' Unlike the text version, this set touches neither the value nor ReadOnly_. It only
+        ' enables the control and sets the Window background.
+        eTabStopFalse = New Properties
+        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        ' Only Man is bound to the Sex column through slots 4 and 5, so the stored value is Man's
+        ' checked state.
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Sex
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        ' Reassigning tStrip does not touch the instance held by cf, Name, Surname and Birthday.
+        ' This new set disables the boxes in slot 6, while the text fields were enabled there.
+        tStrip = New Properties
+        tStrip.addSetProperty(Properties.ManProperties.Enabled_, False)
+        tStrip.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        logicUserList.addDataLogic(0, Man)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+        ' Woman gets the enable and disable sets but no Get or Set slot, so its state is never
+        ' read from or written to allUserString here.
+        logicUserList.addDataLogic(0, Woman)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        ' Privacy, Mailing and PP reuse the same box sets and the same tStrip, and differ only in
+        ' the column passed to eText and sText.
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Privacy
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        logicUserList.addDataLogic(0, Privacy)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Mailing
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        logicUserList.addDataLogic(0, Mailing)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.PP
+        eText = New Properties
+        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        sText = New Properties
+        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        logicUserList.addDataLogic(0, PP)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+        ' province and cap only have their text cleared in slot 1. They are not bound to a column
+        ' and get no settings for any other slot.
+        eReadOnlyFalse = New Properties
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.FillText, "")
+        logicUserList.addDataLogic(0, province)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.addDataLogic(0, cap)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+
+        ' The search button is set up last with its own sets. It is enabled only in slot 1,
+        ' disabled in slots 2 to 5, and every set keeps the GradientActiveCaption background.
+        eReadOnlyFalse = New Properties()
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eReadOnlyTrue = New Properties()
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eTabStopFalse = New Properties()
+        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eText = New Properties()
+        eText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        sText = New Properties()
+        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        tStrip = New Properties()
+        ' Slot 6 only changes the search button's background to red and leaves its Enabled setting
+        ' untouched.
+        tStrip.addSetProperty(Properties.ManProperties.BackColor_, Color.Red)
+        logicUserList.addDataLogic(0, SearchUser)
+        logicUserList.updateDataLogic(1, eReadOnlyFalse)
+        logicUserList.updateDataLogic(2, eReadOnlyTrue)
+        logicUserList.updateDataLogic(3, eTabStopFalse)
+        logicUserList.updateDataLogic(4, eText)
+        logicUserList.updateDataLogic(5, sText)
+        logicUserList.updateDataLogic(6, tStrip)
+
+    End Sub
+
+#End Region
+
+End Class

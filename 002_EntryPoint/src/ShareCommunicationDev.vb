@@ -1,0 +1,320 @@
+Imports H680Protocol
+
+Module ShareCommunicationDev
+    ''' <summary>
+    ''' True only when the reader is connected and reports stand-alone mode.
+    ''' </summary>
+    Function standAlone() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_GET_STATUS_STAND_ALONE
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            ' The reply is received into the same packet p, so the parse below reads the reply and
+            ' not the request. Success is decided only by that parse.
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim res As H680Communication.H680Packet.StandAloneStatusMessage = p.getStandAloneStatusMessage(result)
+
+            If res = H680Communication.H680Packet.StandAloneStatusMessage.Ok Then
+                If result = HidDataProtocol.RemoteResultStatus.StandAloneMode Then
+                    Return True
+                End If
+            End If
+
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Puts the reader into remote mode and sends the two text rows with the command. Only this
+    ''' function reports a missing connection to the user.
+    ''' </summary>
+    Function remoteMode(ByRef row1 As String, ByRef row2 As String) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SET_REMOTE_MODE
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            ' The rows must be set after the packet is created and before it is sent.
+            p.setDataMessageRemoteMode(row1, row2)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim res As H680Communication.H680Packet.RemoteModeStatusMessage = p.getRemoteModeStatusMessage(result)
+            If res = H680Communication.H680Packet.RemoteModeStatusMessage.Ok Then
+                If result = HidDataProtocol.RemoteResultStatus.ModeOperation Then
+                    Return True
+                End If
+            End If
+        Else
+            MessBoxReader.connectionNotValid()
+        End If
+        Return False
+    End Function
+    ''' <summary>
+    ''' Asks for the device status and returns True when the reader is authorized to read a card or
+    ''' is in read-card mode.
+    ''' </summary>
+    Function isReadCard() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim stato As HidDataProtocol.StatusStandAlone
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim id As HidDataProtocol.Pn532IdStato
+            Dim idErr As HidDataProtocol.Pn532IdError
+            Dim cmdPn532 As HidDataProtocol.Pn532Command
+            Dim presenceCard As HidDataProtocol.PresenceCard
+            ' All six values are filled from one status reply. The next functions send the same
+            ' command and each looks at a different field.
+            Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
+            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+                ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
+                If result = HidDataProtocol.RemoteResultStatus.AuthorizeReadCard Or result = HidDataProtocol.RemoteResultStatus.ModeReadCard Then
+                    Return True
+                End If
+            End If
+        End If
+        Return False
+    End Function
+    ''' <summary>
+    ''' Same status query, but only the card-presence field decides the result.
+    ''' </summary>
+    Function isCardPresent() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim stato As HidDataProtocol.StatusStandAlone
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim id As HidDataProtocol.Pn532IdStato
+            Dim idErr As HidDataProtocol.Pn532IdError
+            Dim cmdPn532 As HidDataProtocol.Pn532Command
+            Dim presenceCard As HidDataProtocol.PresenceCard
+            Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
+            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+                ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
+                If presenceCard = HidDataProtocol.PresenceCard.Presence Then
+                    Return True
+                End If
+            End If
+        End If
+        Return False
+    End Function
+    ''' <summary>
+    ''' Returns the raw status from the reply. ParamToSmall also comes back when there is no
+    ''' connection or the reply cannot be parsed, so callers cannot tell those cases from a real
+    ''' ParamToSmall reply.
+    ''' </summary>
+    Function isWriteCard() As HidDataProtocol.RemoteResultStatus
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim stato As HidDataProtocol.StatusStandAlone
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim id As HidDataProtocol.Pn532IdStato
+            Dim idErr As HidDataProtocol.Pn532IdError
+            Dim cmdPn532 As HidDataProtocol.Pn532Command
+            Dim presenceCard As HidDataProtocol.PresenceCard
+            Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
+            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+                ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
+                Return result
+            End If
+        End If
+        Return HidDataProtocol.RemoteResultStatus.ParamToSmall
+
+
+    End Function
+    ''' <summary>
+    ''' No connection check is made here. Returns True whenever the write reply parses, without
+    ''' looking at result or res.
+    ''' </summary>
+    Function writeSector(ByVal sector As HidDataProtocol.RangeCardSectors, ByVal blocco As HidDataProtocol.RangeCardBlock, ByRef value() As String) As Boolean
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_WRITE_STATO_NEW
+        Dim p As H680Communication.H680Packet
+        p = H680Protocol.H680Communication.getPacketCommand(cmd)
+        p.setWriteBlockData(sector, blocco, value)
+        Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+        Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+        Dim result As HidDataProtocol.RemoteResultStatus
+        Dim res As H680Communication.H680Packet.WriteBlockDataResult
+
+        Dim state As H680Communication.H680Packet.WriteBlockData = p.getWriteBlockData(result, res)
+        If state = H680Communication.H680Packet.WriteBlockData.Ok Then
+            res = H680Communication.H680Packet.WriteBlockDataResult.Write
+            Return True
+        Else
+            Return False
+        End If
+
+    End Function
+    ''' <summary>
+    ''' Returns True whenever the reply parses, whether or not the status is ReadCardSectors. Timer
+    ''' ClearTimerPresenceCard.Clear is always sent with the range.
+    ''' </summary>
+    Function readSector(ByVal sector1 As HidDataProtocol.RangeCardSectors, ByVal sector2 As HidDataProtocol.RangeCardSectors) As Boolean
+
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_READ_CARD_SECTOR
+        Dim p As H680Communication.H680Packet
+        p = H680Protocol.H680Communication.getPacketCommand(cmd)
+        'sector
+        p.setCardSectorsData(sector1, sector2, HidDataProtocol.ClearTimerPresenceCard.Clear)
+        Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+        Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+        Dim result As HidDataProtocol.RemoteResultStatus
+        Dim res As H680Communication.H680Packet.CardSectorsData = p.getCardSectorsData(result)
+
+        If res = H680Communication.H680Packet.CardSectorsData.Ok Then
+            If result = HidDataProtocol.RemoteResultStatus.ReadCardSectors Then
+                Return True
+            Else
+                Return True
+            End If
+        Else
+            Return False
+        End If
+
+    End Function
+    ''' <summary>
+    ''' Returns one byte array per downloaded item, filled by the parse, or Nothing when the parse
+    ''' fails. No connection check is made here.
+    ''' </summary>
+    Function downloadSector(ByVal sector1 As HidDataProtocol.RangeCardSectors, ByVal sector2 As HidDataProtocol.RangeCardSectors) As Generic.List(Of Byte())
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DOWNLOAD_CARD
+        Dim p As H680Communication.H680Packet
+        p = H680Protocol.H680Communication.getPacketCommand(cmd)
+        'sector
+        p.setDownloadCardSectors(sector1, sector2)
+        Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+        Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+        Dim result As HidDataProtocol.RemoteResultStatus
+        Dim listArr As New Generic.List(Of Byte())
+        ' The same sector range is passed again to the parse as well as to the request.
+        Dim res As H680Communication.H680Packet.DownloadCardSectors = p.getDownloadCardSectors(sector1, sector2, listArr, result)
+
+        If res = H680Communication.H680Packet.DownloadCardSectors.Ok Then
+
+            Return listArr
+        End If
+        Return Nothing
+    End Function
+    ''' <summary>
+    ''' Returns the card ID as decimal text, or Nothing when not connected. The parse result is not
+    ''' checked, and id starts at 0, so "0" comes back if the parse leaves it unset.
+    ''' </summary>
+    Function downloadIdKey() As String
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DOWNLOAD_ID_KEY
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim id As UInt32
+            Dim res As H680Communication.H680Packet.DownloadCardId = p.getDownloadCardId(id, result)
+            Return id.ToString
+        End If
+        Return Nothing
+
+    End Function
+
+    ''' <summary>
+    ''' Starts card-ID reading with the given timer option. True when the reply parses, whatever
+    ''' status it carries.
+    ''' </summary>
+    Function startIdReadKey(ByRef timer As HidDataProtocol.ClearTimerPresenceCard) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SET_READ_CARD_ID
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            p.setStartCardId(timer)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim st As H680Communication.H680Packet.StartCardId = p.getStartCardId(result)
+            If st = H680Communication.H680Packet.StartCardId.Ok Then
+                Return True
+            End If
+        End If
+        Return False
+    End Function
+    ''' <summary>
+    ''' True when the log-info reply parses. The SD card state and the log count it returns are not
+    ''' passed to the caller.
+    ''' </summary>
+    Function startReadDataLog() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_GET_START_READ_LOG
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            p.setGetInfoFileLog()
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim count As UInt32
+            Dim stateSdCard As H680Protocol.HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.WaitStart
+            Dim result As H680Communication.H680Packet.ReadInfoFileLogResponse = p.getReadInfoFileLog(stateSdCard, count)
+
+            If result = H680Communication.H680Packet.ReadInfoFileLogResponse.Ok Then
+                Return True
+            End If
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' True only when the reader reports SdCardOk. Status starts as WaitStart, so a reply that
+    ''' leaves it unset reads as not ready.
+    ''' </summary>
+    Public Function isSdCardReady() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_STATUS_SD_CARD
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.WaitStart
+            Dim res As H680Communication.H680Packet.GetStatusSdCardResponse = p.getStatusSdCard(status)
+            If res = H680Communication.H680Packet.GetStatusSdCardResponse.Ok Then
+                If status = HidDataProtocol.StatusSdCard.SdCardOk Then
+                    Return True
+                End If
+            End If
+
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Asks the reader to clear its log file. True only when the reply reports the card as totally
+    ''' empty.
+    ''' </summary>
+    Function cleanDataLog() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SD_CARD_CLEAN_LOG_FILE
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(cmd)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            ' Status starts as a value other than CardEmptyTotaly, so a reply that leaves it unset
+            ' gives False.
+            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.StartedCancellatioLogAll
+            Dim res As H680Communication.H680Packet.GetStatusSdCardResponse = p.getCleanLogFile(status)
+            If res = H680Communication.H680Packet.GetStatusSdCardResponse.Ok Then
+                If status = HidDataProtocol.StatusSdCard.CardEmptyTotaly Then
+                    Return True
+                End If
+            End If
+
+        End If
+        Return False
+    End Function
+End Module
