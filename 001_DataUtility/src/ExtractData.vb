@@ -96,25 +96,25 @@ Public Class ExtractData
 
         ' Items that are DBNull, Nothing, or a type other than String, Boolean, Integer, Short or
         ' Byte stay Nothing. Booleans become "True" or "False".
-        getAllValueFromRow = New String(row.ItemArray.Length - 1) {}
+        Dim ris As String() = New String(row.ItemArray.Length - 1) {}
         For cont As Integer = 0 To row.ItemArray.Length - 1
 
             If IsDBNull(row(cont)) Then Continue For
             If row(cont) Is Nothing Then Continue For
             If TypeOf (row(cont)) Is String Then
-                getAllValueFromRow(cont) = row(cont)
+                ris(cont) = row(cont)
             ElseIf TypeOf (row(cont)) Is Boolean Then
-                getAllValueFromRow(cont) = CBool(row(cont))
+                ris(cont) = CBool(row(cont))
             ElseIf TypeOf (row(cont)) Is Integer Then
-                getAllValueFromRow(cont) = CInt(row(cont))
+                ris(cont) = CInt(row(cont))
             ElseIf TypeOf (row(cont)) Is Short Then
-                getAllValueFromRow(cont) = CInt(CShort(row(cont)))
+                ris(cont) = CInt(CShort(row(cont)))
             ElseIf TypeOf (row(cont)) Is Byte Then
-                getAllValueFromRow(cont) = CByte(row(cont))
+                ris(cont) = CByte(row(cont))
             End If
 
         Next
-
+        Return ris
     End Function
 
 
