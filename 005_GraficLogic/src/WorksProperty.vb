@@ -516,7 +516,7 @@ Public Class WorksProperty
                     RemoveHandler objTSB.Click, hand
                 End If
 
-            Case Events.ManEvents.CheckedChangedEvent
+            Case Events.ManEvents.CheckedChanged
                 ' non funziona
                 If dataEvents.Item(1) = Events.AddRemHandler.AddEvent Then
                     AddHandler objTSB.CheckedChanged, hand
@@ -1310,7 +1310,7 @@ Public Class WorksProperty
                     RemoveHandler objTSB.Click, hand
                 End If
 
-            Case Events.ManEvents.CheckedChangedEvent
+            Case Events.ManEvents.CheckedChanged
                 If dataEvents.Item(1) = Events.AddRemHandler.AddEvent Then
                     AddHandler objTSB.CheckedChanged, hand
                 Else
@@ -1418,7 +1418,7 @@ Public Class WorksProperty
                     RemoveHandler objTSB.Click, hand
                 End If
 
-            Case Events.ManEvents.CheckedChangedEvent
+            Case Events.ManEvents.CheckedChanged
                 If dataEvents.Item(1) = Events.AddRemHandler.AddEvent Then
                     AddHandler objTSB.CheckedChanged, hand
                 Else
