@@ -1,5 +1,30 @@
 Public Class DbMessage : Inherits Exception
 
+    ''' <summary>
+    ''' codici dei messaggi; partono da 10 per non confondersi con i codici di
+    ''' DbSdf.LoadDataConfigurationMessage (1-9) e con closedAlready (3), che passano dallo stesso
+    ''' costruttore, e stanno in un Byte come li legge DbSdf.getVariable
+    ''' </summary>
+    Public Shadows Enum message
+        openOk = 10
+        openError
+        closeOk
+        closeError
+        createOk
+        createError
+        executeQueryOk
+        executeQueryError
+        executeQueryErrorNotOpen
+        executeNonQueryOk
+        executeNonQueryError
+        executeNonQueryErrorNotOpen
+        createTablesErrorConnection
+        createTablesErrorState
+        createTablesErrorSql
+        createTablesOk
+        createTablesError
+    End Enum
+
     Dim messageCode As Integer
     Dim messageData As String
 

@@ -117,7 +117,7 @@ Public Class DbSdf
         For i As Integer = 0 To filesName.Length - 1
             ' A file already present is never overwritten, so a copy replaced by hand stays in
             ' place.
-            If isExistFile(path & allResources(i)) = isExistFileMessage.notExistFile Then
+            If isExistFile(path & allResources(i)) = isExistFileMessage.pathDbFileError Then
                 Dim mess As ExtractData.EsportaRisorsaFromProjectMessage = dataUtilityExtract.EsportaRisorsaFromProject(Assembly.GetExecutingAssembly(), filesName(i), path & allResources(i))
             End If
         Next
