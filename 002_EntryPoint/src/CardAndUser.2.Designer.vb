@@ -1291,7 +1291,7 @@ Partial Class CardAndUser
         '
         'ImageList
         '
-        Me.ImageList.ImageStream = CType(resources.GetObject("ImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList.Images.AddRange(New System.Drawing.Image() {My.Resources.credit_cards_32, My.Resources.anonimous})
         Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList.Images.SetKeyName(0, "credit_cards.ico")
         Me.ImageList.Images.SetKeyName(1, "user.ico")

@@ -88,12 +88,12 @@ Partial Public Class CardAndUser
                     ' Each rejected state ends the read, shows its error and returns the reader to
                     ' standalone before leaving; any other state goes on to show the holder.
                     Select Case state
-                        Case LoggerEnumShare.StateCard.UserAssigned
+                        Case LoggerEnumShare.StateCard.freeCard
                             Call endReadCardError()
                             MessageBox.Show("Errore id card, La card risulta registrata ma non associata ad un utente!", "Errore id", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                             ShareCommunicationDev.standAlone()
                             Exit Sub
-                        Case LoggerEnumShare.StateCard.cardBlock
+                        Case LoggerEnumShare.StateCard.BlockCard
                             Call endReadCardError()
                             MessageBox.Show("CARD BLOCCATA!!!, La card risulta BLOCCATA!!!", "Errore id", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                             ShareCommunicationDev.standAlone()

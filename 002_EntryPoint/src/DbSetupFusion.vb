@@ -1,4 +1,4 @@
-Imports GestioneDb
+Imports EntryPoint.GestioneDb
 Imports H680Protocol
 Imports H680Protocol.SetupCommand
 
@@ -285,10 +285,10 @@ Public Class DbSetupFusion
     End Sub
     Public Sub loadDataCommon()
         Dim dec As String
-        Dim idPlant As String = SqlTBParameters.loadParameter(Table_Param.N_param_id_device)
+        Dim idPlant As String = SqlTBParameters.loadParameter(GestioneDb.User_Setup.IdPlant)
         loadIdPlant(idPlant)
 
-        dec = SqlTBParameters.loadParameter(Table_Param.N_param_time_frame)
+        dec = SqlTBParameters.loadParameter(GestioneDb.User_Setup.IdKey)
         dec = GenerateData.convertHexStringDataString(dec)
         ' The same time frame value is written to every key in N_Key_Array.
         For Each cmd As String In N_Key_Array.values

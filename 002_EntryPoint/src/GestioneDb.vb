@@ -58,8 +58,8 @@ Partial Public Class GestioneDb
         ''' </summary>
         Private Shared SqlUserCardRelations As String = "Create Table " & tableName & _
                                             "(" & _
-                                                    idUL & " nvarchar(32) references " & Table_UserList.tableName & "(" & Table_UserList.iDUserList & ")" & ", " & _
-                                                    idCL & " nvarchar(32) references " & Table_CardList.tableName & "(" & Table_CardList.iDCardList & ")" & ", " & _
+                                                    idUL & " nvarchar(32) references " & Table_UserList.tableName & "(" & Table_UserList.id & ")" & ", " & _
+                                                    idCL & " nvarchar(32) references " & Table_CardList.tableName & "(" & Table_CardList.id & ")" & ", " & _
                                                     startTime & " nvarchar(20) default null, " & _
                                                     stopTime & " nvarchar(20) default null, " & _
                                                     startTimeDescription & " nvarchar(200) default null, " & _
@@ -110,7 +110,7 @@ Partial Public Class GestioneDb
         ''' </summary>
         Private Shared SqlLoggerCard As String = "Create Table " & tableName & _
                                             " (" & _
-                                                "[" & idCL & "]" & " nvarchar(32)" & " references " & Table_CardList.tableName & "(" & Table_CardList.iDCardList & ")" & ", " & _
+                                                "[" & idCL & "]" & " nvarchar(32)" & " references " & Table_CardList.tableName & "(" & Table_CardList.id & ")" & ", " & _
                                                 "[" & iDOperationValue & "] nvarchar(32)" & ", " & _
                                                 "[" & operationType & "] int NOT NULL" & ", " & _
                                                 "[" & operationTime & "] nvarchar(20) NOT NULL" & _
@@ -193,7 +193,7 @@ Partial Public Class GestioneDb
         End Property
 
         Private Shared sql As String = "Create Table " & tableName & " (" & _
-                        idClass & " smallint references " & Table_ClassList.tableName & "(" & Table_ClassList.idClass & ")" & _
+                        idClass & " smallint references " & Table_ClassList.tableName & "(" & Table_ClassList.id & ")" & _
                         ", " & _
                         idService & " smallint references " & Table_ServiceList.tableName & "(" & Table_ServiceList.Id & ")" & _
                         ");"
@@ -301,7 +301,7 @@ Partial Public Class GestioneDb
 
         Private Shared SqlUserList As String = "Create Table " & _
                                             tableName & "(" & _
-                                            idClassList & " smallint references " & Table_ClassList.tableName & "(" & Table_ClassList.idClass & ")" & ", " & _
+                                            idClassList & " smallint references " & Table_ClassList.tableName & "(" & Table_ClassList.id & ")" & ", " & _
                                             idRangeTime & " smallint references " & Table_RangeTime.tableName & "(" & Table_RangeTime.id & ")" & _
                                             ");"
         Public Shared ReadOnly Property _SqlRRRelations As String
@@ -810,6 +810,14 @@ Partial Public Class GestioneDb
             Return ";-)||;-)"
         End If
         Return CType(ds.Tables("myTable").Rows(0).Item(0), String)
+    End Function
+    Private Function setSetup(ByVal value As String, ByVal data As String) As SetSetupMessage   'scrive
+        ' Scrive KeyValue.Value della chiave data: le chiavi di Application_Setup sono gia' nel dbFile.sdf.
+        Dim c As New SqlCeCommand("update KeyValue set Value = @myV where IdKey = @myK;")
+        c.Parameters.Add("@myV", SqlDbType.NVarChar).Value = value
+        c.Parameters.Add("@myK", SqlDbType.NVarChar).Value = data
+        If dbApplication.executeNonQuery(c) = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then Return SetSetupMessage.dataSaved
+        Return SetSetupMessage.dataNotSaved
     End Function
     ''' <summary>
     ''' Any read or conversion failure yields (10, 10) for the whole point, even when posX alone was

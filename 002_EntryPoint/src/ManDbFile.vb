@@ -113,8 +113,8 @@ Public Class ManDbFile
     ''' <remarks></remarks>
     Private Sub Impostazioni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'definizione dei testi
-        toolsButtonClose.Text = get__shareString(ShareData.shareStringData.closeString)
-        toolsButtonOk.Text = get__shareString(ShareData.shareStringData.OkString)
+        toolsButtonClose.Text = ShareData._shareString(ShareData.shareStringValue.buttonClose)
+        toolsButtonOk.Text = ShareData._shareString(ShareData.shareStringValue.buttonOk)
         'acquisizione dei valori freschi
 
         notEvents = True

@@ -247,12 +247,12 @@ Public Class RefillMoney
 
                     ' Any other card state falls through and loads the card.
                     Select Case data
-                        Case LoggerEnumShare.StateCard.noStandard
+                        Case LoggerEnumShare.StateCard.freeCard
                             startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
                             stateCard = StateMachineCard.waitCardNoPresent
                             MessageBox.Show("Card non associata a nessun utente", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
-                        Case LoggerEnumShare.StateCard.block
+                        Case LoggerEnumShare.StateCard.BlockCard
                             startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
                             stateCard = StateMachineCard.waitCardNoPresent
                             MessageBox.Show("CARD BLOCCATA!!!, La card risulta BLOCCATA!!!", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Error)

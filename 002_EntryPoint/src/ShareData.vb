@@ -93,7 +93,7 @@ Module ShareData
     Friend WithEvents h680P As H680Communication
     Friend dbGestione As GestioneDb
     ''' <summary>
-    ''' Filled from the kPlant parameter by loadPublicData, or by defaultNewDB when a new
+    ''' Filled from the IdPlant parameter by loadPublicData, or by defaultNewDB when a new
     ''' database is created.
     ''' </summary>
     Friend publicIdPlant As UInt32
@@ -256,7 +256,7 @@ Module ShareData
         Dim retVal As Boolean
         Dim signature As String
         Try
-            signature = SqlTBParameters.loadParameter(SqlTBParameters.paramEnum.kSignature)
+            signature = SqlTBParameters.loadParameter(GestioneDb.User_Setup.IdDbSignature)
             retVal = db_signature.Equals(signature)
         Catch ex As Exception
             retVal = False
@@ -264,13 +264,13 @@ Module ShareData
         Return retVal
     End Function
     ''' <summary>
-    ''' kPlant must parse as a UInt32, from 0 to 4294967295. Empty, negative, non-numeric or
+    ''' IdPlant must parse as a UInt32, from 0 to 4294967295. Empty, negative, non-numeric or
     ''' larger text returns False and leaves publicIdPlant unchanged.
     ''' </summary>
     Public Function loadPublicData() As Boolean
         Dim data As String
         Try
-            data = SqlTBParameters.loadParameter(SqlTBParameters.paramEnum.kPlant)
+            data = SqlTBParameters.loadParameter(GestioneDb.User_Setup.IdPlant)
             ShareData.publicIdPlant = UInt32.Parse(data)
 
         Catch ex As Exception

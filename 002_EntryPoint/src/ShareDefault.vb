@@ -17,11 +17,11 @@ Module ShareDefault
         ' Set in memory as well as stored, so the current session uses the new id without
         ' calling loadPublicData.
         publicIdPlant = chiave
-        SqlTBParameters.addData_Config(SqlTBParameters.paramEnum.kPlant, "String", chiave.ToString)
-        SqlTBParameters.addData_Config(SqlTBParameters.paramEnum.kAppVersion, "String", getAppVersion)
-        SqlTBParameters.addData_Config(SqlTBParameters.paramEnum.kFirmVersion, "String", "000000000001")
-        SqlTBParameters.addData_Config(SqlTBParameters.paramEnum.kSignature, "String", db_signature)    'signature
-        SqlTBParameters.addData_Config(SqlTBParameters.paramEnum.kDbVersion, "String", db_version)
+        SqlTBParameters.addData_Config(GestioneDb.User_Setup.IdPlant, "String", chiave.ToString)
+        SqlTBParameters.addData_Config(GestioneDb.User_Setup.IdVersionApp, "String", getAppVersion)
+        SqlTBParameters.addData_Config(GestioneDb.User_Setup.IdKey, "String", "000000000001")
+        SqlTBParameters.addData_Config(GestioneDb.User_Setup.IdDbSignature, "String", db_signature)    'signature
+        SqlTBParameters.addData_Config(GestioneDb.User_Setup.IdVersionDb, "String", db_version)
 
         SqlTBReaderList.newReaderList(defaultConfDevice, "default", "default")
         SqlTBResources.addResDefault(defaultConfDevice)

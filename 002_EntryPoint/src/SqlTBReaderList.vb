@@ -147,7 +147,7 @@ Module SqlTBReaderList
         result = DbGestione._userDB.executeNonQuery(mysql)
 
         'rimozione delle tabella delle relazioni
-        removeSerClassRelations(id)
+        SqlServiceReaderRelations.removeSerClassRelations(id)
 
         'rimozione del reader
         mysql = String.Format("DELETE FROM ReaderList WHERE ([Id] = {0})", Integer.Parse(id))

@@ -1,0 +1,5 @@
+''' <summary>
+''' Interfaccia tenuta da ShareForms.comShowDialog.
+''' </summary>
+Public Interface ComShowDialog
+End Interface
