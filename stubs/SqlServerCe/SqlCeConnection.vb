@@ -11,6 +11,7 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeConnection : Implements IDisposable
 
         Private ReadOnly connectionString As String
+        Private readOnlyMode As Boolean
         Friend sqlite As SqliteConnection
 
         Shared Sub New()
@@ -33,8 +34,8 @@ Namespace System.Data.SqlServerCe
             If Not File.Exists(path) Then
                 Throw New FileNotFoundException("The database file cannot be found. Check the path to the database. [ Data Source = " & path & " ]", path)
             End If
-            Dim readOnlyMode As Boolean = Regex.IsMatch(connectionString, "File\s*Mode\s*=\s*Read\s*Only", RegexOptions.IgnoreCase)
-            Dim conn As New SqliteConnection("Data Source=" & path & ";Version=3;" & If(readOnlyMode, "Read Only=True;", ""))
+            readOnlyMode = Regex.IsMatch(connectionString, "File\s*Mode\s*=\s*Read\s*Only", RegexOptions.IgnoreCase)
+            Dim conn As New SqliteConnection("Data Source=" & path & ";Version=3;")
             conn.Open()
             Try
                 ' La lettura di sqlite_master fa fallire subito un file che non e' un database.
@@ -48,6 +49,8 @@ Namespace System.Data.SqlServerCe
                         "COLUMN_NAME nvarchar(128) COLLATE NOCASE, ORDINAL_POSITION int);" &
                     "CREATE TABLE INFORMATION_SCHEMA.TABLE_CONSTRAINTS (CONSTRAINT_NAME nvarchar(128) COLLATE NOCASE, TABLE_NAME nvarchar(128) COLLATE NOCASE, " &
                         "CONSTRAINT_TYPE nvarchar(11) COLLATE NOCASE);")
+                ' Read Only: nessuna scrittura; si riapre solo per riempire INFORMATION_SCHEMA.
+                If readOnlyMode Then run(conn, "PRAGMA query_only = ON;")
             Catch
                 conn.Dispose()
                 Throw
@@ -73,6 +76,15 @@ Namespace System.Data.SqlServerCe
         ''' nella tabella, come la leggono le join di DbSdf.
         ''' </summary>
         Friend Sub refreshInformationSchema()
+            If readOnlyMode Then run(sqlite, "PRAGMA query_only = OFF;")
+            Try
+                fillInformationSchema()
+            Finally
+                If readOnlyMode Then run(sqlite, "PRAGMA query_only = ON;")
+            End Try
+        End Sub
+
+        Private Sub fillInformationSchema()
             run(sqlite, "DELETE FROM INFORMATION_SCHEMA.TABLES; DELETE FROM INFORMATION_SCHEMA.COLUMNS; " &
                 "DELETE FROM INFORMATION_SCHEMA.KEY_COLUMN_USAGE; DELETE FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS;")
             Dim tables As New List(Of String)
