@@ -263,21 +263,21 @@ Public Class FormatCard0001
                 ' A missing sector returns Nothing rather than a zero-filled block.
                 If sector0 Is Nothing Then Return Nothing
                 Select Case block
-                    Case HidDataProtocol.RangeCardBlock.block_1
+                    Case HidDataProtocol.RangeCardBlock.Block_0
                         Array.Copy(sector0, 0, bufferElaborates, 0, 16)
-                    Case HidDataProtocol.RangeCardBlock.block_2
+                    Case HidDataProtocol.RangeCardBlock.Block_1
                         Array.Copy(sector0, 16, bufferElaborates, 0, 16)
-                    Case HidDataProtocol.RangeCardBlock.block_3
+                    Case HidDataProtocol.RangeCardBlock.Block_2
                         Array.Copy(sector0, 32, bufferElaborates, 0, 16)
                 End Select
             Case HidDataProtocol.RangeCardSectors.Sector_1
                 If sector1 Is Nothing Then Return Nothing
                 Select Case block
-                    Case HidDataProtocol.RangeCardBlock.block_1
+                    Case HidDataProtocol.RangeCardBlock.Block_0
                         Array.Copy(sector1, 0, bufferElaborates, 0, 16)
-                    Case HidDataProtocol.RangeCardBlock.block_2
+                    Case HidDataProtocol.RangeCardBlock.Block_1
                         Array.Copy(sector1, 16, bufferElaborates, 0, 16)
-                    Case HidDataProtocol.RangeCardBlock.block_3
+                    Case HidDataProtocol.RangeCardBlock.Block_2
                         Array.Copy(sector1, 32, bufferElaborates, 0, 16)
                 End Select
         End Select

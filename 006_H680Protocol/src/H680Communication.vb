@@ -571,10 +571,10 @@ Public Class H680Communication
 
 
             ' Byte 3 holds the frame count, so a packet can span at most 255 frames. A buffer that
-            ' fits in one report is sent as a single frame.
-            If dataBuffer.Length > lenBuffer Then
-                dataBuffer(3) = Math.Round(dataBuffer.Length / lenNetData)
-                If dataBuffer.Length Mod lenNetData <> 0 Then
+            ' fits in one frame's payload is sent as a single frame.
+            If dataBuffer.Length - forwardHeader > lenNetData Then
+                dataBuffer(3) = (dataBuffer.Length - forwardHeader) \ lenNetData
+                If (dataBuffer.Length - forwardHeader) Mod lenNetData <> 0 Then
                     dataBuffer(3) += 1
                 End If
             Else
@@ -590,7 +590,7 @@ Public Class H680Communication
             While dataSends(2) <= dataBuffer(3)
                 lenData = dataBuffer.Length - beginPos
                 posInit = forwardHeader
-                If lenData >= lenBuffer Then
+                If lenData > lenNetData Then
                     lenData = lenNetData
                 End If
 
@@ -643,19 +643,19 @@ Public Class H680Communication
         End Sub
 
         ''' <summary>
-        ''' Seven binary bytes: second, minute, hour, day of week (Sunday is 0), day, month, then
-        ''' the last two digits of the year, so 2024 sends 24.
+        ''' Seven BCD bytes, as getTimeClockData reads them back: second, minute, hour, day of week
+        ''' (Sunday is 0), day, month, then the last two digits of the year, so 2024 sends &amp;H24.
         ''' </summary>
         Public Sub setDataTimeClock(ByRef data As DateTime)
             Dim val(0 To 6) As Byte
 
-            val(0) = CByte(data.Second)
-            val(1) = CByte(data.Minute)
-            val(2) = CByte(data.Hour)
+            val(0) = CByte("&H" & data.Second)
+            val(1) = CByte("&H" & data.Minute)
+            val(2) = CByte("&H" & data.Hour)
             val(3) = CByte(data.DayOfWeek)
-            val(4) = CByte(data.Day)
-            val(5) = CByte(data.Month)
-            val(6) = CByte(Mid(CStr(data.Year), 3, 2))
+            val(4) = CByte("&H" & data.Day)
+            val(5) = CByte("&H" & data.Month)
+            val(6) = CByte("&H" & Mid(CStr(data.Year), 3, 2))
 
             initDataBuffer()
             setDataMessage(val)
@@ -1065,7 +1065,7 @@ Public Class H680Communication
         Public Function getDisplayStatusMessage(ByRef row1 As String, ByRef row2 As String) As DisplayStatusMessage
             Dim command As Integer
             command = getPacketCommand()
-            If command = MainCommand.display Then
+            If command = MainCommand.getStatusDisplay Then
                 getDataDisplay(row1, row2, 2, 32)
                 Return DisplayStatusMessage.validMessage
             Else
@@ -1103,7 +1103,7 @@ Public Class H680Communication
         End Function
 
         Public Function getSetDataTimeClockMessage(ByRef rrs As RemoteResultStatus) As SetDataTimeClockMessage
-            If getPacketCommand() = MainCommand.setDataTimeClock Then
+            If getPacketCommand() = MainCommand.setRealTimeClock Then
                 rrs = dataBuffer(2)
                 Return SetDataTimeClockMessage.validMessage
             Else
@@ -1112,7 +1112,7 @@ Public Class H680Communication
         End Function
 
         Public Function getGetDataTimeClockMessage(ByRef data As Date, ByRef rrs As RemoteResultStatus) As GetDataTimeClockMessage
-            If getPacketCommand() = MainCommand.getDataTimeClock Then
+            If getPacketCommand() = MainCommand.getRealTimeClock Then
                 rrs = dataBuffer(2)
                 data = getTimeClockData()
                 Return GetDataTimeClockMessage.validMessage
@@ -1125,7 +1125,7 @@ Public Class H680Communication
         ''' Six status bytes at indexes 2-7, in the order of the parameters.
         ''' </summary>
         Public Function getDeviceStatusData(ByRef ssa As StatusStandAlone, ByRef rrs As RemoteResultStatus, ByRef pn532I As Pn532IdStato, ByRef pn532C As Pn532Command, ByRef pn532ie As Pn532IdError, ByRef card As PresenceCard) As DeviceStatusData
-            If getPacketCommand() = MainCommand.deviceStatusData Then
+            If getPacketCommand() = MainCommand.getDeviceStatusData Then
                 ssa = dataBuffer(2)
                 rrs = dataBuffer(3)
                 pn532I = dataBuffer(4)
@@ -1139,7 +1139,7 @@ Public Class H680Communication
         End Function
 
         Public Function getCardSectorsData(ByRef rrs As RemoteResultStatus) As CardSectorsData
-            If getPacketCommand() = MainCommand.cardSectorsData Then
+            If getPacketCommand() = MainCommand.readCardSectors Then
                 rrs = dataBuffer(2)
                 Return CardSectorsData.validMessage
             Else
@@ -1179,7 +1179,7 @@ Public Class H680Communication
         End Function
 
         Public Function getWriteBlockData(ByRef res As RemoteResultStatus, ByRef succ As WriteBlockDataResult) As WriteBlockData
-            If getPacketCommand() = MainCommand.writeBlockData Then
+            If getPacketCommand() = MainCommand.writeCardSectors Then
                 res = dataBuffer(2)
                 succ = dataBuffer(3)
                 Return WriteBlockData.validMessage
@@ -1189,7 +1189,7 @@ Public Class H680Communication
         End Function
 
         Public Function getWriteKeyCard(ByRef res As RemoteResultStatus, ByRef succ As WriteBlockDataResult) As WriteKeyCard
-            If getPacketCommand() = MainCommand.writeKeyCard Then
+            If getPacketCommand() = MainCommand.writeBlockKey Then
                 res = dataBuffer(2)
                 succ = dataBuffer(3)
                 Return WriteKeyCard.validMessage
@@ -1199,7 +1199,7 @@ Public Class H680Communication
         End Function
 
         Public Function getStatusPn532(ByRef res As RemoteResultStatus) As RestartPn532
-            If getPacketCommand() = MainCommand.restarPN532 Then
+            If getPacketCommand() = MainCommand.statusPN532 Then
                 res = dataBuffer(2)
                 Return RestartPn532.validMessage
             Else
@@ -1227,7 +1227,7 @@ Public Class H680Communication
         End Function
 
         Public Function getStartCardId(ByRef res As RemoteResultStatus) As StartCardId
-            If getPacketCommand() = MainCommand.startCardId Then
+            If getPacketCommand() = MainCommand.startReadCardId Then
                 res = dataBuffer(2)
                 Return StartCardId.validMessage
             Else
@@ -1294,7 +1294,7 @@ Public Class H680Communication
         End Function
 
         Public Function getStatusSdCard(ByRef res As StatusSdCard) As GetStatusSdCardResponse
-            If getPacketCommand() = MainCommand.getStatusSdCard Then
+            If getPacketCommand() = MainCommand.checkStatusSD Then
                 res = dataBuffer(2)
                 Return GetStatusSdCardResponse.validMessage
             Else
@@ -1303,7 +1303,7 @@ Public Class H680Communication
         End Function
 
         Public Function getStatusSendFirmware(ByRef res As RemoteResultStatus) As GetStatusSendFirmwareResponse
-            If getPacketCommand() = MainCommand.getStatusSendFirmware Then
+            If getPacketCommand() = MainCommand.sendFirmware Then
                 res = dataBuffer(2)
                 Return GetStatusSendFirmwareResponse.validMessage
             Else
@@ -1312,7 +1312,7 @@ Public Class H680Communication
         End Function
 
         Public Function getStatusStartUpdate(ByRef res As RemoteResultStatus) As GetStatusStartUpdateResponse
-            If getPacketCommand() = MainCommand.startUpdateFirmware Then
+            If getPacketCommand() = MainCommand.startUpdate Then
                 res = dataBuffer(2)
                 Return GetStatusStartUpdateResponse.validMessage
             Else
@@ -1346,7 +1346,7 @@ Public Class H680Communication
         ''' File size is big-endian in bytes 3-6.
         ''' </summary>
         Public Function getReadInfoFileLog(ByRef statusSd As StatusSdCard, ByRef sizeFileLog As UInt32) As ReadInfoFileLogResponse
-            If getPacketCommand() = MainCommand.readInfoFileLog Then
+            If getPacketCommand() = MainCommand.getReadInfoFileLog Then
                 statusSd = dataBuffer(2)
                 sizeFileLog = 0
                 Dim i As UInt16 = &H3
@@ -1502,7 +1502,7 @@ Public Class H680Communication
         ''' <summary>
         ''' Each byte is printed as two hex digits and read back as a decimal number, so &amp;H59
         ''' becomes 59. The constructor takes year, month, day, hour, minute, second in that order,
-        ''' whatever the variable names say. So byte 9 becomes the year, byte 8 the month, byte 7
+        ''' whatever the variable names say. So byte 9 becomes the year after 2000, byte 8 the month, byte 7
         ''' the day, byte 5 the hour, byte 4 the minute and byte 3 the second. Byte 6 is not used.
         ''' </summary>
         Private Function getTimeClockData() As DateTime
@@ -1515,7 +1515,7 @@ Public Class H680Communication
             Dim Year As Byte = String.Format("{0:X2} ", dataBuffer(8))
             Dim MyYear As Byte = String.Format("{0:X2} ", dataBuffer(9))
 
-            Dim myDateTime As New DateTime(MyYear, Year, Month, Hour, Minute, Second)
+            Dim myDateTime As New DateTime(2000 + MyYear, Year, Month, Hour, Minute, Second)
 
             Return myDateTime
         End Function

@@ -15,6 +15,17 @@ Public Class H680DevInfo : Inherits HidDLL.DeviceInfo
     Private descr As String
     Private FirstTime As Boolean
 
+    ''' <summary>
+    ''' Prende percorso e capacità del dispositivo trovato, così i pacchetti gli si possono inviare.
+    ''' </summary>
+    Public Sub New(ByVal hid As HidDLL.DeviceInfo, ByVal plant As UInteger, ByVal reader As UShort)
+        devicePathName = hid.devicePathName
+        deviceCapabilities = hid.deviceCapabilities
+        idPlant = plant
+        idReader = reader
+        FirstTime = True
+    End Sub
+
     Public Sub loadData(ByVal description As String)
         descr = description
     End Sub
@@ -94,7 +105,7 @@ Public Class ManDataSetup
         Dim Report As DataUtility.ExtractData = New DataUtility.ExtractData()
         ' Resources are extracted only when the folder is newly created; an existing RfidMap
         ' folder is reused as it is, even if files are missing.
-        If (Not (res = DataUtility.FileUtility.CreateDirectoryMessage.directoryExists)) Then
+        If (Not (res = DataUtility.FileUtility.CreateDirectoryMessage.DirectoryAlreadyExist)) Then
             Report.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), "H680Protocol.RfidSetup.dll", "./RfidMap/RfidSetup.dll")
             Report.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), "H680Protocol.RfidSetup.exp", "./RfidMap/RfidSetup.exp")
             Report.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), "H680Protocol.RfidSetup.lib", "./RfidMap/RfidSetup.lib")
