@@ -223,7 +223,7 @@ Partial Public Class CardAndUser
 
     'azione sul database
     Private Function addNewCard() As Boolean
-        Return (ShareSql.addNewCard(allCardString) = DbSdf.ExecuteNonQueryMessage.done)
+        Return (ShareSql.addNewCard(allCardString) = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
     End Function
 
     Private Function updateCard() As Boolean
@@ -233,7 +233,7 @@ Partial Public Class CardAndUser
     Public Function addCardToUser() As Boolean
         ' Needs viewDescUser, which is set only while the card tab is shown with a user row
         ' selected. Otherwise viewDescUser is Nothing and this line throws.
-        Return (ShareSql.addNewRelationUserCard(viewDescUser(0), allCardString(0)) = DbSdf.ExecuteNonQueryMessage.done)
+        Return (ShareSql.addNewRelationUserCard(viewDescUser(0), allCardString(0)) = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
     End Function
 
     ''' <summary>
@@ -261,7 +261,7 @@ Partial Public Class CardAndUser
             csv(4) = rows.Cells("IdReader2").Value
             csv(5) = rows.Cells("CreditValue").Value
             Dim msgdef As DbSdf.ExecuteNonQueryMessage = SqlClClRelations.addNewClClRelationCard(csv)
-            If msgdef <> DbSdf.ExecuteNonQueryMessage.done Then
+            If msgdef <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                 MessageBox.Show("Errore AddNewCLCLRelations", "Errore salvataggio", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Next
@@ -580,10 +580,10 @@ Partial Public Class CardAndUser
             ' before this call.
             Dim userid As String = getMD5(allUserString)
             allUserString(0) = userid
-            If SqlTBUserList.addNewUser(allUserString) = DbSdf.ExecuteNonQueryMessage.done Then
+            If SqlTBUserList.addNewUser(allUserString) = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                 If Not (UserImage.Tag Is Nothing) Then
                     Dim imageSql As Byte() = ShareFunctions.getImageArray(UserImage.Image)
-                    If SqlTBImages.addNewImage(userid, imageSql) <> DbSdf.ExecuteNonQueryMessage.done Then
+                    If SqlTBImages.addNewImage(userid, imageSql) <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         MessBoxUser.errorImage()
                     End If
                     UserImage.Image = My.Resources.anonimous
@@ -593,13 +593,13 @@ Partial Public Class CardAndUser
                 User_List.selectNotifyRow(userid, "Id")
             End If
         Else
-            If SqlTBUserList.updateUser(allUserString) = DbSdf.ExecuteNonQueryMessage.done Then
+            If SqlTBUserList.updateUser(allUserString) = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                 If Not (UserImage.Tag Is Nothing) Then
                     Dim imageSql As Byte() = ShareFunctions.getImageArray(UserImage.Image)
                     ' The old image is removed before the new one is added. If the add fails, the
                     ' user has no stored photo.
                     SqlTBImages.removeImage(allUserString(0))
-                    If SqlTBImages.addNewImage(allUserString(0), imageSql) <> DbSdf.ExecuteNonQueryMessage.done Then
+                    If SqlTBImages.addNewImage(allUserString(0), imageSql) <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         MessBoxUser.errorImage()
                     End If
                     UserImage.Image = My.Resources.anonimous

@@ -274,7 +274,7 @@ Partial Public Class CardAndUser
         UserImage.Image = My.Resources.anonimous
         UserImage.Tag = Nothing
         ' The stored image for the user id in allUserString(0) is deleted at once, not on save.
-        If (SqlTBImages.removeImage(allUserString(0)) <> ManagementDbFile.DbSdf.ExecuteNonQueryMessage.main) Then
+        If (SqlTBImages.removeImage(allUserString(0)) <> ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk) Then
             MessBoxUser.errorImage()
         End If
     End Sub
@@ -324,7 +324,7 @@ Partial Public Class CardAndUser
             dbResp = SqlClClRelations.removeClClRelationCard(numCard)
             dbResp = ShareSql.removeLoggerCard(numCard)
             dbResp = ShareSql.removeCard(numCard)
-            If (dbResp <> ManagementDbFile.DbSdf.ExecuteNonQueryMessage.main) Then
+            If (dbResp <> ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk) Then
                 MessageBox.Show("Errore nella fase di rimozione")
             End If
             ' The list is reloaded whatever the outcome, so it shows what is actually left in the

@@ -22,23 +22,23 @@ Partial Public Class CardAndUser
         ' it the grey ScrollBar background. The one instance is handed to every text field down to
         ' MaritalStatus.
         Dim eReadOnlyFalse As Properties = New Properties
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.FillText, "")
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.TextProperty, "")
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         ' This set opens the field for input. It clears the text, makes it writable and enabled,
         ' and gives it the Window background.
         Dim eReadOnlyTrue As Properties = New Properties
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.FillText, "")
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.ReadOnly_, False)
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, True)
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.TextProperty, "")
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.ReadOnlyProperty, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         ' Same as the previous set but with no FillText entry, so the current text is left in
         ' place while the field becomes editable.
         Dim eTabStopFalse As Properties = New Properties
-        eTabStopFalse.addSetProperty(Properties.ManProperties.ReadOnly_, False)
-        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
-        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.ReadOnlyProperty, False)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         Dim currentPosition As SqlTBUserList.Table_UserList.ColumnsPosition
         Dim eText As Properties
         Dim sText As Properties
@@ -50,21 +50,21 @@ Partial Public Class CardAndUser
         eText = New Properties
         ' Slot 4 uses Get on this column of allUserString. Slot 5 below uses Set on the same
         ' column, so both must name the column that matches the control they are attached to.
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
         ' Besides moving the value, slot 5 also locks the field, with the same read-only, disabled
         ' and grey settings as the locking set.
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         ' This tStrip instance is built once and reused for cf, Name, Surname and Birthday. The
         ' other text fields get no slot 6 set.
         tStrip = New Properties
-        tStrip.addSetProperty(Properties.ManProperties.FillText, "")
-        tStrip.addSetProperty(Properties.ManProperties.Enabled_, True)
-        tStrip.addSetProperty(Properties.ManProperties.ReadOnly_, False)
-        tStrip.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        tStrip.addSetProperty(Properties.ManProperties.TextProperty, "")
+        tStrip.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        tStrip.addSetProperty(Properties.ManProperties.ReadOnlyProperty, False)
+        tStrip.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         ' The updateDataLogic calls name no control, so they belong directly after the
         ' addDataLogic of the control they configure. Moving them would attach the sets to a
         ' different field.
@@ -81,12 +81,12 @@ Partial Public Class CardAndUser
         ' eText and sText are rebuilt rather than altered. A change made to the existing objects
         ' would reach the sets already handed to the previous field.
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, namee)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -98,12 +98,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Surname
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, surname)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -114,12 +114,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Residence
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         ' From here to MaritalStatus, slot 6 is not given, so these fields get no set for that
         ' state.
         logicUserList.addDataLogic(0, indirizzoText)
@@ -131,12 +131,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Phone
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, telText)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -147,12 +147,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.MobilePhone
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, cellText)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -162,12 +162,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Email
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, postaText)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -178,12 +178,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Birthplace
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, birthplace)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -193,12 +193,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Birthday
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, birthday)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -216,12 +216,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Qualification
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, qualification)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -232,12 +232,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Occupation
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, occupation)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -247,12 +247,12 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.MaritalStatus
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.FillText, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.ReadOnly_, True)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.ScrollBar)
+        sText.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.ScrollBar)
         logicUserList.addDataLogic(0, maritalStatus)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -264,29 +264,29 @@ Partial Public Class CardAndUser
         ' FillText and ReadOnly_. New instances keep the text-field sets unchanged for the
         ' controls already registered.
         eReadOnlyFalse = New Properties
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Checked_, False)
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.CheckedProperty, False)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         eReadOnlyTrue = New Properties
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Checked_, False)
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, True)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.CheckedProperty, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' Unlike the text version, this set touches neither the value nor ReadOnly_. It only
         ' enables the control and sets the Window background.
         eTabStopFalse = New Properties
-        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
-        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         ' Only Man is bound to the Sex column through slots 4 and 5, so the stored value is Man's
         ' checked state.
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Sex
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' Reassigning tStrip does not touch the instance held by cf, Name, Surname and Birthday.
         ' This new set disables the boxes in slot 6, while the text fields were enabled there.
         tStrip = New Properties
-        tStrip.addSetProperty(Properties.ManProperties.Enabled_, False)
-        tStrip.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.Window)
+        tStrip.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        tStrip.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         logicUserList.addDataLogic(0, Man)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -306,10 +306,10 @@ Partial Public Class CardAndUser
         ' the column passed to eText and sText.
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Privacy
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         logicUserList.addDataLogic(0, Privacy)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -320,10 +320,10 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.Mailing
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         logicUserList.addDataLogic(0, Mailing)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -334,10 +334,10 @@ Partial Public Class CardAndUser
 
         currentPosition = SqlTBUserList.Table_UserList.ColumnsPosition.PP
         eText = New Properties
-        eText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Get, currentPosition, allUserString)
+        eText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, currentPosition, allUserString)
         sText = New Properties
-        sText.addProperty(Properties.ManProperties.Checked_, Properties.GetSet.Set, currentPosition, allUserString)
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
+        sText.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, currentPosition, allUserString)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         logicUserList.addDataLogic(0, PP)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)
@@ -349,7 +349,7 @@ Partial Public Class CardAndUser
         ' province and cap only have their text cleared in slot 1. They are not bound to a column
         ' and get no settings for any other slot.
         eReadOnlyFalse = New Properties
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.FillText, "")
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.TextProperty, "")
         logicUserList.addDataLogic(0, province)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.addDataLogic(0, cap)
@@ -358,24 +358,24 @@ Partial Public Class CardAndUser
         ' The search button is set up last with its own sets. It is enabled only in slot 1,
         ' disabled in slots 2 to 5, and every set keeps the GradientActiveCaption background.
         eReadOnlyFalse = New Properties()
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.Enabled_, True)
-        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        eReadOnlyFalse.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.GradientActiveCaption)
         eReadOnlyTrue = New Properties()
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.Enabled_, False)
-        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.GradientActiveCaption)
         eTabStopFalse = New Properties()
-        eTabStopFalse.addSetProperty(Properties.ManProperties.Enabled_, False)
-        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        eTabStopFalse.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.GradientActiveCaption)
         eText = New Properties()
-        eText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        eText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        eText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        eText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.GradientActiveCaption)
         sText = New Properties()
-        sText.addSetProperty(Properties.ManProperties.Enabled_, False)
-        sText.addSetProperty(Properties.ManProperties.BackColor_, SystemColors.GradientActiveCaption)
+        sText.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        sText.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.GradientActiveCaption)
         tStrip = New Properties()
         ' Slot 6 only changes the search button's background to red and leaves its Enabled setting
         ' untouched.
-        tStrip.addSetProperty(Properties.ManProperties.BackColor_, Color.Red)
+        tStrip.addSetProperty(Properties.ManProperties.BackColorProperty, Color.Red)
         logicUserList.addDataLogic(0, SearchUser)
         logicUserList.updateDataLogic(1, eReadOnlyFalse)
         logicUserList.updateDataLogic(2, eReadOnlyTrue)

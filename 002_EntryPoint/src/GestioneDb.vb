@@ -635,8 +635,8 @@ Partial Public Class GestioneDb
     ''' <summary>
     ''' Default file name. newDbUser and openUserDb replace it through _pathFile before connecting.
     ''' </summary>
-    Private dbUser As DbSdf = New DbSdf("dbuser.sdf", DbSdf.ConnectionDb.localFile, DbSdf.ConnectionDbOption.none)
-    Private dbApplication As DbSdf = New DbSdf(dbFile, DbSdf.ConnectionDb.localFile, DbSdf.ConnectionDbOption.none)
+    Private dbUser As DbSdf = New DbSdf("dbuser.sdf", DbSdf.ConnectionDb.StandardConnection, DbSdf.ConnectionDbOption.NoOptionDefault)
+    Private dbApplication As DbSdf = New DbSdf(dbFile, DbSdf.ConnectionDb.StandardConnection, DbSdf.ConnectionDbOption.NoOptionDefault)
     Private myUt As DataUtility.ExtractData = New DataUtility.ExtractData
     ''' <summary>
     ''' Holds the last failure stored by isExist, openUserDb or openApplicationDb. This file assigns
@@ -667,18 +667,18 @@ Partial Public Class GestioneDb
         ' Any file already open through dbUser is closed before _pathFile is replaced.
         Me.dbUser.closeConnectionDB()   'chiudo eventualmente un database aperto con altro file
         Me.dbUser._pathFile = url
-        Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.AllData)
+        Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.NewDb)
         ' noDataConfigurationFindFromFile is the only result that leads to creating the file.
-        If getMessage = DbSdf.LoadDataConfigurationMessage.noDataConfigurationFindFromFile Then
+        If getMessage = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
             'file da creare
             Dim getMessageDb As DbSdf.CreateNewDbMessage = Me.dbUser.createNewDB()
-            If getMessageDb = DbSdf.CreateNewDbMessage.createdNewDb Then
-                Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.OnlyConfigData)
+            If getMessageDb = DbSdf.CreateNewDbMessage.CreateOk Then
+                Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.OpenDb)
                 Dim getMessageConnect As DbSdf.OpenConnectionDbMessage = Me.dbUser.openConnectionDB()
-                If getMessageConnect = DbSdf.OpenConnectionDbMessage.connected Then
+                If getMessageConnect = DbSdf.OpenConnectionDbMessage.openOk Then
                     ' defaultNewDB runs only after every table has been created, and createOk is
                     ' returned only on this path.
-                    If Me.dbUser.createTables(SqlStrings) = DbSdf.CreateTablesMessage.CreateCompleted Then
+                    If Me.dbUser.createTables(SqlStrings) = DbSdf.CreateTablesMessage.createTablesOk Then
                         defaultNewDB()
                         Return NewDbUserMessage.createOk
                     Else
@@ -693,7 +693,7 @@ Partial Public Class GestioneDb
                 MessageBox.Show(If(createError Is Nothing, "", createError.Message), "Errore creazione file", MessageBoxButtons.OK)
                 Return NewDbUserMessage.createNotOk
             End If
-        ElseIf getMessage = DbSdf.LoadDataConfigurationMessage.ConfigDataFileFound Then
+        ElseIf getMessage = DbSdf.LoadDataConfigurationMessage.PathDbFileAlreadyPresent Then
             MessageBox.Show("File gia' presente", "Errore creazione file!", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return NewDbUserMessage.createNotOk
         Else
@@ -716,11 +716,11 @@ Partial Public Class GestioneDb
         ' Any file already open through dbUser is closed before _pathFile is replaced.
         Me.dbUser.closeConnectionDB()   'chiudo eventualmente un database aperto con altro file
         Me.dbUser._pathFile = url
-        Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.OnlyConfigData)
-        If getMessage = DbSdf.LoadDataConfigurationMessage.noDataConfigurationFindFromFile Then
+        Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.OpenDb)
+        If getMessage = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
             'provo ad aprire il database
             Dim getMessageConnect As DbSdf.OpenConnectionDbMessage = Me.dbUser.openConnectionDB()
-            If getMessageConnect = DbSdf.OpenConnectionDbMessage.connected Then
+            If getMessageConnect = DbSdf.OpenConnectionDbMessage.openOk Then
                 'tutto ok
                 Return OpenUserDbMessage.openOk
             Else
@@ -740,7 +740,7 @@ Partial Public Class GestioneDb
     ''' </summary>
     Public Function isExist(ByVal value As String) As Boolean
         Dim getMessage As DataUtility.FileUtility.isExistFileMessage = DataUtility.FileUtility.isExistFile(value)
-        If getMessage = DataUtility.FileUtility.isExistFileMessage.fileFound Then
+        If getMessage = DataUtility.FileUtility.isExistFileMessage.filePreset Then
             Return True
         Else
             errorMessage = myUt.errorDataMessage
@@ -755,26 +755,26 @@ Partial Public Class GestioneDb
     Public Function openApplicationDb() As OpenApplicationDbMessage
         ' errorFile is True when dbFile exists. dbFile is a relative name, so it resolves against
         ' the process's current directory.
-        Dim errorFile As Boolean = (DataUtility.FileUtility.isExistFile(dbFile) = DataUtility.FileUtility.isExistFileMessage.fileFound)
+        Dim errorFile As Boolean = (DataUtility.FileUtility.isExistFile(dbFile) = DataUtility.FileUtility.isExistFileMessage.filePreset)
         If errorFile = False Then
             ' The embedded resource name is prefixed with the assembly name. With an assembly
             ' named App, this looks for "App.dbFile.sdf" and writes it out as dbFile.
             Dim nameFile As String = String.Format("{0}.{1}", My.Application.Info.AssemblyName, dbFile)
             Dim getMessage As DataUtility.ExtractData.EsportaRisorsaFromProjectMessage = Me.myUt.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), nameFile, dbFile)
             ' On expOkay the empty branch lets execution continue to opening the restored file.
-            If getMessage = DataUtility.ExtractData.EsportaRisorsaFromProjectMessage.expOkay Then
+            If getMessage = DataUtility.ExtractData.EsportaRisorsaFromProjectMessage.fileCreated Then
             Else
                 errorMessage = myUt.errorDataMessage
                 Return OpenApplicationDbMessage.fileNotRestored
             End If
         End If
         dbApplication._pathFile = dbFile
-        Dim getMessageFile As DbSdf.LoadDataConfigurationMessage = Me.dbApplication.loadDataConfiguration(DbSdf.LoadDataFilter.OnlyConfigData)
+        Dim getMessageFile As DbSdf.LoadDataConfigurationMessage = Me.dbApplication.loadDataConfiguration(DbSdf.LoadDataFilter.OpenDb)
         ' A connection is attempted only when loadDataConfiguration reports
         ' noDataConfigurationFindFromFile. Every other result ends as fileNotOpened.
-        If getMessageFile = DbSdf.LoadDataConfigurationMessage.noDataConfigurationFindFromFile Then
+        If getMessageFile = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
             Dim getMessageConnect As DbSdf.OpenConnectionDbMessage = Me.dbApplication.openConnectionDB()
-            If getMessageConnect = DbSdf.OpenConnectionDbMessage.connected Then
+            If getMessageConnect = DbSdf.OpenConnectionDbMessage.openOk Then
                 'tutto ok
                 Return OpenApplicationDbMessage.fileOpened
             End If

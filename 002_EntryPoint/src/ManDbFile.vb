@@ -74,7 +74,7 @@ Public Class ManDbFile
             ShareData.dbGestione._userDB.closeConnectionDB()
             result = ShareData.dbGestione.newDbUser(toolsUrlDB.Text)
             resultlud = result
-            If resultlud = GestioneDb.NewDbUserMessage.NewDBUserOk Then
+            If resultlud = GestioneDb.NewDbUserMessage.createOk Then
                 MessageBox.Show("Db creato con successo", "Db creato", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 save(SavePosition.urlSave) = True
             Else

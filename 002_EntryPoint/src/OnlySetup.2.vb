@@ -41,14 +41,14 @@ Partial Public Class OnlySetup
 
 
         Dim enableGetProperty As GraficLogic.Properties = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, True) 'inserisco il settaggio per rendere enable l'oggetto : NB. | solo con fine inizializzazioni
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True) 'inserisco il settaggio per rendere enable l'oggetto : NB. | solo con fine inizializzazioni
         Dim disableGetProperty As GraficLogic.Properties = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, False) 'inserisco il settaggio per rendere disable l'oggetto,il sotto menu viene nascosto : NB | non nasconde tutto l'oggetto 
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False) 'inserisco il settaggio per rendere disable l'oggetto,il sotto menu viene nascosto : NB | non nasconde tutto l'oggetto 
         Dim clearGetProperty As GraficLogic.Properties = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, False) 'inserisco il settaggio per rendere disable l'oggetto,il sotto menu viene nascosto : NB | non nasconde tutto l'oggetto 
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False) 'inserisco il settaggio per rendere disable l'oggetto,il sotto menu viene nascosto : NB | non nasconde tutto l'oggetto 
         Dim downLoadProperty As GraficLogic.Properties = New Properties() 'istanzio le property di getsettaggio per avviare la copia dei parametri presenti all'interno degli oggetti su di essi mappat
         Dim updateShowProperty As GraficLogic.Properties = New Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, True) 'iniziaski set delle property da utilizzare
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True) 'iniziaski set delle property da utilizzare
 
         ' Each block pairs an addDataLogic with the updateDataLogic calls right after it, which
         ' carry no control argument, so keep every block together and in this order. For RTimeNew,
@@ -60,13 +60,13 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(6, updateShowProperty) 'mostro l'interfaccia con i tag
 
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' Despite the variable names, the values apply as written: RTimeEdit is disabled in states
         ' 2, 3 and 4 and enabled in state 6. That matches RTimeNew in every state except state 2.
         Me.logisticsTabRangeTime.addDataLogic(0, RTimeEdit, 0, True) 'associo il tasto modifica
@@ -78,13 +78,13 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.sameDataLogic(0, RTimeEdit, RTimeRemove) 'legado il tasto elimina
 
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' RTimeSave takes the opposite of RTimeNew in every state: it is off in states 2 and 6 and
         ' on in states 3 and 4. Its logic is then given to RTimeTrash as well.
         Me.logisticsTabRangeTime.addDataLogic(0, RTimeSave, 0, True)
@@ -98,13 +98,13 @@ Partial Public Class OnlySetup
         ' All three selectors are left unchecked in states 2, 3, 4 and 6. SelPariTb0 and SelDisTb0
         ' then receive the same logic as SelAllTb0.
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.checked, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.checked, False)
+        disableGetProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.checked, False)
+        clearGetProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addSetProperty(Properties.ManProperties.checked, False)
+        updateShowProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, SelAllTb0, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -118,19 +118,19 @@ Partial Public Class OnlySetup
         ' states 2 and 3, disabled in state 2 and enabled in state 3. State 4 enables it but does
         ' not touch its text.
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
-        enableGetProperty.addSetProperty(Properties.ManProperties.text, "")
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.TextProperty, "")
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
-        disableGetProperty.addSetProperty(Properties.ManProperties.text, "")
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        disableGetProperty.addSetProperty(Properties.ManProperties.TextProperty, "")
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' State 5 reads the description text into slot 1, and state 6 writes slot 1 back into the
         ' field.
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.text, Properties.GetSet.getValue, 1, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, 1, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.text, Properties.GetSet.setValue, 1, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, 1, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, DescTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -142,23 +142,23 @@ Partial Public Class OnlySetup
         ' 3 enables and unchecks, and state 4 only enables. State 6 sets the checked state from
         ' the day's slot and leaves enablement as it is.
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
-        enableGetProperty.addSetProperty(Properties.ManProperties.checked, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         Dim checkedProperty As GraficLogic.Properties = New GraficLogic.Properties()
-        checkedProperty.addSetProperty(Properties.ManProperties.checked, True)
+        checkedProperty.addSetProperty(Properties.ManProperties.CheckedProperty, True)
         Dim uncheckedProperty As GraficLogic.Properties = New GraficLogic.Properties()
-        uncheckedProperty.addSetProperty(Properties.ManProperties.checked, False)
+        uncheckedProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
-        disableGetProperty.addSetProperty(Properties.ManProperties.checked, False)
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        disableGetProperty.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         downLoadProperty = New GraficLogic.Properties()
         ' Monday uses slot 2, and each following day moves up by one, ending with Sunday at slot
         ' 8.
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 2, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 2, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 2, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 2, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, MonTabF0, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -178,9 +178,9 @@ Partial Public Class OnlySetup
         ' disableGetProperty and clearGetProperty built in the Monday block are passed again for
         ' Tuesday through Sunday, so states 2, 3 and 4 treat all seven days alike.
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 3, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 3, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 3, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 3, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, TueTabF0, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -192,9 +192,9 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, checkedProperty)
 
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 4, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 4, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 4, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 4, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, WedTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -206,9 +206,9 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, uncheckedProperty)
 
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 5, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 5, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 5, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 5, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, ThuTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -220,9 +220,9 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, checkedProperty)
 
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 6, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 6, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 6, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 6, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, FriTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -234,9 +234,9 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, uncheckedProperty)
 
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 7, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 7, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 7, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 7, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, SatTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -248,9 +248,9 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, checkedProperty)
 
         downLoadProperty = New GraficLogic.Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.getValue, 8, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 8, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.checked, Properties.GetSet.setValue, 8, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 8, Me.rangeTimeSupport)
         Me.logisticsTabRangeTime.addDataLogic(0, SunTabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -262,11 +262,11 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(10, uncheckedProperty)
 
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' GroupRadio has no slot and no state 5 or 6 mapping. It only changes enablement: off in
         ' state 2 and on in states 3 and 4.
         Me.logisticsTabRangeTime.addDataLogic(0, GroupRadio, 0, True)
@@ -277,20 +277,20 @@ Partial Public Class OnlySetup
         ' These enable, disable and clear instances are built once and passed to all eight time
         ' fields. States 2 and 3 reset the value to 0, and state 4 only enables the field.
         enableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto abilitato
-        enableGetProperty.addSetProperty(Properties.ManProperties.ablility, False)
-        enableGetProperty.addSetProperty(Properties.ManProperties.value, 0)
+        enableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        enableGetProperty.addSetProperty(Properties.ManProperties.ValueProperty, 0)
         disableGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio dell'oggetto disabilitato
-        disableGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
-        disableGetProperty.addSetProperty(Properties.ManProperties.value, 0)
+        disableGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        disableGetProperty.addSetProperty(Properties.ManProperties.ValueProperty, 0)
         clearGetProperty = New GraficLogic.Properties() 'istanzio le property di getsettaggio per eliminare le informazioni sull'oggetto stesso
-        clearGetProperty.addSetProperty(Properties.ManProperties.ablility, True)
+        clearGetProperty.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 9, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 9, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 9, Me.rangeTimeSupport)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 9, Me.rangeTimeSupport)
         ' Unlike the weekday boxes, state 6 also disables each time field after writing its value
         ' from the slot.
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' Slots 9 and 10 feed the first start time, hour then minute.
         Me.logisticsTabRangeTime.addDataLogic(0, StartH0TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
@@ -300,10 +300,10 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(6, updateShowProperty)
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 10, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 10, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 10, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 10, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, StartM0TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -312,10 +312,10 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(6, updateShowProperty)
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 11, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 11, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 11, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 11, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' Slots 11 and 12 feed the first end time, hour then minute.
         Me.logisticsTabRangeTime.addDataLogic(0, EndH0TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
@@ -325,10 +325,10 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(6, updateShowProperty)
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 12, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 12, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 12, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 12, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, EndM0TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -340,10 +340,10 @@ Partial Public Class OnlySetup
         ' The second pair repeats the first pair's settings on slots 13 to 16: start hour, start
         ' minute, end hour, end minute.
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 13, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 13, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 13, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 13, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, StartH1TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -353,10 +353,10 @@ Partial Public Class OnlySetup
 
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 14, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 14, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 14, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 14, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, StartM1TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -365,10 +365,10 @@ Partial Public Class OnlySetup
         Me.logisticsTabRangeTime.updateDataLogic(6, updateShowProperty)
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 15, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 15, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 15, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 15, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, EndH1TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)
@@ -378,10 +378,10 @@ Partial Public Class OnlySetup
 
 
         downLoadProperty = New Properties()
-        downLoadProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.getValue, 16, Me.rangeTimeSupport)
+        downLoadProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, 16, Me.rangeTimeSupport)
         updateShowProperty = New GraficLogic.Properties() 'istanzio le property get set  per aggiornare mostra o meno l'interfaccia
-        updateShowProperty.addProperty(Properties.ManProperties.value, Properties.GetSet.setValue, 16, Me.rangeTimeSupport)
-        updateShowProperty.addSetProperty(Properties.ManProperties.ablility, False)
+        updateShowProperty.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, 16, Me.rangeTimeSupport)
+        updateShowProperty.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Me.logisticsTabRangeTime.addDataLogic(0, EndM1TabFO, 0, True)
         Me.logisticsTabRangeTime.updateDataLogic(2, enableGetProperty)
         Me.logisticsTabRangeTime.updateDataLogic(3, disableGetProperty)

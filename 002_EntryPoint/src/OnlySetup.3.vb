@@ -23,27 +23,27 @@ Partial Public Class OnlySetup
         ' operatEnable stays empty until the description field, and no control before that gets a
         ' state 5 update.
         Dim readEnable As New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         Dim writeEnable As New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Dim executeEnable As New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         Dim operatEnable As New Properties
         Dim historicEnable As New Properties
-        historicEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        historicEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         logisticsTabCalendar.addDataLogic(0, ClassListNew, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         historicEnable = New Properties
-        historicEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        historicEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' Edit is the reverse of New: hidden in states 2 to 4 and readable in state 6.
         logisticsTabCalendar.addDataLogic(0, ClassListEdit, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
@@ -55,55 +55,55 @@ Partial Public Class OnlySetup
         ' readEnable and historicEnable are not renewed, so Save reuses Edit's state 2 setting
         ' (CanRead False). Save gets updates for states 2 to 4 only.
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, ClassListSave, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         historicEnable = New Properties
-        historicEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        historicEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, ClassListTrash, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' FieldLenght is set to an empty string in states 2 and 3 only.
-        readEnable.addSetProperty(Properties.ManProperties.FieldLenght, "")
+        readEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        writeEnable.addSetProperty(Properties.ManProperties.FieldLenght, "")
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, RTimeAss, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
-        readEnable.addSetProperty(Properties.ManProperties.FieldDefault, "")
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        readEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' This default text applies in state 3, while state 2 gets an empty default.
-        writeEnable.addSetProperty(Properties.ManProperties.FieldDefault, "Nome calendario")
-        writeEnable.addSetProperty(Properties.ManProperties.FieldBackColor, "")
+        writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "Nome calendario")
+        writeEnable.addSetProperty(Properties.ManProperties.BackColorProperty, "")
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         operatEnable = New Properties
         ' States 5 and 6 share slot 1 of calendarSupport: state 5 writes the field default into it
         ' and state 6 reads it back. Each field below pairs Write and Read on one slot.
-        operatEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Write, 1, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, 1, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Read, 1, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, 1, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListDesc, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -114,14 +114,14 @@ Partial Public Class OnlySetup
         ' description block's objects. In state 2 they get CanRead False and an empty
         ' FieldDefault.
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        writeEnable.addSetProperty(Properties.ManProperties.FieldDefault, "0")
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "0")
         operatEnable = New Properties
         ' Credit uses slot 7 and overbooking uses slot 8. Two fields on one slot would write and
         ' read the same entry.
-        operatEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Write, 7, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, 7, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Read, 7, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, 7, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListCredit, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -129,12 +129,12 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        writeEnable.addSetProperty(Properties.ManProperties.FieldDefault, "20")
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "20")
         operatEnable = New Properties
-        operatEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Write, 8, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, 8, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.FieldDefault, Properties.GetSet.Read, 8, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, 8, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, overbookingText, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -142,11 +142,11 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, ClassListART, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -154,31 +154,31 @@ Partial Public Class OnlySetup
         ' ClassListRRT takes ART's logic, after ART's updates for states 2 to 4.
         logisticsTabCalendar.sameDataLogic(0, ClassListART, ClassListRRT)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' Only this control sets Enable, in states 3 and 4.
-        writeEnable.addSetProperty(Properties.ManProperties.Enable, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        executeEnable.addSetProperty(Properties.ManProperties.Enable, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, ServiceList, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         readEnable = New Properties
-        readEnable.addSetProperty(Properties.ManProperties.CanRead, False)
+        readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
         ' MinValue is a flag here: False in state 2 and True in state 3.
-        readEnable.addSetProperty(Properties.ManProperties.MinValue, False)
+        readEnable.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        writeEnable.addSetProperty(Properties.ManProperties.MinValue, True)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        writeEnable.addSetProperty(Properties.ManProperties.CheckedProperty, True)
         executeEnable = New Properties
-        executeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
+        executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         operatEnable = New Properties
-        operatEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Write, 2, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 2, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Read, 2, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 2, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListEnDis, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -189,13 +189,13 @@ Partial Public Class OnlySetup
         ' (MinValue False) is passed for Start, End, Out1 and Out2 alike; only the state 5 and 6
         ' slot changes per field.
         writeEnable = New Properties
-        writeEnable.addSetProperty(Properties.ManProperties.CanRead, True)
-        writeEnable.addSetProperty(Properties.ManProperties.MinValue, False)
+        writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        writeEnable.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         operatEnable = New Properties
         ' Start, End, Out1 and Out2 use slots 3, 4, 5 and 6.
-        operatEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Write, 3, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 3, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Read, 3, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 3, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListStart, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -203,9 +203,9 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         operatEnable = New Properties
-        operatEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Write, 4, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 4, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Read, 4, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 4, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListEnd, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -213,9 +213,9 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         operatEnable = New Properties
-        operatEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Write, 5, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 5, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Read, 5, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 5, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListOut1, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)
@@ -223,9 +223,9 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         operatEnable = New Properties
-        operatEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Write, 6, calendarSupport)
+        operatEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.GetP, 6, calendarSupport)
         historicEnable = New Properties
-        historicEnable.addProperty(Properties.ManProperties.MinValue, Properties.GetSet.Read, 6, calendarSupport)
+        historicEnable.addProperty(Properties.ManProperties.CheckedProperty, Properties.GetSet.SetP, 6, calendarSupport)
         logisticsTabCalendar.addDataLogic(0, ClassListOut2, 0, True)
         logisticsTabCalendar.updateDataLogic(2, readEnable)
         logisticsTabCalendar.updateDataLogic(3, writeEnable)

@@ -22,21 +22,21 @@ Partial Public Class OnlySetup
 
         '------------------------------------------------------------------------
         Dim initReaderNewEnable As New GraficLogic.Properties
-        initReaderNewEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderNewEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         Dim initReaderNewVisible As New GraficLogic.Properties
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         Dim initReaderEditEnable As New GraficLogic.Properties
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         Dim initReaderEditVisible As New GraficLogic.Properties
-        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         Dim initReaderRemEnable As New GraficLogic.Properties
 
         Dim initReaderTrashEnable As New GraficLogic.Properties
-        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         With logisticsTabReader
             .addDataLogic(0, ReaderNew, 0, True)
@@ -51,15 +51,15 @@ Partial Public Class OnlySetup
         ' From here on initReaderNewEnable holds Enabled False and is never reassigned. It is
         ' therefore the state 1 setting for ReaderEdit, ReaderSave, ReaderTrash, every field and
         ' both radio buttons, and changing it changes state 1 for all of them.
-        initReaderNewEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initReaderNewEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         ' The same applies for state 2 to ReaderEdit, ReaderSave and ReaderTrash. The fields take
         ' their state 2 object from further down instead.
         initReaderNewVisible = New GraficLogic.Properties
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         initReaderTrashEnable = New GraficLogic.Properties
-        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         With logisticsTabReader
             .addDataLogic(0, ReaderEdit, 0, True)
@@ -76,10 +76,10 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderRemEnable = New GraficLogic.Properties
-        initReaderRemEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderRemEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         initReaderEditVisible = New GraficLogic.Properties
-        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         With logisticsTabReader
             ' ReaderSave gets no state 6 setting here, unlike the other three buttons.
@@ -91,10 +91,10 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderRemEnable = New GraficLogic.Properties
-        initReaderRemEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderRemEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         initReaderTrashEnable = New GraficLogic.Properties
-        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderTrashEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         With logisticsTabReader
             .addDataLogic(0, ReaderTrash, 0, True)
@@ -106,26 +106,26 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderNewVisible = New GraficLogic.Properties
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Text, "")
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.TextProperty, "")
 
         ' In state 3 the name, description and service combo have their Text cleared. The id and
         ' both rows, from the block further down, load Text from their store slot instead.
         initReaderEditEnable = New GraficLogic.Properties
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Text, "")
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.TextProperty, "")
 
         Dim readerGetData As New GraficLogic.Properties
         ' Store slots used by the fields are 1 name, 2 description, 3 service, 4 id, 5 row 1 and 6
         ' row 2. Each new field needs its own slot so it does not read or overwrite another
         ' field's value.
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.GetGeneric, 1, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, 1, storeReaderData)
 
         Dim readerSetData As New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 1, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 1, storeReaderData)
 
         initReaderEditVisible = New GraficLogic.Properties
-        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderEditVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         With logisticsTabReader
             .addDataLogic(0, NameReaderTxt, 0, True)
@@ -138,10 +138,10 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         readerGetData = New GraficLogic.Properties
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.GetGeneric, 2, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, 2, storeReaderData)
 
         readerSetData = New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 2, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 2, storeReaderData)
 
         With logisticsTabReader
             .addDataLogic(0, DescReaderTxt, 0, True)
@@ -156,10 +156,10 @@ Partial Public Class OnlySetup
         readerGetData = New GraficLogic.Properties
         ' The service combo is bound through SelectedItem, not Text, so the value read and written
         ' is the selected list item.
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.SelectedItem, GraficLogic.Properties.GetSet.GetGeneric, 3, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.SelectedIndexProperty, GraficLogic.Properties.GetSet.GetP, 3, storeReaderData)
 
         readerSetData = New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.SelectedItem, GraficLogic.Properties.GetSet.SetGeneric, 3, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.SelectedIndexProperty, GraficLogic.Properties.GetSet.SetP, 3, storeReaderData)
 
         With logisticsTabReader
             .addDataLogic(0, ComboServiceReader, 0, True)
@@ -172,16 +172,16 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderEditEnable = New GraficLogic.Properties
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
         ' For the id field, state 3 also writes slot 4 into Text, where name and description get
         ' an empty Text.
-        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 4, storeReaderData)
+        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 4, storeReaderData)
 
         readerGetData = New GraficLogic.Properties
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.GetGeneric, 4, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, 4, storeReaderData)
 
         readerSetData = New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 4, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 4, storeReaderData)
 
         With logisticsTabReader
             .addDataLogic(0, IdReaderTxt, 0, True)
@@ -194,19 +194,19 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderNewVisible = New GraficLogic.Properties
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
-        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.Text, "")
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
+        initReaderNewVisible.addSetProperty(GraficLogic.Properties.ManProperties.TextProperty, "")
 
         initReaderEditEnable = New GraficLogic.Properties
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
         ' State 3 fills row 1 from slot 5, just as the id field is filled from slot 4.
-        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 5, storeReaderData)
+        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 5, storeReaderData)
 
         readerGetData = New GraficLogic.Properties
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.GetGeneric, 5, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, 5, storeReaderData)
 
         readerSetData = New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 5, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 5, storeReaderData)
 
         With logisticsTabReader
             .addDataLogic(0, TxtRow1, 0, True)
@@ -219,15 +219,15 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         initReaderEditEnable = New GraficLogic.Properties
-        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initReaderEditEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
         ' State 3 fills row 2 from slot 6.
-        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 6, storeReaderData)
+        initReaderEditEnable.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 6, storeReaderData)
 
         readerGetData = New GraficLogic.Properties
-        readerGetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.GetGeneric, 6, storeReaderData)
+        readerGetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, 6, storeReaderData)
 
         readerSetData = New GraficLogic.Properties
-        readerSetData.addProperty(GraficLogic.Properties.ManProperties.Text, GraficLogic.Properties.GetSet.SetGeneric, 6, storeReaderData)
+        readerSetData.addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, 6, storeReaderData)
 
         With logisticsTabReader
             .addDataLogic(0, TxtRow2, 0, True)
@@ -242,27 +242,27 @@ Partial Public Class OnlySetup
         ' The CheckedChanged handler is attached in states 3 and 4 and removed in state 2, the
         ' state in which the radio button is also disabled.
         Dim EditDisplayTxtCheckChanged As New GraficLogic.Events
-        EditDisplayTxtCheckChanged.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.AddHandler, EditDisplayTxtCheckedChanged)
+        EditDisplayTxtCheckChanged.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.AddEvent, EditDisplayTxtCheckedChanged)
 
         Dim EditDisplayTxtCheckRemove As New GraficLogic.Events
-        EditDisplayTxtCheckRemove.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.RemoveHandler, EditDisplayTxtCheckedChanged)
+        EditDisplayTxtCheckRemove.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.RemEvent, EditDisplayTxtCheckedChanged)
 
         Dim initEditDisplayTxtEnable As New GraficLogic.Properties
-        initEditDisplayTxtEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initEditDisplayTxtEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         Dim initEditDisplayTxtReaderCheck As New GraficLogic.Properties
         ' In state 3 EditDisplayTxt is checked and enabled, while ViewDisplayTxt is only enabled.
-        initEditDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
-        initEditDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.Checked, True)
+        initEditDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
+        initEditDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.CheckedProperty, True)
 
         Dim initEditDisplayTxtSaveCheck As New GraficLogic.Properties
         ' State 4 reverses the check: EditDisplayTxt is unchecked here and ViewDisplayTxt is
         ' checked.
-        initEditDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.Checked, False)
-        initEditDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initEditDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.CheckedProperty, False)
+        initEditDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         Dim initEditDisplayTxtTrashCheck As New GraficLogic.Properties
-        initEditDisplayTxtTrashCheck.addSetProperty(GraficLogic.Properties.ManProperties.Checked, True)
+        initEditDisplayTxtTrashCheck.addSetProperty(GraficLogic.Properties.ManProperties.CheckedProperty, True)
 
         With logisticsTabReader
             .addDataLogic(0, EditDisplayTxt, 0, True)
@@ -277,25 +277,25 @@ Partial Public Class OnlySetup
         '-----------------------------------------------------------------------------------'
         '--------------------------------------------------------------------'
         Dim ViewDisplayTxtCheckChanged As New GraficLogic.Events
-        ViewDisplayTxtCheckChanged.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.AddHandler, ViewDisplayTxtCheckedChanged)
+        ViewDisplayTxtCheckChanged.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.AddEvent, ViewDisplayTxtCheckedChanged)
 
         Dim ViewDisplayTxtCheckRemove As New GraficLogic.Events
-        ViewDisplayTxtCheckRemove.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.RemoveHandler, ViewDisplayTxtCheckedChanged)
+        ViewDisplayTxtCheckRemove.addEvent(GraficLogic.Events.ManEvents.CheckedChanged, GraficLogic.Events.AddRemHandler.RemEvent, ViewDisplayTxtCheckedChanged)
 
         Dim initViewDisplayTxtEnable As New GraficLogic.Properties
-        initViewDisplayTxtEnable.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, False)
+        initViewDisplayTxtEnable.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
 
         Dim initViewDisplayTxtReaderCheck As New GraficLogic.Properties
-        initViewDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initViewDisplayTxtReaderCheck.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         Dim initViewDisplayTxtSaveCheck As New GraficLogic.Properties
         ' ViewDisplayTxt is checked only in state 4. In state 3 it is enabled without its check
         ' being set.
-        initViewDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.Checked, True)
-        initViewDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.Enabled, True)
+        initViewDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.CheckedProperty, True)
+        initViewDisplayTxtSaveCheck.addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, True)
 
         Dim initViewDisplayTxtTrashCheck As New GraficLogic.Properties
-        initViewDisplayTxtTrashCheck.addSetProperty(GraficLogic.Properties.ManProperties.Checked, True)
+        initViewDisplayTxtTrashCheck.addSetProperty(GraficLogic.Properties.ManProperties.CheckedProperty, True)
 
         With logisticsTabReader
             .addDataLogic(0, ViewDisplayTxt, 0, True)

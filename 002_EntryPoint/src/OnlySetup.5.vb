@@ -29,7 +29,7 @@ Partial Public Class OnlySetup
         Dim curObjProp As New GraficLogic.Properties
         Dim tmp As New GraficLogic.Properties
         With tmp
-            .addSetProperty(GraficLogic.Properties.ManProperties.Control_Enabled, False)
+            .addSetProperty(GraficLogic.Properties.ManProperties.EnabledProperty, False)
         End With
 
         ' Slot 0 is the wait tick box. New get_ and set_ objects are made for each control instead
@@ -37,13 +37,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         ' The increment comes only after both the get_ and the set_ binding are built, so the two
@@ -62,13 +62,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -83,13 +83,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -105,13 +105,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -126,13 +126,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -147,13 +147,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -168,13 +168,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -189,13 +189,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -210,13 +210,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -231,13 +231,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.CheckBox_Checked, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.CheckedProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -253,13 +253,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -274,13 +274,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -295,13 +295,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -316,13 +316,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -338,13 +338,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -359,13 +359,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -380,13 +380,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -401,13 +401,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -422,13 +422,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -443,13 +443,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -464,13 +464,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -485,13 +485,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -506,13 +506,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1
@@ -527,13 +527,13 @@ Partial Public Class OnlySetup
         curObjProp = New GraficLogic.Properties
 
         With curObjProp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.get_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.GetP, i, storeTxtMessage)
         End With
 
         tmp = New GraficLogic.Properties
 
         With tmp
-            .addProperty(GraficLogic.Properties.ManProperties.TextBox_Text, GraficLogic.Properties.GetSet.set_, i, storeTxtMessage)
+            .addProperty(GraficLogic.Properties.ManProperties.TextProperty, GraficLogic.Properties.GetSet.SetP, i, storeTxtMessage)
         End With
 
         i += 1

@@ -331,7 +331,7 @@ Partial Public Class OnlySetup
             Dim exRes As DbSdf.ExecuteNonQueryMessage = SqlTBReaderList.removeReaderList(selItem.getDataFromColumn("Id"))
 
             ' The list is reloaded only when the delete query actually ran.
-            If exRes = DbSdf.ExecuteNonQueryMessage.QueryExecuted Then
+            If exRes = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                 statusDataReader = BgEvents.ReloadData
                 setTabReader()
             End If
@@ -589,7 +589,7 @@ Partial Public Class OnlySetup
                 End If
             Else
                 Dim exRes As DbSdf.ExecuteNonQueryMessage = SqlService.removeServiceList(idSer)
-                If exRes = DbSdf.ExecuteNonQueryMessage.QueryExecuted Then
+                If exRes = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                     ' The whole service list is reloaded after a removal.
                     statusDataServices = BgEvents.LoadAllData
                     setTabServices()

@@ -14,6 +14,22 @@ Partial Public Class OnlySetup
 
     Private components As System.ComponentModel.IContainer
 
+    Private Enum FormsState
+        StartState
+        NewState
+        EditState
+        ViewState
+    End Enum
+
+    Private Enum BgEvents
+        NoEvents
+        UpdateData
+        ReloadData
+        LoadAllData
+    End Enum
+
+    Private Delegate Sub ChangeData(ByRef message As Envelope)
+
     ''' <summary>
     ''' Every control below is declared WithEvents so that handler methods can attach to it with a
     ''' Handles clause. Renaming a control means renaming every Handles clause that names it, or the

@@ -182,7 +182,7 @@ Public Class ReportData
     Public Sub removeReport(ByRef idReport As String, ByRef advReport As Reports.AdvReport) Implements Reports.ComReport.removeReport
         Dim nM As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = TabReportDefault.remTabReport(idReport)
         ' The tab is removed only when the delete did not return Query_Error.
-        If nM = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Query_Error Then
+        If nM = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError Then
             MessageBox.Show("Errore", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Me.TabReports.Controls.RemoveByKey(advReport.Parent.Name)

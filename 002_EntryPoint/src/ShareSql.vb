@@ -40,9 +40,9 @@ Module ShareSql
 
 
             ' insert command
-            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
-                If execMsg = DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+                If execMsg = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                     Return True
                 End If
             End If
@@ -59,9 +59,9 @@ Module ShareSql
             Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
 
             ' update command
-            If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.Update_Command_OK Then
+            If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
-                If execMsg = DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+                If execMsg = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                     Return True
                 End If
             End If
@@ -103,7 +103,7 @@ Module ShareSql
         Dim sqlCmd As String = String.Format("DELETE FROM RangeTime WHERE (Id = '{0}')", sqlValue(idRT))
         Dim resultMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlCmd)
 
-        If resultMsg = DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+        If resultMsg = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
 
             Return True
         End If
@@ -244,9 +244,9 @@ Module ShareSql
                 dataTable(1) = rT
                 Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, dataTable)
                 ' insert command
-                If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+                If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                     Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
-                    If execMsg <> DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+                    If execMsg <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return False
                     End If
                 End If
@@ -276,9 +276,9 @@ Module ShareSql
             Dim columnsName = GestioneDb.Table_LoggerCard._AllColumnsName
             Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, logCard)
             ' insert command
-            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
-                If execMsg <> DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+                If execMsg <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                     Return False
                 End If
             End If
@@ -292,9 +292,9 @@ Module ShareSql
                 Dim data = DataUtility.ExtractData.getAllValueFromRow(row)
                 loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
                 ' insert command
-                If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+                If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                     Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
-                    If execMsg <> DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+                    If execMsg <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return False
                     End If
                 End If
@@ -371,7 +371,7 @@ Module ShareSql
             sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData)
 
             ' insert command
-            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
                 ' When the insert script cannot be built, result keeps its default value.
                 result = execMsg
@@ -392,10 +392,10 @@ Module ShareSql
             sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData)
 
             ' update command
-            If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.Update_Command_OK Then
+            If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
                 ' False is returned when the update script cannot be built or the command fails.
-                result = (execMsg = DbSdf.ExecuteNonQueryMessage.Command_Execute_Success)
+                result = (execMsg = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
             Else
             End If
         End With
@@ -435,7 +435,7 @@ Module ShareSql
             sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
 
             ' insert command
-            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.Insert_Command_OK Then
+            If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
                 result = execMsg
             Else
@@ -461,7 +461,7 @@ Module ShareSql
         Dim sqlCmd As String = String.Format("INSERT INTO UserCardRelations VALUES('{0}', '{1}', '{2}', '', 'start', '')", sqlValue(IdUL), sqlValue(IdCL), sqlValue(dated))
         Dim result As DbSdf.ExecuteNonQueryMessage = ShareData.dbGestione._userDB.executeNonQuery(sqlCmd)
 
-        If result = DbSdf.ExecuteNonQueryMessage.Command_Execute_Success Then
+        If result = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
             Return True
         End If
 

@@ -38,14 +38,14 @@ Module SqlService
         ' given by _AllColumnsName.
         Dim dataToLoad As String() = {CType(idxPosition, String), name, description}
 
-        sqlscript.loadDataIntoTableForGenericSqlCommand(columns, dataToLoad, SqlScript.LoadDataOption.AddData)
+        sqlscript.loadDataIntoTableForGenericSqlCommand(columns, dataToLoad, SqlScript.LoadDataOption.LoadAuto)
 
-        If sqlscript.sqlInsertScript = SqlScript.SqlInsertScriptMessage.ServiceReady Then
+        If sqlscript.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
 
             Dim res As DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sqlscript.sqlScript)
 
             ' Controllo se il risultato e' quello desiderato
-            If res = DbSdf.ExecuteNonQueryMessage.Ok Then Return CType(idxPosition, Short)
+            If res = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then Return CType(idxPosition, Short)
 
         End If
 
@@ -63,9 +63,9 @@ Module SqlService
         Dim columns() As String = GestioneDb.Table_ServiceList._AllColumnsName
         Dim dataToLoad As String() = {id, name, description}
 
-        sqlscript.loadDataIntoTableForGenericSqlCommand(columns, dataToLoad, SqlScript.LoadDataOption.AddData)
+        sqlscript.loadDataIntoTableForGenericSqlCommand(columns, dataToLoad, SqlScript.LoadDataOption.LoadAuto)
 
-        If sqlscript.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.QueryReady Then
+        If sqlscript.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
 
             Dim res As DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sqlscript.sqlScript)
 

@@ -13,7 +13,7 @@ Module SqlServiceClassRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sql)
 
-        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok)
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
     End Function
 
@@ -29,7 +29,7 @@ Module SqlServiceClassRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sql)
 
-        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok)
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
     End Function
 
@@ -42,7 +42,7 @@ Module SqlServiceClassRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(del)
 
-        Return res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok
+        Return res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
     End Function
 
     ''' <summary>

@@ -12,7 +12,7 @@ Module SqlServiceReaderRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sql)
 
-        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok)
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
     End Function
 
@@ -27,7 +27,7 @@ Module SqlServiceReaderRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sql)
 
-        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok)
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
     End Function
 
@@ -60,7 +60,7 @@ Module SqlServiceReaderRelations
 
         Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(del)
 
-        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok)
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
     End Function
 
     ''' <summary>

@@ -84,10 +84,10 @@ Module SqlTBClassList
                 ' The insert runs only when the script reports sqlDataUpdated. Any other result
                 ' returns False without touching the database.
                 Select Case .sqlInsertScript
-                    Case SqlScript.SqlInsertScriptMessage.sqlDataUpdated
+                    Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
 
                         i = ShareData.dbGestione._userDB.executeNonQuery(.sqlScript)
-                        Return (i = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull)
+                        Return (i = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
                 End Select
 
@@ -115,10 +115,10 @@ Module SqlTBClassList
                 ' This follows the same rule as the insert: only sqlDataUpdated runs the update,
                 ' and anything else returns False.
                 Select Case .sqlUpdateScript
-                    Case SqlScript.SqlUpdateScriptMessage.sqlDataUpdated
+                    Case SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted
 
                         i = ShareData.dbGestione._userDB.executeNonQuery(.sqlScript)
-                        Return (i = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull)
+                        Return (i = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
                 End Select
 

@@ -77,13 +77,13 @@ Module SqlTBComponent
             s = Now.ToString()
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
             Select Case ssqlS.sqlInsertScript
-                Case SqlScript.SqlInsertScriptMessage.sqlDataUpdated
+                Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
                     Return i
             End Select
             ' Any other script result also reports excuteSuccesfull, even though nothing was
             ' executed.
-            Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull
+            Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
         End With
 
     End Function
@@ -104,11 +104,11 @@ Module SqlTBComponent
             s = Now.ToString()
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
             Select Case ssqlS.sqlUpdateScript
-                Case SqlScript.SqlUpdateScriptMessage.sqlDataUpdated
+                Case SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
                     Return i
             End Select
-            Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull
+            Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
         End With
 
     End Function

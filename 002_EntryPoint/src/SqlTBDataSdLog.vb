@@ -88,9 +88,9 @@ Module SqlTBDataSdLog
             aryColumnsName = Table_DataSdLog._AllColumnsName
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, datastore)
             Select Case ssqlS.sqlInsertScript
-                Case SqlScript.SqlInsertScriptMessage.sqlDataUpdated
+                Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
-                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull Then
+                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return True
                     End If
             End Select
@@ -118,9 +118,9 @@ Module SqlTBDataSdLog
             dati = New String() {idSdLog}
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, dati)
             Select Case ssqlS.sqlDeleteScript
-                Case Is <> SqlScript.SqlDeleteScriptMessage.sqlError
+                Case Is <> SqlScript.SqlDeleteScriptMessage.TableDataNotValid
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
-                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull Then
+                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return True
                     End If
             End Select

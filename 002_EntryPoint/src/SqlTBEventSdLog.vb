@@ -24,9 +24,9 @@ Module SqlTBEventSdLog
             aryColumnsName = GestioneDb.Table_EventSdLog._AllColumnsName
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data)
             Select Case ssqlS.sqlInsertScript
-                Case SqlScript.SqlInsertScriptMessage.sqlDataUpdated
+                Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
-                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull Then
+                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return data(0)
                     End If
             End Select
@@ -49,9 +49,9 @@ Module SqlTBEventSdLog
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data)
             ' Any script result except sqlError runs the delete.
             Select Case ssqlS.sqlDeleteScript
-                Case Is <> SqlScript.SqlDeleteScriptMessage.sqlError
+                Case Is <> SqlScript.SqlDeleteScriptMessage.TableDataNotValid
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
-                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.excuteSuccesfull Then
+                    If c = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                         Return True
                     End If
             End Select

@@ -123,7 +123,7 @@ Module SqlTBReaderList
 
         Dim ris As DbSdf.ExecuteNonQueryMessage = DbGestione._userDB.executeNonQuery(mysql)
 
-        If ris = DbSdf.ExecuteNonQueryMessage.Excecuted Then
+        If ris = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
             result = True
         Else
             result = False

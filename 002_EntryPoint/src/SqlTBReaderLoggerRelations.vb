@@ -69,15 +69,15 @@ Module SqlTBReaderLoggerRelations
         Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_ReaderLoggerRelations.tableName)
 
         Dim res1 As SqlScript.LoadDataIntoTableMessage = _
-        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, rowData, SqlScript.LoadDataOption.AllColumns)
+        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, rowData, SqlScript.LoadDataOption.LoadAuto)
 
         'Genero il codice sql corrispondente
         Dim res2 As SqlScript.SqlInsertScriptMessage = infoTableForSql.sqlInsertScript
 
-        If res2 = SqlScript.SqlInsertScriptMessage.SqlScriptSuccessfully Then
+        If res2 = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
             Dim resNonquery As DbSdf.ExecuteNonQueryMessage = DbGestione._userDB.executeNonQuery(infoTableForSql.sqlScript)
 
-            Return resNonquery = DbSdf.ExecuteNonQueryMessage.Excecuted
+            Return resNonquery = DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
         End If
 
         Return False

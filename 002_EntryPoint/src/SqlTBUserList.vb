@@ -179,16 +179,16 @@ Module SqlTBUserList
         'Apro l'infotable relativa al database
         Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName)
 
-        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.AllColumns)
+        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.LoadAuto)
 
         'Genero il codice sql corrispondente
         Dim res2 As SqlScript.SqlInsertScriptMessage = infoTableForSql.sqlInsertScript
 
-        If res2 = SqlScript.SqlInsertScriptMessage.SqlScriptSuccessfully Then
+        If res2 = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
             Return DbGestione._userDB.executeNonQuery(infoTableForSql.sqlScript)
         End If
 
-        Return DbSdf.ExecuteNonQueryMessage.ExecutionFailed
+        Return DbSdf.ExecuteNonQueryMessage.executeNonQueryError
     End Function
 
     ''' <summary>
@@ -202,16 +202,16 @@ Module SqlTBUserList
         'Apro l'infotable relativa al database
         Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName)
 
-        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.AllColumns)
+        infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.LoadAuto)
 
         'Genero il codice sql corrispondente
         Dim res2 As SqlScript.SqlUpdateScriptMessage = infoTableForSql.sqlUpdateScript
 
-        If res2 = SqlScript.SqlUpdateScriptMessage.SqlScriptSuccessfully Then
+        If res2 = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
             Return DbGestione._userDB.executeNonQuery(infoTableForSql.sqlScript)
         End If
 
-        Return DbSdf.ExecuteNonQueryMessage.ExecutionFailed
+        Return DbSdf.ExecuteNonQueryMessage.executeNonQueryError
     End Function
 
     Public Function selectUser() As DataSet

@@ -72,15 +72,15 @@ Module SqlTBValuesData
 
 
         ' qui inserisce i parametri
-        Dim resultLoad As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.StoreEmpty)
-        If resultLoad = ManagementDbFile.SqlScript.LoadDataIntoTableMessage.Ok Then
+        Dim resultLoad As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.LoadAuto)
+        If resultLoad = ManagementDbFile.SqlScript.LoadDataIntoTableMessage.LoadCompleted Then
             Dim resultInfo As ManagementDbFile.SqlScript.SqlInsertScriptMessage = infoSql.sqlInsertScript
-            If resultInfo = ManagementDbFile.SqlScript.SqlInsertScriptMessage.OkSqlScript Then
+            If resultInfo = ManagementDbFile.SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim result As DbSdf.ExecuteNonQueryMessage = ShareData.dbGestione._userDB.executeNonQuery(infoSql.sqlScript)
                 Return result
             End If
         End If
-        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.CannotInsertValue
+        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError
 
 
     End Function
@@ -94,7 +94,7 @@ Module SqlTBValuesData
         Dim maxLen As Integer
         ' The chunk size comes from the column definition, not a constant. Integer.Parse throws if
         ' the reported length is not a number, and a length of zero throws on the division below.
-        Dim len As String = ShareData.dbGestione._userDB.getInfoColumnTable(Table_ValuesData.tableName, Table_ValuesData.ValueData, DbSdf.StructTable.LenColumn)
+        Dim len As String = ShareData.dbGestione._userDB.getInfoColumnTable(Table_ValuesData.tableName, Table_ValuesData.ValueData, DbSdf.StructTable.CHARACTER_MAXIMUM_LENGTH)
         maxLen = Integer.Parse(len)
         Dim data As String = dataRel(Table_ValuesData.ColumnsPosition.ValueData)
         ' Chunk rows are tagged so that suppAutoGenerate can tell them apart from ordinary rows
@@ -117,11 +117,11 @@ Module SqlTBValuesData
             dataRel(Table_ValuesData.ColumnsPosition.Id) = index
             dataRel(Table_ValuesData.ColumnsPosition.ValueData) = data.Substring(indexSubStr, maxLen)
             ' qui inserisce i parametri
-            Dim resultLoad As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.StoreEmpty)
-            If infoSql.sqlInsertScript = SqlScript.SqlInsertScriptMessage.OkSqlScript Then
+            Dim resultLoad As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.LoadAuto)
+            If infoSql.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim result As DbSdf.ExecuteNonQueryMessage = ShareData.dbGestione._userDB.executeNonQuery(infoSql.sqlScript)
                 ' Stops at the first failed insert. Rows already written are not removed.
-                If result <> DbSdf.ExecuteNonQueryMessage.Ok Then
+                If result <> DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
                     Return result
                 End If
             End If
@@ -134,12 +134,12 @@ Module SqlTBValuesData
         dataRel(Table_ValuesData.ColumnsPosition.Id) = index
         dataRel(Table_ValuesData.ColumnsPosition.ValueData) = data.Substring(indexSubStr, data.Length - indexSubStr)
         ' qui inserisce i parametri
-        Dim resultLoad1 As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.StoreEmpty)
-        If infoSql.sqlInsertScript = SqlScript.SqlInsertScriptMessage.OkSqlScript Then
+        Dim resultLoad1 As ManagementDbFile.SqlScript.LoadDataIntoTableMessage = infoSql.loadDataIntoTableForGenericSqlCommand(Table_ValuesData._AllColumnsName, dataRel, SqlScript.LoadDataOption.LoadAuto)
+        If infoSql.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
             Dim result As DbSdf.ExecuteNonQueryMessage = ShareData.dbGestione._userDB.executeNonQuery(infoSql.sqlScript)
             Return result
         End If
-        Return DbSdf.ExecuteNonQueryMessage.Ok
+        Return DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
     End Function
     ''' <summary>
     ''' Rebuilds each long value in CompTb. For every row it joins the chunks stored under

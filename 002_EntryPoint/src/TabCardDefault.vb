@@ -61,13 +61,13 @@ Module TabCardDefault
                 dati(4) = cella.Value
                 ' The first failed insert ends the loop with CommandGenericError. The delete and
                 ' any cells already written stay in place.
-                If ManagementDbFile.DbSdf.ExecuteNonQueryMessage.CommandDoneSuccefully <> SqlTBValuesData.addNewValuesData(dati) Then
-                    Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.CommandGenericError
+                If ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk <> SqlTBValuesData.addNewValuesData(dati) Then
+                    Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError
                 End If
             Next
             autoIncId += 1
         Next
-        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.CommandDoneSuccefully
+        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
     End Function
     Public Function getSelectCalendar(ByVal dataGridViewColumnCollection As DataGridViewColumnCollection) As System.Data.DataTable
         Dim table As DataTable = SqlTBValuesData.selectValuesData(SelectCalendarMd5)

@@ -30,7 +30,7 @@ Module TabReportDefault
         ' Values are deleted first. The component is removed only if that succeeds, otherwise the
         ' values error is returned.
         Dim delValues As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = SqlTBValuesData.removeValuesData(idReport)
-        If delValues = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.CommandDoneSuccefully Then
+        If delValues = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk Then
             Dim delComponent As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = SqlTBComponent.removeComponent(idReport)
             Return delComponent
         End If

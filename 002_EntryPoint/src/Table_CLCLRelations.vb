@@ -93,9 +93,9 @@ Module SqlClClRelations
         Dim sqlS As ManagementDbFile.SqlScript = dbGestione._userDB.getInfoTableForSqlScript(Table_CLCLRelations.tableName)
         Dim columns() As String = Table_CLCLRelations._AllColumnsName
 
-        sqlS.loadDataIntoTableForGenericSqlCommand(columns, dataRel, ManagementDbFile.SqlScript.LoadDataOption.AddData)
+        sqlS.loadDataIntoTableForGenericSqlCommand(columns, dataRel, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
-        If sqlS.sqlInsertScript = ManagementDbFile.SqlScript.SqlInsertScriptMessage.ServiceReady Then
+        If sqlS.sqlInsertScript = ManagementDbFile.SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
 
             Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sqlS.sqlScript)
 
@@ -103,7 +103,7 @@ Module SqlClClRelations
 
         End If
 
-        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.Ok
+        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
 
     End Function
 
