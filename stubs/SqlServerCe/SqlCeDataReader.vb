@@ -25,7 +25,7 @@ Namespace System.Data.SqlServerCe
             While reader.Read()
                 Dim values(reader.FieldCount - 1) As Object
                 For i As Integer = 0 To reader.FieldCount - 1
-                    values(i) = ceValue(declared(i), reader.GetValue(i))
+                    values(i) = ceValue(declared(i), rawValue(reader, i, declared(i)))
                     ' Colonna senza tipo dichiarato: prende il tipo dei suoi valori, Object se cambia.
                     If declared(i).Length = 0 AndAlso Not values(i) Is DBNull.Value Then
                         If types(i) Is Nothing Then
@@ -80,6 +80,20 @@ Namespace System.Data.SqlServerCe
                 Case "image", "varbinary", "binary" : Return GetType(Byte())
             End Select
             Return Nothing
+        End Function
+
+        ''' <summary>
+        ''' Mono.Data.Sqlite legge una colonna dichiarata bit come numero, e il testo 'True' come
+        ''' falso: il testo si prende com'e', un numero tramite GetValue.
+        ''' </summary>
+        Private Shared Function rawValue(ByVal reader As SqliteDataReader, ByVal i As Integer, ByVal name As String) As Object
+            If name = "bit" AndAlso Not reader.IsDBNull(i) Then
+                Try
+                    Return reader.GetString(i)
+                Catch ex As InvalidCastException
+                End Try
+            End If
+            Return reader.GetValue(i)
         End Function
 
         Private Shared Function ceValue(ByVal name As String, ByVal value As Object) As Object
