@@ -364,7 +364,7 @@ Partial Public Class CardAndUser
                 WStateCard = WriteCardState.StartCleanData
             End If
 
-            If (ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.Force)) Then
+            If (ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)) Then
                 If (CardTabState = Formstate.NewState) Then
                     waitForm.textData = "Generazione nuova card. Attesa lettura card ..."
                     waitForm.Show()
@@ -420,7 +420,7 @@ Partial Public Class CardAndUser
                             For i = 0 To CUInt(dataTmp.Length - 2)
                                 dataTmp(i) = alignmentDataString(dataTmp(i), 16, AlignmentString.Left)
                             Next
-                            ShareCommunicationDev.writeSector(RangeCardSectors.usrData, RangeCardBlock.sect0, dataTmp)
+                            ShareCommunicationDev.writeSector(RangeCardSectors.Sector_1, RangeCardBlock.Block_0, dataTmp)
                             WStateCard = WriteCardState.writeUserData
                             waitForm.textData = "Scrittura dati utente"
                         Else
@@ -461,7 +461,7 @@ Partial Public Class CardAndUser
                             dataTmp(i) = alignmentDataString(dataTmp(i), 16, AlignmentString.Left)
                         Next
 
-                        ShareCommunicationDev.writeSector(RangeCardSectors.usrData, RangeCardBlock.sect0, dataTmp)
+                        ShareCommunicationDev.writeSector(RangeCardSectors.Sector_1, RangeCardBlock.Block_0, dataTmp)
                         WStateCard = WriteCardState.writeUserData
                         waitForm.textData = "Scrittura dati utente"
                     End If
@@ -471,11 +471,11 @@ Partial Public Class CardAndUser
                 wresp = ShareCommunicationDev.isWriteCard()
                 ' Error means the card refused the write. Any other status leaves the state
                 ' unchanged, so the next tick polls again.
-                If (wresp = RemoteResultStatus.Ok) Then
-                    ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.Force)
+                If (wresp = RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
+                    ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)
                     WStateCard = WriteCardState.readId_step2
                     waitForm.textData = "Scrittura dati utente completata"
-                ElseIf (wresp = RemoteResultStatus.Error) Then
+                ElseIf (wresp = RemoteResultStatus.REMOTE_RESULT_WRITE_ERROR) Then
                     endAcquisition()
                     waitForm.Close()
                     ShareCommunicationDev.remoteMode("Card non", "valida")
@@ -491,7 +491,7 @@ Partial Public Class CardAndUser
                         dataTmp = getDataService()
                         ' The target sector is the service id plus 2, so service 3 goes to sector
                         ' 5. Removed services are blanked with the same offset.
-                        ShareCommunicationDev.writeSector((serToWrite + 2), RangeCardBlock.sect0, dataTmp)
+                        ShareCommunicationDev.writeSector((serToWrite + 2), RangeCardBlock.Block_0, dataTmp)
                         WStateCard = WriteCardState.writeCardData
                         waitForm.textData = "Scrittura servizio: " & SelectCalendar.Rows(posToWrite).Cells("Calendar").Value
                     Else
@@ -504,14 +504,14 @@ Partial Public Class CardAndUser
                 End If
             Case WriteCardState.writeCardData
                 wresp = ShareCommunicationDev.isWriteCard()
-                If (wresp = RemoteResultStatus.Ok) Then
+                If (wresp = RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
                     ' posToWrite indexes SelectCalendar rows. When it reaches Rows.Count, every
                     ' selected calendar has been written, so the flow moves to cleaning if there
                     ' are removals, otherwise to the final id check.
                     posToWrite += 1
                     If (posToWrite = SelectCalendar.Rows.Count) Then
                         If (remListServ.Count = 0) Then
-                            ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.Force)
+                            ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)
                             WStateCard = WriteCardState.readId_step3
                         Else
                             WStateCard = WriteCardState.StartCleanData
@@ -519,7 +519,7 @@ Partial Public Class CardAndUser
                         End If
                     Else
                         WStateCard = WriteCardState.readId_step2
-                        ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.Force)
+                        ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)
                         ' Column index 1 is read here, while the first service is read from the
                         ' "IdServ" column by name. Both must address the same column or later
                         ' services go to the wrong sector.
@@ -539,11 +539,11 @@ Partial Public Class CardAndUser
                 ' remListServ holds service ids as strings. Integer.Parse throws if one is not
                 ' numeric.
                 serToWrite = Integer.Parse(remListServ.ElementAt(posToWrite))
-                ShareCommunicationDev.writeSector((serToWrite + 2), RangeCardBlock.sect0, dataTmp)
+                ShareCommunicationDev.writeSector((serToWrite + 2), RangeCardBlock.Block_0, dataTmp)
                 WStateCard = WriteCardState.cleanData
             Case WriteCardState.cleanData ' aspetto la fine della scrittura
                 wresp = ShareCommunicationDev.isWriteCard()
-                If (wresp = RemoteResultStatus.Ok) Then
+                If (wresp = RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
                     posToWrite += 1
                     ' After the last removal, a session with no selected calendars ends here and
                     ' only updates the existing card. Otherwise the card id is read once more
@@ -566,7 +566,7 @@ Partial Public Class CardAndUser
                             logicCardList.loadDataLogic(0, 1)
                             loadCardForUser()
                         Else
-                            ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.Force)
+                            ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)
                             WStateCard = WriteCardState.readId_step3
                         End If
 

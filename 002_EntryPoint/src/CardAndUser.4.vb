@@ -151,7 +151,7 @@ Partial Public Class CardAndUser
         ris = ShareCommunicationDev.remoteMode("Attesa lettura", "  card")
         If (ris) Then
             Dim setTimerErase As H680Protocol.HidDataProtocol.ClearTimerPresenceCard
-            setTimerErase = H680Protocol.HidDataProtocol.ClearTimerPresenceCard.delete
+            setTimerErase = H680Protocol.HidDataProtocol.ClearTimerPresenceCard.reset
 
             If (ShareCommunicationDev.startIdReadKey(setTimerErase)) Then
                 ' Reset before the timers start so the first tick lands in the ReadId step.

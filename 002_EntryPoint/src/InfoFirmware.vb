@@ -19,8 +19,8 @@ Public Class InfoFirmware
     ''' table, then reads each field back from that table. Without a connection it only warns.
     ''' </summary>
     Private Sub loadInfoFirmware()
-        If ShareData.h680P.getConnectionState = H680Communication.ConnectionMessageState.OPEN Then
-            Dim firmware As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.GET_FIRMWARE_RELEASE
+        If ShareData.h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim firmware As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.releaseFirmware
             Dim pack As H680Communication.H680Packet = H680Communication.getPacketCommand(firmware)
             ShareData.h680P.sendPacket(pack)
             ShareData.h680P.receivePacket(pack)

@@ -79,7 +79,7 @@ Public Class OnlyOneDay
         result = ShareCommunicationDev.remoteMode("Scrittura card", "giornaliere")
         ' If either reader call returns False, nothing changes and Scrivi stays enabled.
         If (result) Then
-            result = ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.no)
+            result = ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notReset)
             If (result) Then
                 initWriteData()
                 workInProgress.Text = WaitCard
@@ -502,7 +502,7 @@ Public Class OnlyOneDay
 
                 If (ShareCommunicationDev.isReadCard) Then
                     IdCard.Text = ShareCommunicationDev.downloadIdKey()
-                    sectors = ShareCommunicationDev.downloadSector(HidDataProtocol.RangeCardSectors.blockZero, HidDataProtocol.RangeCardSectors.blockTwo)
+                    sectors = ShareCommunicationDev.downloadSector(HidDataProtocol.RangeCardSectors.Sector_0, HidDataProtocol.RangeCardSectors.Sector_2)
                     currCard = New FormatCard0001(sectors.ElementAt(0), sectors.ElementAt(1))
                     Dim data() As String
                     If (replace) Then
@@ -515,7 +515,7 @@ Public Class OnlyOneDay
                     ' checkDataServices has already guaranteed at least one row here.
                     serToWrite = SelectCalendar.Rows(0).Cells("IdServ").Value
                     posToWrite = 0
-                    ShareCommunicationDev.writeSector(HidDataProtocol.RangeCardSectors.blockOne, HidDataProtocol.RangeCardBlock.block_00, data)
+                    ShareCommunicationDev.writeSector(HidDataProtocol.RangeCardSectors.Sector_1, HidDataProtocol.RangeCardBlock.Block_0, data)
 
                     TimerCheckState.Interval = 200
                     stateCard = OneDayState.stepFirstWrite
@@ -525,10 +525,10 @@ Public Class OnlyOneDay
                 result = ShareCommunicationDev.isWriteCard
 
                 ' Any other result leaves the state unchanged, so the next tick polls again.
-                If (result = HidDataProtocol.RemoteResultStatus.datawrited) Then
-                    ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.no)
+                If (result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
+                    ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notReset)
                     stateCard = OneDayState.stepSecondWrite
-                ElseIf (result = HidDataProtocol.RemoteResultStatus.authenticatefailure) Then
+                ElseIf (result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_ERROR_AUTH) Then
                     ' The state is set before the modal box because timer ticks keep arriving
                     ' while it is open. Those ticks end the batch instead of re-running this step.
                     stateCard = OneDayState.errorCard
@@ -547,7 +547,7 @@ Public Class OnlyOneDay
                         Dim data() As String = getDataService()
                         ' The sector is derived from the service id. Service 1 is written to
                         ' sector 3.
-                        ShareCommunicationDev.writeSector(serToWrite + 2, HidDataProtocol.RangeCardBlock.block_00, data)
+                        ShareCommunicationDev.writeSector(serToWrite + 2, HidDataProtocol.RangeCardBlock.Block_0, data)
                         stateCard = OneDayState.checkSecondWrite
                     Else
                         stateCard = OneDayState.errorCard
@@ -556,8 +556,8 @@ Public Class OnlyOneDay
                     End If
                 End If
             Case OneDayState.checkSecondWrite
-                If (ShareCommunicationDev.isWriteCard = HidDataProtocol.RemoteResultStatus.datawrited) Then
-                    ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.no)
+                If (ShareCommunicationDev.isWriteCard = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
+                    ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notReset)
                     posToWrite += 1
                     ' The card counts as finished only after every selected service row has been
                     ' written.
@@ -567,7 +567,7 @@ Public Class OnlyOneDay
                         count += 1
                         NCardCount.Text = count
 
-                        ShareCommunicationDev.readSector(HidDataProtocol.RangeCardSectors.blockZero, HidDataProtocol.RangeCardSectors.blockOne)
+                        ShareCommunicationDev.readSector(HidDataProtocol.RangeCardSectors.Sector_0, HidDataProtocol.RangeCardSectors.Sector_1)
 
                     Else
                         stateCard = OneDayState.stepSecondWrite
@@ -578,8 +578,8 @@ Public Class OnlyOneDay
             ' restarts the id read with presence clearing.
             Case OneDayState.WaitRead
                 stateCard = OneDayState.WaitNoPresent
-                sectors = ShareCommunicationDev.downloadSector(HidDataProtocol.RangeCardSectors.blockZero, HidDataProtocol.RangeCardSectors.blockOne)
-                ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.si)
+                sectors = ShareCommunicationDev.downloadSector(HidDataProtocol.RangeCardSectors.Sector_0, HidDataProtocol.RangeCardSectors.Sector_1)
+                ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
             Case OneDayState.WaitNoPresent
 
                 ' Waits until the card is removed, so the same card is not written again as the
@@ -596,7 +596,7 @@ Public Class OnlyOneDay
                     Else
                         workInProgress.Text = WaitCard
                         stateCard = OneDayState.startWait
-                        ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.no)
+                        ShareCommunicationDev.startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notReset)
                         TimerCheckState.Interval = 1000
                     End If
                 End If

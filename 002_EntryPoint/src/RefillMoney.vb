@@ -55,7 +55,7 @@ Public Class RefillMoney
     ''' </summary>
     Private Sub startRefillMoney()
         If (remoteMode("Attesa lettura", "card")) Then
-            If (startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)) Then
+            If (startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)) Then
                 ProgressBar.Visible = True
                 labPresCard.BackColor = Color.Red
                 stateCard = StateMachineCard.readId1
@@ -188,8 +188,8 @@ Public Class RefillMoney
                 ' The new credit is added to the value parsed when the card was last read. Only
                 ' block 1 of that sector is rewritten.
                 myCard.setDataCredit(Integer.Parse(moneyTextNew.Text) + myCard.getDataCredit)
-                Dim sectToWrite() As String = {myCard.getDataSector(HidDataProtocol.RangeCardSectors.sector0, 1)}
-                writeSector(currSect, HidDataProtocol.RangeCardBlock.block1, sectToWrite)
+                Dim sectToWrite() As String = {myCard.getDataSector(HidDataProtocol.RangeCardSectors.Sector_0, 1)}
+                writeSector(currSect, HidDataProtocol.RangeCardBlock.Block_1, sectToWrite)
                 stateCard = StateMachineCard.waitWriteCredit
             End If
         End If
@@ -248,17 +248,17 @@ Public Class RefillMoney
                     ' Any other card state falls through and loads the card.
                     Select Case data
                         Case LoggerEnumShare.StateCard.freeCard
-                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                             stateCard = StateMachineCard.waitCardNoPresent
                             MessageBox.Show("Card non associata a nessun utente", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         Case LoggerEnumShare.StateCard.BlockCard
-                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                             stateCard = StateMachineCard.waitCardNoPresent
                             MessageBox.Show("CARD BLOCCATA!!!, La card risulta BLOCCATA!!!", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         Case LoggerEnumShare.StateCard.NoCard
-                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                            startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                             stateCard = StateMachineCard.waitCardNoPresent
                             MessageBox.Show("CARD NON PRESENTE!, La card non e' registrata nel sistema!", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -283,7 +283,7 @@ Public Class RefillMoney
                     sectors = downloadSector(currSect, currSect + 1)
                     cardIsPresent()
                     viewData()
-                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notClear)
+                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.notReset)
                     stateCard = StateMachineCard.waitCardNoPresent
                 End If
             Case StateMachineCard.waitCardNoPresent
@@ -291,14 +291,14 @@ Public Class RefillMoney
                 ' card.
                 If Not isCardPresent() Then
                     stateCard = StateMachineCard.readId1
-                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                     ReaderList.Items.Clear()
                     cardNotPresent()
                 End If
 
             Case StateMachineCard.waitWriteCredit
-                If (isWriteCard() = HidDataProtocol.RemoteResultStatus.cardWrited) Then
-                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                If (isWriteCard() = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
+                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                     MessageBox.Show("Credito aggiornato!", "Credito aggiornato", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     stateCard = StateMachineCard.activeFlash
                 End If
@@ -345,10 +345,10 @@ Public Class RefillMoney
                     myCard = New FormatCard0001(sectors(0))
                     myCard.setStopDate(stopValidCard)
                     myCard.setWarningDayDate(dateEndWarningMessage)
-                    Dim s1 As String = myCard.getDataSector(HidDataProtocol.RangeCardSectors.sector0, 1)
-                    Dim s2 As String = myCard.getDataSector(HidDataProtocol.RangeCardSectors.sector0, 2)
+                    Dim s1 As String = myCard.getDataSector(HidDataProtocol.RangeCardSectors.Sector_0, 1)
+                    Dim s2 As String = myCard.getDataSector(HidDataProtocol.RangeCardSectors.Sector_0, 2)
                     sect = {s1, s2}
-                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                    startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                     ' The write is issued only after the card id has been read again in readId3.
                     stateCard = StateMachineCard.readId3
 
@@ -356,15 +356,15 @@ Public Class RefillMoney
             Case StateMachineCard.readId3
                 If (isReadCard()) Then
                     downloadIdKey()
-                    writeSector(currSect, HidDataProtocol.RangeCardBlock.block1, sect)
+                    writeSector(currSect, HidDataProtocol.RangeCardBlock.Block_1, sect)
                     stateCard = StateMachineCard.waitWriteDate
                 End If
             Case StateMachineCard.waitWriteDate
-                If (isWriteCard() = HidDataProtocol.RemoteResultStatus.cardWrited) Then
+                If (isWriteCard() = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK) Then
                     ' After the last service, currSect goes back to the selected service and the
                     ' state goes back to readId1, which reloads the card from scratch.
                     If (posSect = ReaderList.Items.Count - 1) Then
-                        startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.clear)
+                        startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                         currSect = CType(Integer.Parse(CType(ReaderList.SelectedItem, ListComboBoxView).getDataFromColumn("Id")) + 2, HidDataProtocol.RangeCardSectors)
                         stateButtonEdit = False
                         stateCard = StateMachineCard.readId1

@@ -5,8 +5,8 @@ Module ShareCommunicationDev
     ''' True only when the reader is connected and reports stand-alone mode.
     ''' </summary>
     Function standAlone() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_GET_STATUS_STAND_ALONE
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.standAlone
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
@@ -16,8 +16,8 @@ Module ShareCommunicationDev
             Dim result As HidDataProtocol.RemoteResultStatus
             Dim res As H680Communication.H680Packet.StandAloneStatusMessage = p.getStandAloneStatusMessage(result)
 
-            If res = H680Communication.H680Packet.StandAloneStatusMessage.Ok Then
-                If result = HidDataProtocol.RemoteResultStatus.StandAloneMode Then
+            If res = H680Communication.H680Packet.StandAloneStatusMessage.validMessage Then
+                If result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_STAND_ALONE_MODE Then
                     Return True
                 End If
             End If
@@ -31,8 +31,8 @@ Module ShareCommunicationDev
     ''' function reports a missing connection to the user.
     ''' </summary>
     Function remoteMode(ByRef row1 As String, ByRef row2 As String) As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SET_REMOTE_MODE
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.remoteMode
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             ' The rows must be set after the packet is created and before it is sent.
@@ -41,8 +41,8 @@ Module ShareCommunicationDev
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
             Dim result As HidDataProtocol.RemoteResultStatus
             Dim res As H680Communication.H680Packet.RemoteModeStatusMessage = p.getRemoteModeStatusMessage(result)
-            If res = H680Communication.H680Packet.RemoteModeStatusMessage.Ok Then
-                If result = HidDataProtocol.RemoteResultStatus.ModeOperation Then
+            If res = H680Communication.H680Packet.RemoteModeStatusMessage.validMessage Then
+                If result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_STOP Then
                     Return True
                 End If
             End If
@@ -56,8 +56,8 @@ Module ShareCommunicationDev
     ''' is in read-card mode.
     ''' </summary>
     Function isReadCard() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.getDeviceStatusData
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
@@ -71,9 +71,9 @@ Module ShareCommunicationDev
             ' All six values are filled from one status reply. The next functions send the same
             ' command and each looks at a different field.
             Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
-            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+            If res = H680Communication.H680Packet.DeviceStatusData.validMessage Then
                 ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
-                If result = HidDataProtocol.RemoteResultStatus.AuthorizeReadCard Or result = HidDataProtocol.RemoteResultStatus.ModeReadCard Then
+                If result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_READ_ID_OK Or result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_READ_OK Then
                     Return True
                 End If
             End If
@@ -84,8 +84,8 @@ Module ShareCommunicationDev
     ''' Same status query, but only the card-presence field decides the result.
     ''' </summary>
     Function isCardPresent() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.getDeviceStatusData
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
@@ -97,9 +97,9 @@ Module ShareCommunicationDev
             Dim cmdPn532 As HidDataProtocol.Pn532Command
             Dim presenceCard As HidDataProtocol.PresenceCard
             Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
-            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+            If res = H680Communication.H680Packet.DeviceStatusData.validMessage Then
                 ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
-                If presenceCard = HidDataProtocol.PresenceCard.Presence Then
+                If presenceCard = HidDataProtocol.PresenceCard.CardIsPresent Then
                     Return True
                 End If
             End If
@@ -112,8 +112,8 @@ Module ShareCommunicationDev
     ''' ParamToSmall reply.
     ''' </summary>
     Function isWriteCard() As HidDataProtocol.RemoteResultStatus
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DEVICE_CONNECTED
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.getDeviceStatusData
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
@@ -125,12 +125,12 @@ Module ShareCommunicationDev
             Dim cmdPn532 As HidDataProtocol.Pn532Command
             Dim presenceCard As HidDataProtocol.PresenceCard
             Dim res As H680Communication.H680Packet.DeviceStatusData = p.getDeviceStatusData(stato, result, id, cmdPn532, idErr, presenceCard)
-            If res = H680Communication.H680Packet.DeviceStatusData.Ok Then
+            If res = H680Communication.H680Packet.DeviceStatusData.validMessage Then
                 ' FASE PRELEVAMENTO DATI DA PACCHETTO RICEVUTO
                 Return result
             End If
         End If
-        Return HidDataProtocol.RemoteResultStatus.ParamToSmall
+        Return HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_STOP
 
 
     End Function
@@ -139,7 +139,7 @@ Module ShareCommunicationDev
     ''' looking at result or res.
     ''' </summary>
     Function writeSector(ByVal sector As HidDataProtocol.RangeCardSectors, ByVal blocco As HidDataProtocol.RangeCardBlock, ByRef value() As String) As Boolean
-        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_WRITE_STATO_NEW
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.writeCardSectors
         Dim p As H680Communication.H680Packet
         p = H680Protocol.H680Communication.getPacketCommand(cmd)
         p.setWriteBlockData(sector, blocco, value)
@@ -149,8 +149,8 @@ Module ShareCommunicationDev
         Dim res As H680Communication.H680Packet.WriteBlockDataResult
 
         Dim state As H680Communication.H680Packet.WriteBlockData = p.getWriteBlockData(result, res)
-        If state = H680Communication.H680Packet.WriteBlockData.Ok Then
-            res = H680Communication.H680Packet.WriteBlockDataResult.Write
+        If state = H680Communication.H680Packet.WriteBlockData.validMessage Then
+            res = H680Communication.H680Packet.WriteBlockDataResult.successfully
             Return True
         Else
             Return False
@@ -159,22 +159,22 @@ Module ShareCommunicationDev
     End Function
     ''' <summary>
     ''' Returns True whenever the reply parses, whether or not the status is ReadCardSectors. Timer
-    ''' ClearTimerPresenceCard.Clear is always sent with the range.
+    ''' ClearTimerPresenceCard.reset is always sent with the range.
     ''' </summary>
     Function readSector(ByVal sector1 As HidDataProtocol.RangeCardSectors, ByVal sector2 As HidDataProtocol.RangeCardSectors) As Boolean
 
-        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_READ_CARD_SECTOR
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.readCardSectors
         Dim p As H680Communication.H680Packet
         p = H680Protocol.H680Communication.getPacketCommand(cmd)
         'sector
-        p.setCardSectorsData(sector1, sector2, HidDataProtocol.ClearTimerPresenceCard.Clear)
+        p.setCardSectorsData(sector1, sector2, HidDataProtocol.ClearTimerPresenceCard.reset)
         Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
         Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
         Dim result As HidDataProtocol.RemoteResultStatus
         Dim res As H680Communication.H680Packet.CardSectorsData = p.getCardSectorsData(result)
 
-        If res = H680Communication.H680Packet.CardSectorsData.Ok Then
-            If result = HidDataProtocol.RemoteResultStatus.ReadCardSectors Then
+        If res = H680Communication.H680Packet.CardSectorsData.validMessage Then
+            If result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_READ_OK Then
                 Return True
             Else
                 Return True
@@ -189,7 +189,7 @@ Module ShareCommunicationDev
     ''' fails. No connection check is made here.
     ''' </summary>
     Function downloadSector(ByVal sector1 As HidDataProtocol.RangeCardSectors, ByVal sector2 As HidDataProtocol.RangeCardSectors) As Generic.List(Of Byte())
-        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DOWNLOAD_CARD
+        Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.downloadCardSectors
         Dim p As H680Communication.H680Packet
         p = H680Protocol.H680Communication.getPacketCommand(cmd)
         'sector
@@ -201,7 +201,7 @@ Module ShareCommunicationDev
         ' The same sector range is passed again to the parse as well as to the request.
         Dim res As H680Communication.H680Packet.DownloadCardSectors = p.getDownloadCardSectors(sector1, sector2, listArr, result)
 
-        If res = H680Communication.H680Packet.DownloadCardSectors.Ok Then
+        If res = H680Communication.H680Packet.DownloadCardSectors.validMessage Then
 
             Return listArr
         End If
@@ -212,8 +212,8 @@ Module ShareCommunicationDev
     ''' checked, and id starts at 0, so "0" comes back if the parse leaves it unset.
     ''' </summary>
     Function downloadIdKey() As String
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_DOWNLOAD_ID_KEY
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.downloadCardId
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
@@ -232,8 +232,8 @@ Module ShareCommunicationDev
     ''' status it carries.
     ''' </summary>
     Function startIdReadKey(ByRef timer As HidDataProtocol.ClearTimerPresenceCard) As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SET_READ_CARD_ID
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.startReadCardId
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             p.setStartCardId(timer)
@@ -241,7 +241,7 @@ Module ShareCommunicationDev
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
             Dim result As HidDataProtocol.RemoteResultStatus
             Dim st As H680Communication.H680Packet.StartCardId = p.getStartCardId(result)
-            If st = H680Communication.H680Packet.StartCardId.Ok Then
+            If st = H680Communication.H680Packet.StartCardId.validMessage Then
                 Return True
             End If
         End If
@@ -252,18 +252,18 @@ Module ShareCommunicationDev
     ''' passed to the caller.
     ''' </summary>
     Function startReadDataLog() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_GET_START_READ_LOG
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.getReadInfoFileLog
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             p.setGetInfoFileLog()
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
             Dim count As UInt32
-            Dim stateSdCard As H680Protocol.HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.WaitStart
+            Dim stateSdCard As H680Protocol.HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
             Dim result As H680Communication.H680Packet.ReadInfoFileLogResponse = p.getReadInfoFileLog(stateSdCard, count)
 
-            If result = H680Communication.H680Packet.ReadInfoFileLogResponse.Ok Then
+            If result = H680Communication.H680Packet.ReadInfoFileLogResponse.validMessage Then
                 Return True
             End If
         End If
@@ -275,16 +275,16 @@ Module ShareCommunicationDev
     ''' leaves it unset reads as not ready.
     ''' </summary>
     Public Function isSdCardReady() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_STATUS_SD_CARD
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.checkStatusSD
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
-            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.WaitStart
+            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
             Dim res As H680Communication.H680Packet.GetStatusSdCardResponse = p.getStatusSdCard(status)
-            If res = H680Communication.H680Packet.GetStatusSdCardResponse.Ok Then
-                If status = HidDataProtocol.StatusSdCard.SdCardOk Then
+            If res = H680Communication.H680Packet.GetStatusSdCardResponse.validMessage Then
+                If status = HidDataProtocol.StatusSdCard.SD_READY Then
                     Return True
                 End If
             End If
@@ -298,18 +298,18 @@ Module ShareCommunicationDev
     ''' empty.
     ''' </summary>
     Function cleanDataLog() As Boolean
-        If h680P.getConnectionState = H680Communication.ConnectionMessageState.Ok Then
-            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.MAIN_CMD_SD_CARD_CLEAN_LOG_FILE
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.cleanLogFile
             Dim p As H680Communication.H680Packet
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
             ' Status starts as a value other than CardEmptyTotaly, so a reply that leaves it unset
             ' gives False.
-            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.StartedCancellatioLogAll
+            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
             Dim res As H680Communication.H680Packet.GetStatusSdCardResponse = p.getCleanLogFile(status)
-            If res = H680Communication.H680Packet.GetStatusSdCardResponse.Ok Then
-                If status = HidDataProtocol.StatusSdCard.CardEmptyTotaly Then
+            If res = H680Communication.H680Packet.GetStatusSdCardResponse.validMessage Then
+                If status = HidDataProtocol.StatusSdCard.SD_READY Then
                     Return True
                 End If
             End If

@@ -34,9 +34,9 @@ Module ShareSql
 
         ' add the rule 
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("RangeTime")
+            Dim sqlSr = .getInfoTableForSqlScript("RangeTime", Nothing)
             Dim columnsName = GestioneDb.Table_RangeTime._AllColumnsName
-            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
+            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
 
             ' insert command
@@ -54,9 +54,9 @@ Module ShareSql
 
     Public Function updateData_Form_RangeTime(ByRef data As String()) As Boolean
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("RangeTime")
+            Dim sqlSr = .getInfoTableForSqlScript("RangeTime", Nothing)
             Dim columnsName = GestioneDb.Table_RangeTime._AllColumnsName
-            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
+            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
             ' update command
             If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
@@ -228,7 +228,7 @@ Module ShareSql
 
     Public Function add_AssociationRulesRangeTime(ByRef idClass As String, ByRef refRT As String()) As Boolean
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("RRRelations")
+            Dim sqlSr = .getInfoTableForSqlScript("RRRelations", Nothing)
             Dim columnsName = GestioneDb.Table_RRRelations._AllColumnsName
             Dim dataTable As String()
 
@@ -242,7 +242,7 @@ Module ShareSql
             ' without a failure. An empty refRT returns True.
             For Each rT In refRT
                 dataTable(1) = rT
-                Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, dataTable)
+                Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, dataTable, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
                 ' insert command
                 If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                     Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
@@ -272,9 +272,9 @@ Module ShareSql
     Public Function addNewTraceCard(ByRef logCard As String(), ByRef dataTraceCard As DataTable) As Boolean
         With ShareData.dbGestione._userDB
             ' LoggerCard
-            Dim sqlSr = .getInfoTableForSqlScript("LoggerCard")
+            Dim sqlSr = .getInfoTableForSqlScript("LoggerCard", Nothing)
             Dim columnsName = GestioneDb.Table_LoggerCard._AllColumnsName
-            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, logCard)
+            Dim loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, logCard, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             ' insert command
             If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                 Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
@@ -284,13 +284,13 @@ Module ShareSql
             End If
 
             ' Operation Traced
-            sqlSr = ShareData.dbGestione._userDB.getInfoTableForSqlScript("OperationCard")
+            sqlSr = ShareData.dbGestione._userDB.getInfoTableForSqlScript("OperationCard", Nothing)
             columnsName = GestioneDb.Table_OperationCard._AllColumnsName
             ' Each row must give its values in the column order of OperationCard. A failed insert
             ' ends the loop, and rows already written stay.
             For Each row As DataRow In dataTraceCard.Rows
                 Dim data = DataUtility.ExtractData.getAllValueFromRow(row)
-                loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
+                loadDataMsg = sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
                 ' insert command
                 If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
                     Dim execMsg = ShareData.dbGestione._userDB.executeNonQuery(sqlSr.SqlScript)
@@ -366,9 +366,9 @@ Module ShareSql
         Dim result As DbSdf.ExecuteNonQueryMessage
 
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("CardList")
+            Dim sqlSr = .getInfoTableForSqlScript("CardList", Nothing)
             Dim columnsName = SqlTBCardList.Table_CardList._AllColumnsName
-            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData)
+            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
             ' insert command
             If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then
@@ -387,9 +387,9 @@ Module ShareSql
         ' CardList
         Dim result As Boolean
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("CardList")
+            Dim sqlSr = .getInfoTableForSqlScript("CardList", Nothing)
             Dim columnsName = SqlTBCardList.Table_CardList._AllColumnsName
-            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData)
+            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, cardData, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
             ' update command
             If sqlSr.sqlUpdateScript = SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted Then
@@ -416,7 +416,7 @@ Module ShareSql
         Dim result As DbSdf.ExecuteNonQueryMessage
 
         With ShareData.dbGestione._userDB
-            Dim sqlSr = .getInfoTableForSqlScript("UserCardRelations")
+            Dim sqlSr = .getInfoTableForSqlScript("UserCardRelations", Nothing)
             Dim columnsName = GestioneDb.Table_UserCardRelations._AllColumnsName
             ' The date is written as text in the current culture's format.
             Dim dateVal = DateAndTime.Now.ToString
@@ -432,7 +432,7 @@ Module ShareSql
             data(4) = "start"
             data(5) = ""
 
-            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data)
+            sqlSr.loadDataIntoTableForGenericSqlCommand(columnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
             ' insert command
             If sqlSr.sqlInsertScript = SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted Then

@@ -32,7 +32,7 @@ Module SqlService
             Next
         End If
 
-        Dim sqlscript As SqlScript = dbGestione._userDB.getInfoTableForSqlScript("ServiceList")
+        Dim sqlscript As SqlScript = dbGestione._userDB.getInfoTableForSqlScript("ServiceList", Nothing)
         Dim columns() As String = GestioneDb.Table_ServiceList._AllColumnsName
         ' The new id goes first as text, followed by name and description, in the column order
         ' given by _AllColumnsName.
@@ -59,7 +59,7 @@ Module SqlService
     ''' Rewrites the row for id with the new name and description.
     ''' </summary>
     Public Function editServiceList(ByRef id As String, ByRef name As String, ByRef description As String) As Boolean
-        Dim sqlscript As SqlScript = dbGestione._userDB.getInfoTableForSqlScript("ServiceList")
+        Dim sqlscript As SqlScript = dbGestione._userDB.getInfoTableForSqlScript("ServiceList", Nothing)
         Dim columns() As String = GestioneDb.Table_ServiceList._AllColumnsName
         Dim dataToLoad As String() = {id, name, description}
 

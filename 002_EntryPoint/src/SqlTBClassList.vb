@@ -78,8 +78,8 @@ Module SqlTBClassList
         Dim i As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
         With ShareData.dbGestione._userDB
 
-            With .getInfoTableForSqlScript(Table_ClassList.tableName)
-                v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data)
+            With .getInfoTableForSqlScript(Table_ClassList.tableName, Nothing)
+                v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
                 ' The insert runs only when the script reports sqlDataUpdated. Any other result
                 ' returns False without touching the database.
@@ -109,8 +109,8 @@ Module SqlTBClassList
         Dim i As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
         With ShareData.dbGestione._userDB
 
-            With .getInfoTableForSqlScript(Table_ClassList.tableName)
-                v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data)
+            With .getInfoTableForSqlScript(Table_ClassList.tableName, Nothing)
+                v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
                 ' This follows the same rule as the insert: only sqlDataUpdated runs the update,
                 ' and anything else returns False.

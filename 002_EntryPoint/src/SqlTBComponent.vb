@@ -72,10 +72,10 @@ Module SqlTBComponent
         Dim ssqlS As SqlScript
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(Table_Component.tableName)
+            ssqlS = .getInfoTableForSqlScript(Table_Component.tableName, Nothing)
             aryTableCName = Table_Component._AllColumnsName
             s = Now.ToString()
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlInsertScript
                 Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
@@ -99,10 +99,10 @@ Module SqlTBComponent
         Dim ssqlS As SqlScript
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(Table_Component.tableName)
+            ssqlS = .getInfoTableForSqlScript(Table_Component.tableName, Nothing)
             aryTableCName = Table_Component._AllColumnsName
             s = Now.ToString()
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlUpdateScript
                 Case SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)

@@ -84,9 +84,9 @@ Module SqlTBDataSdLog
         Dim ssqlS As SqlScript
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(table)
+            ssqlS = .getInfoTableForSqlScript(table, Nothing)
             aryColumnsName = Table_DataSdLog._AllColumnsName
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, datastore)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, datastore, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlInsertScript
                 Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
@@ -112,11 +112,11 @@ Module SqlTBDataSdLog
         Dim dati() As String
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(table)
+            ssqlS = .getInfoTableForSqlScript(table, Nothing)
 
             aryColumnsName = New String() {"IdSdLog"}
             dati = New String() {idSdLog}
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, dati)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, dati, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlDeleteScript
                 Case Is <> SqlScript.SqlDeleteScriptMessage.TableDataNotValid
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)

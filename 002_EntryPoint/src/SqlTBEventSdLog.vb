@@ -16,13 +16,13 @@ Module SqlTBEventSdLog
         Dim data(), id As String
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(GestioneDb.Table_EventSdLog.tableName)
+            ssqlS = .getInfoTableForSqlScript(GestioneDb.Table_EventSdLog.tableName, Nothing)
             ' The empty first slot is a placeholder for the id. It is filled only after hashing.
             data = New String() {"", timeDate, message}
             id = DataUtility.GenerateData.getMD5(data)
             data(0) = id
             aryColumnsName = GestioneDb.Table_EventSdLog._AllColumnsName
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlInsertScript
                 Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
@@ -43,10 +43,10 @@ Module SqlTBEventSdLog
         Dim data() As String
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(GestioneDb.Table_EventSdLog.tableName)
+            ssqlS = .getInfoTableForSqlScript(GestioneDb.Table_EventSdLog.tableName, Nothing)
             data = New String() {id}
             aryColumnsName = New String() {"Id"}
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             ' Any script result except sqlError runs the delete.
             Select Case ssqlS.sqlDeleteScript
                 Case Is <> SqlScript.SqlDeleteScriptMessage.TableDataNotValid

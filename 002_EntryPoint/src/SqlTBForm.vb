@@ -65,10 +65,10 @@ Module SqlTBForm
         Dim ssqlS As SqlScript
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(Table_Form.tableName)
+            ssqlS = .getInfoTableForSqlScript(Table_Form.tableName, Nothing)
             aryTableCName = Table_Form._AllColumnsName
             s = Now.ToString()
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlInsertScript
                 Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
@@ -90,10 +90,10 @@ Module SqlTBForm
         Dim ssqlS As SqlScript
 
         With ShareData.dbGestione._userDB
-            ssqlS = .getInfoTableForSqlScript(Table_Form.tableName)
+            ssqlS = .getInfoTableForSqlScript(Table_Form.tableName, Nothing)
             aryTableCName = Table_Form._AllColumnsName
             s = Now.ToString()
-            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls)
+            ssqlS.loadDataIntoTableForGenericSqlCommand(aryTableCName, vls, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
             Select Case ssqlS.sqlUpdateScript
                 Case SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)

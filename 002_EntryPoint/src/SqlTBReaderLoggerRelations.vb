@@ -66,7 +66,7 @@ Module SqlTBReaderLoggerRelations
         Dim rowData() As String = {idReader, idLogger}
 
         'Apro l'infotable relativa al database
-        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_ReaderLoggerRelations.tableName)
+        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_ReaderLoggerRelations.tableName, Nothing)
 
         Dim res1 As SqlScript.LoadDataIntoTableMessage = _
         infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, rowData, SqlScript.LoadDataOption.LoadAuto)

@@ -177,7 +177,7 @@ Module SqlTBUserList
         Dim allColumns() As String = Table_UserList._AllColumnsName
 
         'Apro l'infotable relativa al database
-        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName)
+        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName, Nothing)
 
         infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.LoadAuto)
 
@@ -200,7 +200,7 @@ Module SqlTBUserList
         Dim allColumns() As String = Table_UserList._AllColumnsName
 
         'Apro l'infotable relativa al database
-        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName)
+        Dim infoTableForSql As SqlScript = DbGestione._userDB.getInfoTableForSqlScript(Table_UserList.tableName, Nothing)
 
         infoTableForSql.loadDataIntoTableForGenericSqlCommand(allColumns, data, SqlScript.LoadDataOption.LoadAuto)
 

@@ -90,7 +90,7 @@ Module SqlClClRelations
     ''' the class id.
     ''' </summary>
     Public Function addNewClClRelationCard(ByRef dataRel As String()) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
-        Dim sqlS As ManagementDbFile.SqlScript = dbGestione._userDB.getInfoTableForSqlScript(Table_CLCLRelations.tableName)
+        Dim sqlS As ManagementDbFile.SqlScript = dbGestione._userDB.getInfoTableForSqlScript(Table_CLCLRelations.tableName, Nothing)
         Dim columns() As String = Table_CLCLRelations._AllColumnsName
 
         sqlS.loadDataIntoTableForGenericSqlCommand(columns, dataRel, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
