@@ -65,7 +65,7 @@ Namespace System.Data.SqlServerCe
         ''' </summary>
         Friend Shared Function toSqlite(ByVal sql As String) As String
             sql = Regex.Replace(sql, "^(\s*delete)\s+(?!from\b)", "$1 FROM ", RegexOptions.IgnoreCase)
-            sql = Regex.Replace(sql, "=\s*ANY\s*\(", " IN (", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "(?<![<>!])=\s*ANY\s*\(", " IN (", RegexOptions.IgnoreCase)
             If Regex.IsMatch(sql, "^\s*(create|alter)\s+table\b", RegexOptions.IgnoreCase) Then
                 sql = Regex.Replace(sql, "(\[?\b(?:nvarchar|nchar|ntext|varchar|char)\b\]?\s*(?:\(\s*\d+\s*\))?)", "$1 COLLATE NOCASE", RegexOptions.IgnoreCase)
                 sql = Regex.Replace(sql, "(\[?\bbit\b\]?)", "$1 text COLLATE BITCE", RegexOptions.IgnoreCase)
