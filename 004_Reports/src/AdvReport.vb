@@ -13,6 +13,7 @@ Public Class AdvReport
     End Sub
     Private Sub initObjectForm()
         ListDataView.ReadOnly = True
+        ListDataView.auto_column = True
         ListDataView.AllowUserToAddRows = False
         ListDataView.AllowUserToDeleteRows = False
 
