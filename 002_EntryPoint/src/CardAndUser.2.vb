@@ -64,6 +64,48 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "LoadTabUser"
+    Private Sub setTabUser()
+        Select Case statusDataUser
+            Case BgEvents.DbChanged, BgEvents.LoadAllData
+                UserTabState = Formstate.StartState
+                logicUserList.loadDataLogic(0, 1)
+                loadUserData()
+        End Select
+        ' Come per la card: i dati si ricaricano una volta per evento.
+        statusDataUser = BgEvents.NoEvents
+    End Sub
+
+    Private Sub configTabUser(ByVal tabPage As TabPage)
+        If tabPage.Equals(TabUsers) Then
+            setTabUser()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Gli utenti non rimossi (selectUser) nella griglia User_List.
+    ''' </summary>
+    Private Sub loadUserData()
+        Dim ds As DataSet = SqlTBUserList.selectUser()
+        If ds IsNot Nothing Then
+            User_List.DataSource = ds.Tables(0)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' I calendari con il loro servizio (selectClassByService) nella griglia AllCalendar.
+    ''' </summary>
+    Private Sub loadCardData()
+        Dim tableOfCards As DataTable = SqlServiceClassRelations.selectClassByService
+        If tableOfCards Is Nothing Then
+            ShareMessageBox.select_ClassByServiceError()
+            Exit Sub
+        End If
+        AllCalendar.Rows.Clear()
+        For Each row As DataRow In tableOfCards.Rows
+            AllCalendar.addRow(DataUtility.ExtractData.getAllValueFromRow(row), False)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Returns True when the input is missing (neither sex chosen). Callers abort on True.
     ''' </summary>

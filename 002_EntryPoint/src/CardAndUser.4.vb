@@ -201,7 +201,7 @@ Partial Public Class CardAndUser
         End If
         checkRemoveService(rowSel.Cells(0).Value.ToString)
         Dim fields() As String
-        fields = getAllValueFromRow(rowSel)
+        fields = ExtractData.getAllValueFromRow(rowSel)
         ' Resized to the target grid's column count so indexes 5 to 10 exist; the grid needs at
         ' least 11 columns or the assignments below fail.
         ReDim Preserve fields(Me.SelectCalendar.ColumnCount - 1)
@@ -248,7 +248,7 @@ Partial Public Class CardAndUser
         cardId = Me.Card_List.CurrentRow.Cells(0).Value
         Me.SelectCalendar.dataSource = ShareSql.selectListServicesAndCreditByIdCard(cardId)
         Dim rowCard() As String
-        rowCard = getAllValueFromRow(Me.Card_List.CurrentRow)
+        rowCard = ExtractData.getAllValueFromRow(Me.Card_List.CurrentRow)
         ' Copies allCardString.Length values, so the grid row must have at least that many cells
         ' and allCardString must already be allocated.
         Array.Copy(rowCard, allCardString, allCardString.Length)

@@ -59,7 +59,7 @@ Partial Public Class OnlySetup
             ' Tells the other screens that the calendar list changed, naming this tab as the
             ' source.
             Dim bgi As New Envelope(Nothing, Me.GetType, ShareData.DataCommandMessage.ClassList, Nothing)
-            bgi.loadObjectNames(Tab_Calendar.Name)
+            bgi.loadObjectNames(New String() {Tab_Calendar.Name})
             ShareData.PostMan.loadEnvelope(bgi)
             ShareData.PostMan.deliveryLetters()
             ' Readers hold their own copy of the calendar data, so the user is asked to push the
@@ -141,7 +141,7 @@ Partial Public Class OnlySetup
                 statusDataCalendar = BgEvents.UpdateData
                 setTabCalendar()
                 Dim bgi As New Envelope(Nothing, Me.GetType, ShareData.DataCommandMessage.ClassList, Nothing)
-                bgi.loadObjectNames(Tab_Calendar.Name)
+                bgi.loadObjectNames(New String() {Tab_Calendar.Name})
                 ShareData.PostMan.loadEnvelope(bgi)
                 ShareData.PostMan.deliveryLetters()
                 ShareForms.TaskDone(True, Me)
@@ -191,7 +191,7 @@ Partial Public Class OnlySetup
                 statusDataCalendar = BgEvents.UpdateData
                 setTabCalendar()
                 Dim bgi As New Envelope(Nothing, Me.GetType, ShareData.DataCommandMessage.ClassList, Nothing)
-                bgi.loadObjectNames(Tab_Calendar.Name)
+                bgi.loadObjectNames(New String() {Tab_Calendar.Name})
                 ShareData.PostMan.loadEnvelope(bgi)
                 ShareData.PostMan.deliveryLetters()
                 ShareForms.TaskDone(True, Me)
@@ -400,7 +400,7 @@ Partial Public Class OnlySetup
         statusDataReader = BgEvents.ReloadData
         setTabReader()
         Dim bgi As New Envelope(Nothing, Me.GetType, ShareData.DataCommandMessage.StoreDevices, Nothing)
-        bgi.loadObjectNames(TabReader.Name)
+        bgi.loadObjectNames(New String() {TabReader.Name})
         ShareData.PostMan.loadEnvelope(bgi)
         ShareData.PostMan.deliveryLetters()
 
@@ -599,5 +599,45 @@ Partial Public Class OnlySetup
             End If
         End If
     End Sub
+
+#Region "Caricamento dei tab"
+    Private Sub configTabCalendar(ByVal tabPage As TabPage)
+        If tabPage.Equals(Tab_Calendar) Then
+            setTabCalendar()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' I calendari (select_ALL_Calendar) in ClassListDV, ricaricati una volta per evento.
+    ''' </summary>
+    Private Sub setTabCalendar()
+        If statusDataCalendar <> BgEvents.NoEvents Then
+            ClassListDV.setDataSet = SqlTBClassList.select_ALL_Calendar()
+        End If
+        statusDataCalendar = BgEvents.NoEvents
+    End Sub
+
+    ''' <summary>
+    ''' I lettori (loadComboReaderList) in ReaderListBox, ricaricati una volta per evento.
+    ''' </summary>
+    Private Sub setTabReader()
+        If statusDataReader <> BgEvents.NoEvents Then
+            ReaderListBox.Items.Clear()
+            ReaderListBox.Items.AddRange(SqlTBReaderList.loadComboReaderList())
+        End If
+        statusDataReader = BgEvents.NoEvents
+    End Sub
+
+    ''' <summary>
+    ''' I servizi (loadComboServicesList) in ListBoxServices, ricaricati una volta per evento.
+    ''' </summary>
+    Private Sub setTabServices()
+        If statusDataServices <> BgEvents.NoEvents Then
+            ListBoxServices.Items.Clear()
+            ListBoxServices.Items.AddRange(SqlService.loadComboServicesList())
+        End If
+        statusDataServices = BgEvents.NoEvents
+    End Sub
+#End Region
 
 End Class

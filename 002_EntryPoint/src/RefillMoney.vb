@@ -105,7 +105,7 @@ Public Class RefillMoney
     ''' keeps its previous value.
     ''' </summary>
     Private Function viewData() As Boolean
-        myCard = New FormatCard0001(sectors(0))
+        myCard = New FormatCard0001(sectors(0), Nothing)
 
         moneyTextNow.Text = myCard.getDataCredit ' carica dato attuale
         If Not myCard.getStopDate Is Nothing Then
@@ -342,7 +342,7 @@ Public Class RefillMoney
             Case StateMachineCard.updateDate
                 If (isReadCard()) Then
                     sectors = downloadSector(currSect, currSect + 1)
-                    myCard = New FormatCard0001(sectors(0))
+                    myCard = New FormatCard0001(sectors(0), Nothing)
                     myCard.setStopDate(stopValidCard)
                     myCard.setWarningDayDate(dateEndWarningMessage)
                     Dim s1 As String = myCard.getDataSector(HidDataProtocol.RangeCardSectors.Sector_0, 1)

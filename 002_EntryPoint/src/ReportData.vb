@@ -136,7 +136,7 @@ Public Class ReportData
 
         ' Collapses runs of spaces into one, so "SELECT   a  FROM t" becomes "SELECT a FROM t".
         ' Tabs and line breaks are kept.
-        For Each chr In chrSql
+        For Each chr As Char In chrSql
             If chr = " " Then
                 If OkSpace Then
                     OkSpace = False
