@@ -55,8 +55,7 @@ Namespace HID
         Private status As Byte = rStop
         Private pending As Integer = 0          ' comando dell'operazione sulla card in attesa di una card
         Private opData() As Byte
-        Private opReset As Boolean = True
-        Private servedId As String = Nothing     ' card già servita, non riletta finché resta nel campo
+        Private servedId As String = Nothing     ' in stand-alone: card già registrata nel log
         Private lastId As UInteger
         Private readBuffer(16 * 48 - 1) As Byte
         Private pn532On As Boolean = True
@@ -179,11 +178,9 @@ Namespace HID
         Private Sub advance()
             Dim id As String = cardInField()
             If id Is Nothing Then servedId = Nothing : Return
-            If opReset Then servedId = Nothing : opReset = False
-            If id = servedId Then Return
             If Not remote Then
+                If id <> servedId Then appendLog(id)
                 servedId = id
-                appendLog(id)
                 Return
             End If
             If pending = 0 Then Return
@@ -223,7 +220,12 @@ Namespace HID
                         done(rErrorAuth, 10, 15)
                     End If
             End Select
-            servedId = id
+        End Sub
+
+        '''<summary>Azzera il timer di presenza: dimentica la card letta prima.</summary>
+        Private Sub clearRead()
+            lastId = 0
+            Array.Clear(readBuffer, 0, readBuffer.Length)
         End Sub
 
         Private Sub done(ByVal result As Byte, ByVal command As Byte, ByVal stepPn532 As Byte)
@@ -335,7 +337,7 @@ Namespace HID
                     If p(0) > p(1) OrElse p(1) > 15 Then
                         r.Add(rWriteError)
                     Else
-                        opReset = p(2) = 1
+                        If p(2) = 1 Then clearRead()
                         r.Add(start(cmd, New Byte() {p(0), p(1)}, rStartRead))
                     End If
                 Case cmdTempKey
@@ -377,7 +379,7 @@ Namespace HID
                     r.Add(currentStatus())
                     r.AddRange(BitConverter.GetBytes(lastId))
                 Case cmdStartReadId
-                    opReset = p(0) = 1
+                    If p(0) = 1 Then clearRead()
                     r.Add(start(cmd, Nothing, rStartReadId))
                 Case cmdRelease
                     Dim t() As Byte = releaseTable()
