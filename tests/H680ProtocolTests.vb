@@ -144,11 +144,27 @@ Public Class H680ProtocolTests
         For i As Integer = 0 To data.Length - 1
             data(i) = CByte(i Mod 251)
         Next
-        exchange(h, MainCommand.writeSetupDataRam, Sub(x) x.setWriteSetupDataRam(50, 290, data))
+        ' 237 bytes: command, address, size and data fill three frames and 62 bytes of a fourth.
+        exchange(h, MainCommand.writeSetupDataRam, Sub(x) x.setWriteSetupDataRam(50, 287, data))
         Dim res As RemoteResultStatus, back() As Byte = Nothing
-        Dim p As Packet = exchange(h, MainCommand.readSetupDataRam, Sub(x) x.setReadSetupDataRam(50, 240))
+        Dim p As Packet = exchange(h, MainCommand.readSetupDataRam, Sub(x) x.setReadSetupDataRam(50, 237))
         Assert.Equal(Packet.ReadSetupDataRamResponse.validMessage, p.getReadSetupDataRam(res, back))
-        Assert.Equal(data.Skip(50).Take(240).ToArray(), back)
+        Assert.Equal(data.Skip(50).Take(237).ToArray(), back)
+    End Sub
+
+    <Fact>
+    Public Sub CardKeyChangesOnlyWithTheOldKey()
+        presentCard("0000ABCD")
+        Dim h As H680Communication = openReader()
+        exchange(h, MainCommand.remoteMode, Sub(x) x.setDataMessageRemoteMode("Chiavi", ""))
+        Dim res As RemoteResultStatus, succ As Packet.WriteBlockDataResult
+        Dim fac As String = "FFFFFFFFFFFF", user As String = "A1B2C3D4E5F6"
+        exchange(h, MainCommand.writeBlockKey, Sub(x) x.setWriteKeyCard(RangeCardSectors.Sector_2, fac, user, fac, fac)).getWriteKeyCard(res, succ)
+        Assert.Equal(RemoteResultStatus.REMOTE_RESULT_WRITE_OK, res)
+        exchange(h, MainCommand.writeBlockKey, Sub(x) x.setWriteKeyCard(RangeCardSectors.Sector_2, fac, fac, fac, fac)).getWriteKeyCard(res, succ)
+        Assert.Equal(RemoteResultStatus.REMOTE_RESULT_ERROR_AUTH, res)
+        exchange(h, MainCommand.writeBlockKey, Sub(x) x.setWriteKeyCard(RangeCardSectors.Sector_2, user, fac, fac, fac)).getWriteKeyCard(res, succ)
+        Assert.Equal(RemoteResultStatus.REMOTE_RESULT_WRITE_OK, res)
     End Sub
 
     <Fact>
