@@ -34,7 +34,8 @@ Public Class EntryPoint
 
         'database dell'applicazione, ripristinato dalla risorsa se manca
         If ShareData.dbGestione.openApplicationDb() <> GestioneDb.OpenApplicationDbMessage.fileOpened Then
-            MessageBox.Show(ShareData.dbGestione._getErrorMessage.Message, "Errore database applicazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Dim appError As Exception = ShareData.dbGestione._getErrorMessage
+            MessageBox.Show(If(appError Is Nothing, "dbFile.sdf", appError.Message), "Errore database applicazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         Me.Location = ShareData.dbGestione.getLocation()
         Me.Size = ShareData.dbGestione.getSize()

@@ -759,7 +759,7 @@ Partial Public Class GestioneDb
         If errorFile = False Then
             ' The embedded resource name is prefixed with the assembly name. With an assembly
             ' named App, this looks for "App.dbFile.sdf" and writes it out as dbFile.
-            Dim nameFile As String = String.Format("{0}.{1}", My.Application.Info.AssemblyName, dbFile)
+            Dim nameFile As String = String.Format("{0}.{1}", System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, dbFile)
             Dim getMessage As DataUtility.ExtractData.EsportaRisorsaFromProjectMessage = Me.myUt.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), nameFile, dbFile)
             ' On expOkay the empty branch lets execution continue to opening the restored file.
             If getMessage = DataUtility.ExtractData.EsportaRisorsaFromProjectMessage.fileCreated Then

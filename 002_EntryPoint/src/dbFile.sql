@@ -2,12 +2,12 @@
 -- La build lo trasforma nella risorsa incorporata dbFile.sdf, che GestioneDb.openApplicationDb ripristina.
 CREATE TABLE KeyValue (IdKey nvarchar(20) PRIMARY KEY, Value nvarchar(255));
 INSERT INTO KeyValue VALUES ('defLang', '0');
-INSERT INTO KeyValue VALUES ('dbUser', NULL);
-INSERT INTO KeyValue VALUES ('posX', NULL);
-INSERT INTO KeyValue VALUES ('posY', NULL);
-INSERT INTO KeyValue VALUES ('dimX', NULL);
-INSERT INTO KeyValue VALUES ('dimY', NULL);
-INSERT INTO KeyValue VALUES ('urlDevice', NULL);
+INSERT INTO KeyValue VALUES ('dbUser', '');
+INSERT INTO KeyValue VALUES ('posX', '');
+INSERT INTO KeyValue VALUES ('posY', '');
+INSERT INTO KeyValue VALUES ('dimX', '');
+INSERT INTO KeyValue VALUES ('dimY', '');
+INSERT INTO KeyValue VALUES ('urlDevice', '');
 
 CREATE TABLE ListCountry (Istat nvarchar(6) PRIMARY KEY, Comune nvarchar(100), Provincia nvarchar(2), Regione nvarchar(50),
     Prefisso nvarchar(5), Cap nvarchar(5), CodFisco nvarchar(4), Abitanti int, Link nvarchar(255));
