@@ -8,11 +8,16 @@ Imports Packet = H680Protocol.H680Communication.H680Packet
 ''' 006 against the simulated reader of the HidDLL stand-in; each test has its own reader folder.
 ''' </summary>
 Public Class H680ProtocolTests
+    Implements IDisposable
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "h680test_" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(dir)
         Environment.SetEnvironmentVariable("HIDDLL_DIR", dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(dir, True)
     End Sub
 
     Private Sub presentCard(ByVal id As String)
