@@ -58,6 +58,8 @@ Public Class EntryPoint
     End Sub
 
     Private Sub EntryPoint_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Le finestre figlie annullano la propria chiusura per nascondersi: il programma si chiude comunque.
+        e.Cancel = False
         ShareData.dbGestione.setLocation(Me.Location)
         ShareData.dbGestione.setSize(Me.Size)
         ShareData.dbGestione.closeAllDbConnection()
