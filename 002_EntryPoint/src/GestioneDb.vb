@@ -668,7 +668,7 @@ Partial Public Class GestioneDb
         Me.dbUser.closeConnectionDB()   'chiudo eventualmente un database aperto con altro file
         Me.dbUser._pathFile = url
         Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.NewDb)
-        ' noDataConfigurationFindFromFile is the only result that leads to creating the file.
+        ' loadCompletedNoErrors is the only result that leads to creating the file.
         If getMessage = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
             'file da creare
             Dim getMessageDb As DbSdf.CreateNewDbMessage = Me.dbUser.createNewDB()
@@ -735,7 +735,7 @@ Partial Public Class GestioneDb
         Return Me.dbUser.closeConnectionDB()
     End Function
     ''' <summary>
-    ''' Returns True only when FileUtility reports fileFound. Any other result stores myUt's error
+    ''' Returns True only when FileUtility reports filePreset. Any other result stores myUt's error
     ''' in errorMessage.
     ''' </summary>
     Public Function isExist(ByVal value As String) As Boolean
@@ -761,7 +761,7 @@ Partial Public Class GestioneDb
             ' named App, this looks for "App.dbFile.sdf" and writes it out as dbFile.
             Dim nameFile As String = String.Format("{0}.{1}", System.Reflection.Assembly.GetExecutingAssembly().GetName().Name, dbFile)
             Dim getMessage As DataUtility.ExtractData.EsportaRisorsaFromProjectMessage = Me.myUt.EsportaRisorsaFromProject(System.Reflection.Assembly.GetExecutingAssembly(), nameFile, dbFile)
-            ' On expOkay the empty branch lets execution continue to opening the restored file.
+            ' On fileCreated the empty branch lets execution continue to opening the restored file.
             If getMessage = DataUtility.ExtractData.EsportaRisorsaFromProjectMessage.fileCreated Then
             Else
                 errorMessage = myUt.errorDataMessage
@@ -771,7 +771,7 @@ Partial Public Class GestioneDb
         dbApplication._pathFile = dbFile
         Dim getMessageFile As DbSdf.LoadDataConfigurationMessage = Me.dbApplication.loadDataConfiguration(DbSdf.LoadDataFilter.OpenDb)
         ' A connection is attempted only when loadDataConfiguration reports
-        ' noDataConfigurationFindFromFile. Every other result ends as fileNotOpened.
+        ' loadCompletedNoErrors. Every other result ends as fileNotOpened.
         If getMessageFile = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
             Dim getMessageConnect As DbSdf.OpenConnectionDbMessage = Me.dbApplication.openConnectionDB()
             If getMessageConnect = DbSdf.OpenConnectionDbMessage.openOk Then

@@ -53,7 +53,7 @@ Partial Public Class OnlySetup
         ' ClassListRemove takes Edit's logic. The call comes after all of Edit's updates.
         logisticsTabCalendar.sameDataLogic(0, ClassListEdit, ClassListRemove)
         ' readEnable and historicEnable are not renewed, so Save reuses Edit's state 2 setting
-        ' (CanRead False). Save gets updates for states 2 to 4 only.
+        ' (EnabledProperty False). Save gets updates for states 2 to 4 only.
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         executeEnable = New Properties
@@ -77,7 +77,7 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         readEnable = New Properties
         readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
-        ' FieldLenght is set to an empty string in states 2 and 3 only.
+        ' TextProperty is set to an empty string in states 2 and 3 only.
         readEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
@@ -111,8 +111,8 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         ' readEnable and executeEnable are not renewed here, so Credit and overbooking reuse the
-        ' description block's objects. In state 2 they get CanRead False and an empty
-        ' FieldDefault.
+        ' description block's objects. In state 2 they get EnabledProperty False and an empty
+        ' TextProperty.
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "0")
@@ -168,7 +168,7 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(4, executeEnable)
         readEnable = New Properties
         readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
-        ' MinValue is a flag here: False in state 2 and True in state 3.
+        ' CheckedProperty is a flag here: False in state 2 and True in state 3.
         readEnable.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
@@ -186,7 +186,7 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(5, operatEnable)
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         ' From here readEnable and executeEnable stay the EnDis objects. This writeEnable
-        ' (MinValue False) is passed for Start, End, Out1 and Out2 alike; only the state 5 and 6
+        ' (CheckedProperty False) is passed for Start, End, Out1 and Out2 alike; only the state 5 and 6
         ' slot changes per field.
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)

@@ -154,8 +154,8 @@ Partial Public Class OnlySetup
         End With
         '------------------------------------------------------------------------'
         readerGetData = New GraficLogic.Properties
-        ' The service combo is bound through SelectedItem, not Text, so the value read and written
-        ' is the selected list item.
+        ' The service combo is bound through SelectedIndex, not Text, so the value read and written
+        ' is the selected index.
         readerGetData.addProperty(GraficLogic.Properties.ManProperties.SelectedIndexProperty, GraficLogic.Properties.GetSet.GetP, 3, storeReaderData)
 
         readerSetData = New GraficLogic.Properties

@@ -107,9 +107,9 @@ Module ShareCommunicationDev
         Return False
     End Function
     ''' <summary>
-    ''' Returns the raw status from the reply. ParamToSmall also comes back when there is no
+    ''' Returns the raw status from the reply. REMOTE_RESULT_STOP also comes back when there is no
     ''' connection or the reply cannot be parsed, so callers cannot tell those cases from a real
-    ''' ParamToSmall reply.
+    ''' REMOTE_RESULT_STOP reply.
     ''' </summary>
     Function isWriteCard() As HidDataProtocol.RemoteResultStatus
         If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
@@ -158,7 +158,7 @@ Module ShareCommunicationDev
 
     End Function
     ''' <summary>
-    ''' Returns True whenever the reply parses, whether or not the status is ReadCardSectors. Timer
+    ''' Returns True whenever the reply parses, whether or not the status is REMOTE_RESULT_READ_OK. Timer
     ''' ClearTimerPresenceCard.reset is always sent with the range.
     ''' </summary>
     Function readSector(ByVal sector1 As HidDataProtocol.RangeCardSectors, ByVal sector2 As HidDataProtocol.RangeCardSectors) As Boolean
@@ -271,7 +271,7 @@ Module ShareCommunicationDev
     End Function
 
     ''' <summary>
-    ''' True only when the reader reports SdCardOk. Status starts as WaitStart, so a reply that
+    ''' True only when the reader reports SD_READY. Status starts as SD_NO_PRESENCE, so a reply that
     ''' leaves it unset reads as not ready.
     ''' </summary>
     Public Function isSdCardReady() As Boolean
@@ -304,7 +304,7 @@ Module ShareCommunicationDev
             p = H680Protocol.H680Communication.getPacketCommand(cmd)
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
-            ' Status starts as a value other than CardEmptyTotaly, so a reply that leaves it unset
+            ' Status starts as a value other than SD_READY, so a reply that leaves it unset
             ' gives False.
             Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
             Dim res As H680Communication.H680Packet.GetStatusSdCardResponse = p.getCleanLogFile(status)

@@ -81,7 +81,7 @@ Module SqlTBComponent
                     i = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)
                     Return i
             End Select
-            ' Any other script result also reports excuteSuccesfull, even though nothing was
+            ' Any other script result also reports executeNonQueryOk, even though nothing was
             ' executed.
             Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
         End With
@@ -89,7 +89,7 @@ Module SqlTBComponent
     End Function
     ''' <summary>
     ''' vls follows the _AllColumnsName order. Like the insert, any script result other than
-    ''' sqlDataUpdated returns excuteSuccesfull without executing anything.
+    ''' SqlScriptUpdateCompleted returns executeNonQueryOk without executing anything.
     ''' </summary>
     Public Function updateComponent(ByRef vls() As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
 

@@ -100,7 +100,7 @@ Module SqlTBDataSdLog
 
     End Function
     ''' <summary>
-    ''' This removes every entry of one event, not a single row. Any script result except sqlError
+    ''' This removes every entry of one event, not a single row. Any script result except TableDataNotValid
     ''' runs the delete.
     ''' </summary>
     Public Function remDataSdLog(ByRef idSdLog As String) As Boolean

@@ -47,7 +47,7 @@ Module SqlTBEventSdLog
             data = New String() {id}
             aryColumnsName = New String() {"Id"}
             ssqlS.loadDataIntoTableForGenericSqlCommand(aryColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
-            ' Any script result except sqlError runs the delete.
+            ' Any script result except TableDataNotValid runs the delete.
             Select Case ssqlS.sqlDeleteScript
                 Case Is <> SqlScript.SqlDeleteScriptMessage.TableDataNotValid
                     c = ShareData.dbGestione._userDB.executeNonQuery(ssqlS.sqlScript)

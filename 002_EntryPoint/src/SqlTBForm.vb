@@ -54,8 +54,8 @@ Module SqlTBForm
     End Class
 
     ''' <summary>
-    ''' vls is ordered as Id, Name. Any script result other than sqlDataUpdated returns
-    ''' excuteSuccesfull without inserting anything.
+    ''' vls is ordered as Id, Name. Any script result other than SqlScriptInsertCompleted returns
+    ''' executeNonQueryOk without inserting anything.
     ''' </summary>
     Public Function addNewForm(ByRef vls() As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
 
@@ -79,8 +79,8 @@ Module SqlTBForm
 
     End Function
     ''' <summary>
-    ''' vls is ordered as Id, Name. As with the insert, a result other than sqlDataUpdated returns
-    ''' excuteSuccesfull without running anything.
+    ''' vls is ordered as Id, Name. As with the insert, a result other than SqlScriptUpdateCompleted returns
+    ''' executeNonQueryOk without running anything.
     ''' </summary>
     Public Function updateForm(ByRef vls() As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
 
