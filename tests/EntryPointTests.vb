@@ -50,6 +50,7 @@ Public Class EntryPointTests : Implements IDisposable
     End Function
 
     Private Sub finish(main As Program.EntryPoint)
+        Program.ShareData.h680P.disableHandler()
         main.Close()
         main.Dispose()
         Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
@@ -107,6 +108,39 @@ Public Class EntryPointTests : Implements IDisposable
         Dim main As Program.EntryPoint = start()
         Assert.Single(Program.ShareData.deviceAttachedList)
         Assert.Equal(16, Program.ShareData.sectList.Length)
+        finish(main)
+    End Sub
+
+    Private Sub pumpUntil(done As Func(Of Boolean))
+        Dim limit As DateTime = DateTime.Now.AddSeconds(5)
+        While Not done() AndAlso DateTime.Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    Private Sub PutIntoMailbox(ByRef message As GlobalEvents.Envelope)
+        If message.isMessageForMe(Program.ShareData.DataCommandMessage.ConnDevices) Then
+            SyncLock messages
+                messages.Add("ConnDevices")
+            End SyncLock
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub UnpluggedAndPluggedReaderLeavesAndRejoinsTheList()
+        Program.ShareData.deviceAttachedList.Clear()
+        Dim main As Program.EntryPoint = start()
+        AddHandler Program.ShareData.PostMan.PutIntoMailbox, AddressOf PutIntoMailbox
+        File.WriteAllText(Path.Combine(folder, "unplugged"), "")
+        pumpUntil(Function() Program.ShareData.deviceAttachedList.Count = 0)
+        Assert.Empty(Program.ShareData.deviceAttachedList)
+        File.Delete(Path.Combine(folder, "unplugged"))
+        pumpUntil(Function() Program.ShareData.deviceAttachedList.Count = 1)
+        Assert.Single(Program.ShareData.deviceAttachedList)
+        ' Each change reaches the open screens as a ConnDevices envelope.
+        pumpUntil(Function() messages.Count = 2)
+        Assert.Equal(New String() {"ConnDevices", "ConnDevices"}, messages.ToArray())
         finish(main)
     End Sub
 

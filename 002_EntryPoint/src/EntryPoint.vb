@@ -74,10 +74,13 @@ Public Class EntryPoint
         sendConnDevices()
     End Sub
 
+    ''' <summary>
+    ''' H680Communication riporta un lettore tolto solo se risponde ancora: l'elenco diventa quello
+    ''' dei lettori che rispondono ora.
+    ''' </summary>
     Private Sub h680P_myDeviceRemoved(ByRef hid As List(Of H680Protocol.H680DevInfo))
-        For Each dev As H680Protocol.H680DevInfo In hid
-            ShareData.deviceAttachedList.Remove(dev)
-        Next
+        ShareData.deviceAttachedList.Clear()
+        ShareData.deviceAttachedList.AddRange(ShareData.h680P.FindTheHid())
         sendConnDevices()
     End Sub
 
