@@ -54,6 +54,7 @@ Public Class EntryPoint
         AddHandler ShareData.h680P.myDeviceRemoved, AddressOf h680P_myDeviceRemoved
         ShareData.h680P.enableHandler()
         ShareData.deviceAttachedList.AddRange(ShareData.h680P.FindTheHid())
+        openReader()
         ShareData.loadSectorList()
     End Sub
 
@@ -71,6 +72,7 @@ Public Class EntryPoint
         For Each dev As H680Protocol.H680DevInfo In hid
             If Not ShareData.deviceAttachedList.Contains(dev) Then ShareData.deviceAttachedList.Add(dev)
         Next
+        openReader()
         sendConnDevices()
     End Sub
 
@@ -81,7 +83,15 @@ Public Class EntryPoint
     Private Sub h680P_myDeviceRemoved(ByRef hid As List(Of H680Protocol.H680DevInfo))
         ShareData.deviceAttachedList.Clear()
         ShareData.deviceAttachedList.AddRange(ShareData.h680P.FindTheHid())
+        openReader()
         sendConnDevices()
+    End Sub
+
+    ''' <summary>
+    ''' La ricerca lascia chiuso il lettore gestito (l'ultimo trovato): si riapre per i comandi delle finestre.
+    ''' </summary>
+    Private Sub openReader()
+        If ShareData.deviceAttachedList.Count > 0 Then ShareData.h680P.openConnection()
     End Sub
 
     ''' <summary>
