@@ -1,12 +1,40 @@
 ''' <summary>
 ''' Legge l'orologio del lettore e lo imposta all'ora del PC.
 ''' </summary>
-Partial Public Class ConfigureClock
-    Inherits System.Windows.Forms.Form
+Public Class ConfigureClock
 
-    Public Sub New()
-        Me.Text = "Orologio lettore"
-        Me.Icon = My.Resources.Resources.configure
+    ''' <summary>
+    ''' Legge l'orologio del lettore; senza connessione avvisa soltanto.
+    ''' </summary>
+    Private Sub loadClock()
+        Dim clock As DateTime
+        clockPc.Text = DateTime.Now.ToString
+        If ShareData.h680P.getConnectionState <> H680Protocol.H680Communication.ConnectionMessageState.connectionOpened Then
+            clockReader.Clear()
+            MessBoxReader.connectionNotValid()
+        ElseIf ShareCommunicationDev.getRealTimeClock(clock) Then
+            clockReader.Text = clock.ToString
+        Else
+            clockReader.Clear()
+        End If
+    End Sub
+
+    Private Sub readClock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles readClock.Click
+        loadClock()
+    End Sub
+
+    ''' <summary>
+    ''' Il lettore prende l'ora del PC, poi si rilegge.
+    ''' </summary>
+    Private Sub setClock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setClock.Click
+        ShareCommunicationDev.setRealTimeClock(DateTime.Now)
+        loadClock()
+    End Sub
+
+    Private Sub ConfigureClock_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then
+            loadClock()
+        End If
     End Sub
 
     ''' <summary>
@@ -17,5 +45,9 @@ Partial Public Class ConfigureClock
             e.Cancel = True
             Me.Visible = False
         End If
+    End Sub
+
+    Private Sub closeClock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeClock.Click
+        Me.Visible = False
     End Sub
 End Class

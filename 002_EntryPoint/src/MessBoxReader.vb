@@ -91,6 +91,16 @@ Module MessBoxReader
         MessageBox.Show(Message, Caption, Buttons, Icon)
     End Sub
 
+    Public Sub sdCardNotReady()
+        MessageBox.Show("Scheda SD del lettore non pronta: log non scaricato.", "Scheda SD", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+#End Region
+
+#Region " Firmware "
+    Public Sub fileNotFirmware()
+        MessageBox.Show("Il file scelto non e' un aggiornamento per il lettore.", "File non valido", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
 #End Region
 
 End Module

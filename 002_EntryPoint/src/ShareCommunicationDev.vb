@@ -248,10 +248,9 @@ Module ShareCommunicationDev
         Return False
     End Function
     ''' <summary>
-    ''' True when the log-info reply parses. The SD card state and the log count it returns are not
-    ''' passed to the caller.
+    ''' True when the log-info reply parses; count takes the size in bytes of the log file.
     ''' </summary>
-    Function startReadDataLog() As Boolean
+    Function startReadDataLog(ByRef count As UInt32) As Boolean
         If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
             Dim cmd As HidDataProtocol.MainCommand = HidDataProtocol.MainCommand.getReadInfoFileLog
             Dim p As H680Communication.H680Packet
@@ -259,7 +258,6 @@ Module ShareCommunicationDev
             p.setGetInfoFileLog()
             Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
             Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
-            Dim count As UInt32
             Dim stateSdCard As H680Protocol.HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
             Dim result As H680Communication.H680Packet.ReadInfoFileLogResponse = p.getReadInfoFileLog(stateSdCard, count)
 
@@ -314,6 +312,151 @@ Module ShareCommunicationDev
                 End If
             End If
 
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Scarica len byte del log da posStart: readDataLog prepara il blocco, transferDataLog lo
+    ''' trasferisce. Nothing quando non c'e' connessione o la risposta non e' valida.
+    ''' </summary>
+    Function transferDataLog(ByVal posStart As UInt32, ByVal len As Byte) As Char()
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.readDataLog)
+            p.setReadDataLogger(posStart, len)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.transferDataLog)
+            sendMess = h680P.sendPacket(p)
+            receiveMess = h680P.receivePacket(p)
+            Dim status As HidDataProtocol.StatusSdCard = HidDataProtocol.StatusSdCard.SD_NO_PRESENCE
+            Dim dataLog() As Char = Nothing
+            If p.getTransferDataLog(status, dataLog) = H680Communication.H680Packet.TransferDataLogResponse.validMessage Then
+                If status = HidDataProtocol.StatusSdCard.SD_READY Then
+                    Return dataLog
+                End If
+            End If
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Scrive nella RAM di setup del lettore i byte di value da inizio a fine (escluso).
+    ''' </summary>
+    Function writeSetupDataRam(ByVal inizio As UInt16, ByVal fine As UInt16, ByRef value() As Byte) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.writeSetupDataRam)
+            p.setWriteSetupDataRam(inizio, fine, value)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            If p.getWriteSetupDataRam(result) = H680Communication.H680Packet.WriteSetupDataRamResponse.validMessage Then
+                Return result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK
+            End If
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Legge len byte (al piu' 248) della RAM di setup da inizio; Nothing se la risposta non e' valida.
+    ''' </summary>
+    Function readSetupDataRam(ByVal inizio As UInt16, ByVal len As UInt16) As Byte()
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.readSetupDataRam)
+            p.setReadSetupDataRam(inizio, len)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim data() As Byte = Nothing
+            If p.getReadSetupDataRam(result, data) = H680Communication.H680Packet.ReadSetupDataRamResponse.validMessage Then
+                Return data
+            End If
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Salva nella flash del lettore il setup che ha nella RAM.
+    ''' </summary>
+    Function saveSetupFlash() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.saveSetupFlash)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            If p.getSaveSetupFlash(result) = H680Communication.H680Packet.SaveSetupFlashResponse.validMessage Then
+                Return result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK
+            End If
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Imposta l'orologio del lettore.
+    ''' </summary>
+    Function setRealTimeClock(ByVal clock As DateTime) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.setRealTimeClock)
+            p.setDataTimeClock(clock)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Return p.getSetDataTimeClockMessage(result) = H680Communication.H680Packet.SetDataTimeClockMessage.validMessage
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Legge in clock l'orologio del lettore.
+    ''' </summary>
+    Function getRealTimeClock(ByRef clock As DateTime) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.getRealTimeClock)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Return p.getGetDataTimeClockMessage(clock, result) = H680Communication.H680Packet.GetDataTimeClockMessage.validMessage
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Invia al lettore i byte di value da inizio a fine (escluso), all'indirizzo inizio.
+    ''' </summary>
+    Function sendFirmware(ByVal inizio As UInt32, ByVal fine As UInt32, ByRef value() As Byte) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.sendFirmware)
+            p.setUpdateFirmware(0, inizio, fine, value)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            If p.getStatusSendFirmware(result) = H680Communication.H680Packet.GetStatusSendFirmwareResponse.validMessage Then
+                Return result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK
+            End If
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Chiede al lettore di installare il firmware ricevuto.
+    ''' </summary>
+    Function startUpdate() As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.startUpdate)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            If p.getStatusStartUpdate(result) = H680Communication.H680Packet.GetStatusStartUpdateResponse.validMessage Then
+                Return result = HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_WRITE_OK
+            End If
         End If
         Return False
     End Function

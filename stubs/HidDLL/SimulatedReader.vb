@@ -10,7 +10,8 @@
 '              made on first presentation with the id in sector 0 block 0.
 '   unplugged  when this file exists the reader is unplugged (not found, not opened).
 '   nosd       when this file exists the reader has no SD card.
-'   flash.bin  the setup saved to flash; sdlog.txt the SD log (one line per card read).
+'   flash.bin  the setup saved to flash; sdlog.txt the SD log (one line per card read in stand-alone:
+'              date time;reader;card id;credit;rule;1 when the rule is enabled in the setup).
 Imports System.IO
 Imports System.Text
 
@@ -43,6 +44,8 @@ Namespace HID
         Private Const sdNoPresence As Byte = 0, sdReady As Byte = 4, sdStartReadLog As Byte = 7
         ' Offsets nel setup (come li dispone la libreria RfidSetup): id_reader 0-1, id_plant 4-7, big-endian
         Private Const posIdReader As Integer = 0, posIdPlant As Integer = 4
+        ' sect_block_work all'8; rule[0] al 393, 31 byte per regola, enabled dopo i 16 della descrizione
+        Private Const posSectWork As Integer = 8, posRules As Integer = 393, lenRule As Integer = 31
 
         Private Shared readers As New Dictionary(Of String, SimulatedReader)
 
@@ -259,9 +262,19 @@ Namespace HID
             Return IO.Path.Combine(folder(), "sdlog.txt")
         End Function
 
+        ''' <summary>
+        ''' Una riga per card letta: data e ora;lettore;id card;credito;regola;esito. Credito (byte
+        ''' 16-19) e regola (byte 20, BCD) vengono dal settore di lavoro della card (sect_block_work
+        ''' del setup); l'esito e' 1 quando quella regola e' abilitata nel setup.
+        ''' </summary>
         Private Sub appendLog(ByVal id As String)
             If sdStatus() <> sdReady Then Return
-            File.AppendAllText(logFile(), String.Format("{0:dd/MM/yyyy HH:mm:ss};{1};{2}" & vbCrLf, clock(), readerId(), id), Encoding.ASCII)
+            Dim card() As Byte = loadCard(id)
+            Dim work As Integer = ((ram(posSectWork) >> 2) And 15) * 48
+            Dim rule As Integer = fromBcd(card(work + 20))
+            Dim ok As Integer = If(rule < 32 AndAlso ram(posRules + rule * lenRule + 16) <> 0, 1, 0)
+            File.AppendAllText(logFile(), String.Format("{0:dd/MM/yyyy HH:mm:ss};{1};{2};{3};{4};{5}" & vbCrLf, clock(), readerId(), id,
+                                                        BitConverter.ToUInt32(card, work + 16), rule, ok), Encoding.ASCII)
         End Sub
 
         Private Function logBytes() As Byte()

@@ -167,7 +167,11 @@ int executeRead(char **m1, char **m2, char **ret, int len, int *type) {
     if (n > len) n = len;
     if (n * 2 > (int)strlen(*ret)) n = strlen(*ret) / 2;
     to_hex(src, n, *ret);
-    if (*m2 != NULL && (int)strlen(*m2) >= n) { memcpy(*m2, src, n); (*m2)[n] = 0; }
+    /* Mono hands strings back as UTF-8: a byte above 127 alone is not one, so it goes as '?' */
+    if (*m2 != NULL && (int)strlen(*m2) >= n) {
+        for (i = 0; i < n; i++) (*m2)[i] = src[i] < 0x80 ? (char)src[i] : '?';
+        (*m2)[n] = 0;
+    }
     *type = f->type;
     error_code = 0;
     return n;
