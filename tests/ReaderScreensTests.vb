@@ -34,6 +34,8 @@ Public Class ReaderScreensTests : Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
         closer.Stop()
+        ' The reader watch of this start stays behind: it must not reach later starts.
+        Program.ShareData.h680P.disableHandler()
         Program.ShareData.h680P.closeConnection()
         main.Close()
         main.Dispose()
