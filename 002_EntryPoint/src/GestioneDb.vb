@@ -640,8 +640,8 @@ Partial Public Class GestioneDb
     Private myUt As DataUtility.ExtractData = New DataUtility.ExtractData
     ''' <summary>
     ''' Holds the last failure stored by isExist, openUserDb or openApplicationDb. This file assigns
-    ''' it only on failure paths and does not clear it after a later success, so check the return
-    ''' value before reading it.
+    ''' it only on failure paths and does not clear it after a later success (newDbUser alone
+    ''' clears it, as it shows its own messages), so check the return value before reading it.
     ''' </summary>
     Private errorMessage As Exception
 
@@ -667,6 +667,7 @@ Partial Public Class GestioneDb
         ' Any file already open through dbUser is closed before _pathFile is replaced.
         Me.dbUser.closeConnectionDB()   'chiudo eventualmente un database aperto con altro file
         Me.dbUser._pathFile = url
+        errorMessage = Nothing
         Dim getMessage As DbSdf.LoadDataConfigurationMessage = Me.dbUser.loadDataConfiguration(DbSdf.LoadDataFilter.NewDb)
         ' loadCompletedNoErrors is the only result that leads to creating the file.
         If getMessage = DbSdf.LoadDataConfigurationMessage.loadCompletedNoErrors Then
@@ -709,8 +710,8 @@ Partial Public Class GestioneDb
     End Function
     ''' <summary>
     ''' Opens an existing user database at url. Returns openError both when reading the
-    ''' configuration gives another result and when the connection does not open. In this method,
-    ''' only the first case assigns errorMessage.
+    ''' configuration gives another result and when the connection does not open. Both cases
+    ''' assign errorMessage.
     ''' </summary>
     Public Function openUserDb(ByRef url As String) As OpenUserDbMessage
         ' Any file already open through dbUser is closed before _pathFile is replaced.
@@ -724,6 +725,7 @@ Partial Public Class GestioneDb
                 'tutto ok
                 Return OpenUserDbMessage.openOk
             Else
+                errorMessage = Me.dbUser._getErrorMessage
                 Return OpenUserDbMessage.openError
             End If
         Else

@@ -70,7 +70,7 @@ Public Class ManDbFile
             ' folder C:\Data and name test give C:\Data\test.
             toolsUrlDB.Text &= "\" & ShareForms._nameFormDb._nameFormDBTextlNameValue
             ' On success urlSave is set, so Ok opens the new file. On failure the box goes back to
-            ' the path in use.
+            ' the path in use and that file is opened again.
             ShareData.dbGestione._userDB.closeConnectionDB()
             result = ShareData.dbGestione.newDbUser(toolsUrlDB.Text)
             resultlud = result
@@ -82,6 +82,7 @@ Public Class ManDbFile
                     MessageBox.Show(ShareData.dbGestione._getErrorMessage.Message(), "Errore Db!!", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 toolsUrlDB.Text = ShareData.dbGestione.getUserDbPath
+                ShareData.dbGestione.openUserDb(toolsUrlDB.Text)
             End If
         Else
             toolsUrlDB.Text = ShareData.dbGestione.getUserDbPath
@@ -173,19 +174,22 @@ Public Class ManDbFile
         If save(SavePosition.urlSave) Then
             'carica il nuovo db
             ShareData.dbGestione._userDB.closeConnectionDB()
-            ShareData.dbGestione.setUserDbPath(toolsUrlDB.Text)
             Dim result As Boolean
             result = CBool(ShareData.dbGestione.openUserDb(toolsUrlDB.Text))
-            ' A converted result of True is treated as failure. The stored error is shown and
-            ' urlSave stays set, so Ok can be retried.
+            ' A converted result of True is treated as failure. The stored error is shown, the file
+            ' in use is opened again and urlSave stays set, so Ok can be retried.
             If result Then
                 MessageBox.Show(ShareData.dbGestione._getErrorMessage.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ShareData.dbGestione.openUserDb(ShareData.dbGestione.getUserDbPath)
                 Exit Sub
             End If
             If Not checkOpenDb() Then
                 ShareData.dbGestione._userDB.closeConnectionDB()
+                ShareData.dbGestione.openUserDb(ShareData.dbGestione.getUserDbPath)
                 Exit Sub
             End If
+            ' Stored only once the file is open and checked, so the next start opens it again.
+            ShareData.dbGestione.setUserDbPath(toolsUrlDB.Text)
             ShareData.mainForm.Text = String.Format("{0} file di lavoro: {1}", ShareData.mainForm.nameForm, toolsUrlDB.Text)
             ' Other parts of the application are notified only after the new file is open and the
             ' title is updated. The envelope is loaded, then delivered.

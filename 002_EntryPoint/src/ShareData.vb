@@ -108,7 +108,10 @@ Module ShareData
     Friend tableInfo() As String = {"NomeTabella", "NomeColonna", "PosizioneColonna",
     "ColonnaPredefinita", "ENullo", "TipoDato", "LunghezzaCaratteri", "ChiavePrimaria"}
 
-    Public shareString() As String
+    ''' <summary>
+    ''' Testi dei pulsanti nell'ordine di shareStringValue.
+    ''' </summary>
+    Public shareString() As String = {"&Conferma", "&Chiudi"}
 
     ''' <summary>
     ''' Returns Nothing instead of throwing when the index is out of range or shareString has
