@@ -1,4 +1,4 @@
-Public Class ReportData
+Partial Public Class ReportData
     Implements Reports.ComReport
 
     Private Enum Operation
@@ -185,6 +185,9 @@ Public Class ReportData
         If nM = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError Then
             MessageBox.Show("Errore", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
+            ' Si torna prima alla prima scheda: sotto Mono togliere la scheda selezionata dopo un
+            ' messaggio (query errata) lascia il TabControl con un indice fuori misura.
+            Me.TabReports.SelectedIndex = 0
             Me.TabReports.Controls.RemoveByKey(advReport.Parent.Name)
         End If
 
@@ -192,11 +195,13 @@ Public Class ReportData
 
     Public Function executeQuery(ByRef sql As String) As System.Data.DataTable Implements Reports.ComReport.executeQuery
         Dim ds As DataSet = ShareData.dbGestione._userDB.executeQuery(sql, "tb")
-        ' Only the first table is returned. Callers get Nothing when the query yields no DataSet.
+        ' Only the first table is returned. A query that yields no DataSet (wrong SQL) shows the
+        ' error message and gives an empty table.
         If Not ds Is Nothing Then
             Return ds.Tables(0)
         End If
-        Return Nothing
+        MessageBox.Show("Errore", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Return New DataTable
     End Function
 
     Public Function updateNameReport(ByRef sql As String) As Boolean Implements Reports.ComReport.updateNameReport
@@ -214,7 +219,10 @@ Public Class ReportData
         advReport.sqlReport = Me.querySql.Text
         advReport.report = Me
 
-        TabReportDefault.addNewTabReport(Me.NameReport.Text, Me.querySql.Text)
+        ' L'id del nuovo report va alla sua scheda, cosi' Elimina lo toglie anche dal database.
+        Dim idReport As String = ""
+        TabReportDefault.addNewTabReport(Me.NameReport.Text, Me.querySql.Text, idReport)
+        advReport.idReport = idReport
         Me.NameReport.Clear()
         Me.querySql.Clear()
 

@@ -3,7 +3,7 @@ Module TabReportDefault
     Private ReadOnly idFormMd5 As String = DataUtility.GenerateData.getMD5("TabReports")
 
 
-    Public Function addNewTabReport(ByRef name As String, ByRef sql As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
+    Public Function addNewTabReport(ByRef name As String, ByRef sql As String, ByRef idReport As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage
         'componente form con nome
 
         'IdComponente Unico
@@ -14,6 +14,7 @@ Module TabReportDefault
         ' The report id hashes the first value together with name and sql. That id also keys its
         ' values row.
         idComponent(0) = DataUtility.GenerateData.getMD5({idComponent(0), name, sql})
+        idReport = idComponent(0)
         idComponent(1) = idFormMd5
         idComponent(2) = name
         ' The value field holds the tag "AdvReport" rather than the query.

@@ -1,0 +1,171 @@
+Imports System.IO
+Imports System.Threading
+Imports Xunit
+Imports Program = EntryPoint
+
+''' <summary>
+''' The report screens (issue 10) from the program's start on a working database with users:
+''' ReportData with its AdvReport tabs, ReportTable, LReportLData.
+''' </summary>
+Public Class ReportDataTests : Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "report" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
+    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
+    ' the captions of the message boxes and dialogs the screens open, and what their handlers throw
+    Private ReadOnly messages As New List(Of String)
+    Private ReadOnly errors As New List(Of Exception)
+    Private WithEvents closer As New System.Windows.Forms.Timer With {.Interval = 200}
+    Private main As Program.EntryPoint
+
+    ' a query longer than the 100 characters of ValuesData.ValueData: it is stored in chunks
+    Private Const usersSql As String = "select UserList.Surname, UserList.Name, UserList.Birthday from UserList where UserList.Removed = 0 order by UserList.Surname"
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        Environment.CurrentDirectory = folder
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
+        AddHandler Application.ThreadException, AddressOf handlerError
+        closer.Start()
+        main = start()
+        Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf")))
+        Program.ShareData.dbGestione.setUserDbPath(Path.Combine(folder, "work.sdf"))
+        addUser("u1", "Rossi", "Mario")
+        addUser("u2", "Bianchi", "Laura")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        closer.Stop()
+        RemoveHandler Application.ThreadException, AddressOf handlerError
+        finish()
+        Program.ShareData.dbGestione.closeAllDbConnection()
+        Environment.CurrentDirectory = oldDirectory
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
+        Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub handlerError(sender As Object, e As ThreadExceptionEventArgs)
+        errors.Add(e.Exception)
+    End Sub
+
+    ''' <summary>Closes message boxes and the print dialog, keeping their captions.</summary>
+    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm" Then
+                messages.Add(f.Text)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Function start() As Program.EntryPoint
+        Dim m As New Program.EntryPoint
+        m.Show()
+        Application.DoEvents()
+        Return m
+    End Function
+
+    Private Sub finish()
+        main.Close()
+        main.Dispose()
+        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+    End Sub
+
+    Private Sub addUser(id As String, surname As String, name As String)
+        Dim data() As String = {id, "", surname, name, "True", "", "01/01/1980", "", "", "", "", "", "False", "False", "False", "", "", "", "False"}
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBUserList.addNewUser(data))
+    End Sub
+
+    ''' <summary>The Reports screen as the menu opens it.</summary>
+    Private Function openReports() As Program.ReportData
+        main.MenuReportData.PerformClick()
+        Return main.MdiChildren.OfType(Of Program.ReportData).Single
+    End Function
+
+    ''' <summary>Stores a new report through the Gen. Report tab, as the user does.</summary>
+    Private Sub storeReport(reports As Program.ReportData, name As String, sql As String)
+        reports.NameReport.Text = name
+        reports.querySql.Text = sql
+        reports.AddNewReport.PerformClick()
+    End Sub
+
+    ''' <summary>Brings the report's tab forward: the AdvReport runs its query and shows it.</summary>
+    Private Function showTab(reports As Program.ReportData, name As String) As Reports.AdvReport
+        reports.TabReports.SelectedTab = reports.TabReports.TabPages(name)
+        Application.DoEvents()
+        Return reports.TabReports.TabPages(name).Controls.OfType(Of Reports.AdvReport).Single
+    End Function
+
+    Private Function gridNames(adv As Reports.AdvReport) As String()
+        Dim grid = CType(adv.Controls.Find("ListDataView", True)(0), DataGridView)
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Surname").Value)).ToArray
+    End Function
+
+    Private Function storedChunks() As Integer
+        Return Program.ShareData.dbGestione._userDB.executeQuery("select * from ValuesData", "t").Tables(0).Rows.Count
+    End Function
+
+    <Fact>
+    Public Sub StoredReportIsReadBackOnTheNextStartAndRunThroughComReport()
+        storeReport(openReports(), "Utenti", usersSql)
+        ' the query went in 100-character chunks, as long as the ValueData column
+        Assert.Equal(2, storedChunks())
+        finish()
+
+        main = start()
+        Dim reports As Program.ReportData = openReports()
+        Assert.Equal({"Gen. Report", "Utenti"}, reports.TabReports.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray)
+        Dim adv As Reports.AdvReport = showTab(reports, "Utenti")
+        Assert.Equal({"Bianchi", "Rossi"}, gridNames(adv))
+        Assert.Equal("2", CType(adv.Controls.Find("CountElement", True)(0), Label).Text)
+        ' ReportData is the ComReport that ran it
+        Assert.Equal(2, CType(reports, Reports.ComReport).executeQuery(usersSql).Rows.Count)
+        Assert.Empty(messages)
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub ReportWithWrongSqlGetsTheMessageAndCanBeRemoved()
+        Dim reports As Program.ReportData = openReports()
+        storeReport(reports, "Errato", "select Nome from Nessuna")
+        Dim adv As Reports.AdvReport = showTab(reports, "Errato")
+        Assert.Equal({"Errore"}, messages.ToArray)
+        Assert.Empty(errors)
+        Assert.Equal("0", CType(adv.Controls.Find("CountElement", True)(0), Label).Text)
+
+        ' Elimina takes the report just added off the screen and out of the database
+        CType(adv.Controls.Find("ToolStrip2", True)(0), ToolStrip).Items("TrashReport").PerformClick()
+        Application.DoEvents()
+        Assert.False(reports.TabReports.TabPages.ContainsKey("Errato"))
+        Assert.Equal(0, storedChunks())
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub ReportButtonOpensReportTableWithTheReportData()
+        Dim reports As Program.ReportData = openReports()
+        storeReport(reports, "Utenti", usersSql)
+        Dim adv As Reports.AdvReport = showTab(reports, "Utenti")
+        CType(adv.Controls.Find("ToolStrip2", True)(0), ToolStrip).Items("ReportData").PerformClick()
+        Application.DoEvents()
+        Dim table As Reports.ReportTable = Application.OpenForms.OfType(Of Reports.ReportTable).Single
+        Try
+            Dim grid = CType(table.Controls.Find("ReportPrint", True)(0), DataGridView)
+            Assert.Equal("Utenti", table.Text)
+            Assert.Equal({"Bianchi", "Rossi"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Surname").Value)).ToArray)
+        Finally
+            table.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SummaryReportOpensFromTheMenuEmptyAndPrintReachesThePrintDialog()
+        main.MenuLReportLData.PerformClick()
+        Dim summary = main.MdiChildren.OfType(Of Reports.LReportLData).Single
+        Assert.True(summary.Visible)
+        Assert.NotNull(CType(summary.Controls.Find("ReportSumm", True)(0), PictureBox).Image)
+        Assert.Empty(errors)
+        CType(summary.Controls.Find("StripMenu", True)(0), ToolStrip).Items("Print").PerformClick()
+        Assert.Equal({"Print"}, messages.ToArray)
+    End Sub
+End Class
