@@ -66,6 +66,7 @@ Public Class ReportDataTests : Implements IDisposable
     End Function
 
     Private Sub finish()
+        Program.ShareData.h680P.disableHandler()
         main.Close()
         main.Dispose()
         Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
