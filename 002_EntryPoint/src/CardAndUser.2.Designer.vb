@@ -527,6 +527,8 @@ Partial Class CardAndUser
         '
         Me.birthday.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.birthday.Location = New System.Drawing.Point(246, 115)
+        ' Sotto Mono il testo della data vuota porta il carattere di prompt: con lo spazio birthday_TextChanged la vede incompleta.
+        Me.birthday.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.birthday.Mask = "00/00/0000"
         Me.birthday.Name = "birthday"
         Me.birthday.Size = New System.Drawing.Size(200, 26)

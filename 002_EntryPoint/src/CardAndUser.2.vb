@@ -88,6 +88,8 @@ Partial Public Class CardAndUser
         Dim ds As DataSet = SqlTBUserList.selectUser()
         If ds IsNot Nothing Then
             User_List.DataSource = ds.Tables(0)
+            ' La ricerca (ListSNamee_*) filtra in memoria questa stessa tabella.
+            searchTable = ds.Tables(0)
         End If
     End Sub
 
@@ -474,7 +476,7 @@ Partial Public Class CardAndUser
         End If
     End Sub
 
-    Private Sub CardAndUser_VisibleChanged(sender As Object, e As EventArgs)
+    Private Sub CardAndUser_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             ' Each time the form is shown it returns to the first tab. The handler is called
             ' directly because it ignores sender and e.
@@ -483,14 +485,14 @@ Partial Public Class CardAndUser
         End If
     End Sub
 
-    Private Sub CardAndUser_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub CardAndUser_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing only hides the form, so the same instance and its state are reused when it is
         ' shown again.
         e.Cancel = True
         Me.Visible = False
     End Sub
 
-    Private Sub MainTab_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs)
+    Private Sub MainTab_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles MainTab.Selected
         Dim TabP As TabPage = MainTab.SelectedTab
         configTabUser(TabP)
         configTabCard(TabP)
@@ -565,7 +567,7 @@ Partial Public Class CardAndUser
     'user tab code
 
 #Region "NewUserButton"
-    Private Sub NewUser_Click(sender As Object, e As EventArgs)
+    Private Sub NewUser_Click(sender As Object, e As EventArgs) Handles NewUser.Click
         logicUserList.loadDataLogic(0, 2)
         UserTabState = Formstate.NewState
         ListSCity.setSearch(ListSearch.ComandFlags.StartSearch)
@@ -575,7 +577,7 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "EditUser"
-    Private Sub EditUser_Click(sender As Object, e As EventArgs)
+    Private Sub EditUser_Click(sender As Object, e As EventArgs) Handles EditUser.Click
         logicUserList.loadDataLogic(0, 3)
         UserTabState = Formstate.EditState
         startNewEdit()
@@ -583,7 +585,7 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "RemoveUser"
-    Private Sub RemoveUser_Click(sender As Object, e As EventArgs)
+    Private Sub RemoveUser_Click(sender As Object, e As EventArgs) Handles RemoveUser.Click
         Dim currentr As DataGridViewRow = User_List.CurrentRow
         If currentr Is Nothing Then
             ShareMessageBox.userNotSelected()
@@ -609,7 +611,7 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "SaveUser"
-    Private Sub SaveUser_Click(sender As Object, e As EventArgs)
+    Private Sub SaveUser_Click(sender As Object, e As EventArgs) Handles SaveUser.Click
         If checkDataUser() Then
             MessBoxUser.checkDataMessage()
             Exit Sub
@@ -657,7 +659,7 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "TrashUser"
-    Private Sub TrashUser_Click(sender As Object, e As EventArgs)
+    Private Sub TrashUser_Click(sender As Object, e As EventArgs) Handles TrashUser.Click
         UserTabState = Formstate.StartState
         logicUserList.loadDataLogic(0, 1)
         stopNewEdit()
@@ -665,7 +667,7 @@ Partial Public Class CardAndUser
 #End Region
 
 #Region "SearchUser"
-    Private Sub SearchUser_ButtonClick(sender As Object, e As EventArgs)
+    Private Sub SearchUser_ButtonClick(sender As Object, e As EventArgs) Handles SearchUser.Click
         ' The button toggles search mode. Leaving search reloads the full user list and re-enables
         ' NewUser.
         If UserTabState = Formstate.SearchState Then

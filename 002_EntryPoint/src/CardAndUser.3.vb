@@ -39,7 +39,7 @@ Partial Public Class CardAndUser
 
     Private WithEvents ListSCity As ListSearch
 
-    Private Sub ReportUser_Click(sender As Object, e As EventArgs)
+    Private Sub ReportUser_Click(sender As Object, e As EventArgs) Handles ReportUser.Click
         Dim i As UShort
         Dim j As UShort
         Dim repP As Reports.ReportTable
@@ -76,11 +76,11 @@ Partial Public Class CardAndUser
         repP.Show()
 
     End Sub
-    Private Sub NewCardUser_Click(sender As Object, e As EventArgs)
+    Private Sub NewCardUser_Click(sender As Object, e As EventArgs) Handles NewCardUser.Click
         MainTab.SelectedTab = TabCard
     End Sub
 
-    Private Sub birthday_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub birthday_TextChanged(sender As System.Object, e As System.EventArgs) Handles birthday.TextChanged
         ' qui calcolo l'eta e lo stampo
         Dim txt As String
         ' Only a fully typed 10-character date with no blanks is parsed. Date.Parse follows the
@@ -101,7 +101,7 @@ Partial Public Class CardAndUser
     End Sub
 
     '=================================== RICERCA CITTA ==========================
-    Private Sub ListSCity_TextChanging(ByRef keyValue() As ColumnValue)
+    Private Sub ListSCity_TextChanging(ByRef keyValue() As ColumnValue) Handles ListSCity.TextChanging
         Dim tableData As DataTable
         ' No city lookup runs while the form is in StartState.
         If (UserTabState = Formstate.StartState) Then
@@ -125,7 +125,7 @@ Partial Public Class CardAndUser
             cap.Clear()
         End If
     End Sub
-    Private Sub ListSCity_TextSelected(ByRef keyValue() As ColumnValue)
+    Private Sub ListSCity_TextSelected(ByRef keyValue() As ColumnValue) Handles ListSCity.TextSelected
         Dim tableData As DataTable
         If (UserTabState = Formstate.StartState) Then
             Exit Sub
@@ -146,7 +146,7 @@ Partial Public Class CardAndUser
     End Sub
 
     '========================================= FINE ======================================
-    Private Sub ListSNamee_TextChanging(ByRef keyValue() As ColumnValue)
+    Private Sub ListSNamee_TextChanging(ByRef keyValue() As ColumnValue) Handles ListSName.TextChanging
         Dim stringS As String
         Dim resRow() As DataRow
         Dim dr As DataRow
@@ -186,7 +186,7 @@ Partial Public Class CardAndUser
     End Sub
 
     '=========================================== RICERCA PER COGNOME ================================
-    Private Sub ListSNamee_TextSelected(ByRef keyValue() As ColumnValue)
+    Private Sub ListSNamee_TextSelected(ByRef keyValue() As ColumnValue) Handles ListSName.TextSelected
         Dim stringS As String
         Dim resRow() As DataRow
         Dim dr As DataRow
@@ -222,7 +222,7 @@ Partial Public Class CardAndUser
     End Sub
 
     '=============================================== SELEZIONE RIGA USER LIST =================================
-    Private Sub dgvUser_Click(sender As Object, e As EventArgs)
+    Private Sub dgvUser_Click(sender As Object, e As EventArgs) Handles User_List.Click
         Dim rowG As DataGridViewRow
         Dim descSearch() As String
         ' Grid clicks are ignored during a search, where the search handlers drive the selection.
@@ -246,7 +246,7 @@ Partial Public Class CardAndUser
 
     '======================================= UPLOAD IMAGE ============================================
 
-    Private Sub UploadImage_Click(sender As Object, e As EventArgs)
+    Private Sub UploadImage_Click(sender As Object, e As EventArgs) Handles UploadImage.Click
         Dim pi As Drawing.Image
         Dim ms As MemoryStream
         Dim bytesupload() As Byte
@@ -270,7 +270,7 @@ Partial Public Class CardAndUser
         End If
     End Sub
 
-    Private Sub RemoveImage_Click(sender As Object, e As EventArgs)
+    Private Sub RemoveImage_Click(sender As Object, e As EventArgs) Handles RemoveImage.Click
         UserImage.Image = My.Resources.anonimous
         UserImage.Tag = Nothing
         ' The stored image for the user id in allUserString(0) is deleted at once, not on save.
@@ -281,7 +281,7 @@ Partial Public Class CardAndUser
 
 
     '=========================================== GESTIONE CARD ============================
-    Private Sub NewCard_Click(sender As Object, e As EventArgs)
+    Private Sub NewCard_Click(sender As Object, e As EventArgs) Handles NewCard.Click
         ' A new card needs a selected user, whose fields are later written to the card.
         If (viewDescUser Is Nothing) Then
             ShareMessageBox.userNotSelected()
@@ -293,13 +293,13 @@ Partial Public Class CardAndUser
         CardTabState = Formstate.NewState
         logicCardList.loadDataLogic(0, 2)
     End Sub
-    Private Sub EditCard_Click(sender As Object, e As EventArgs)
+    Private Sub EditCard_Click(sender As Object, e As EventArgs) Handles EditCard.Click
         ToolStripUser.Enabled = False
         remListServ.Clear()
         CardTabState = Formstate.EditState
         logicCardList.loadDataLogic(0, 3)
     End Sub
-    Private Sub RemoveCard_Click(sender As Object, e As EventArgs)
+    Private Sub RemoveCard_Click(sender As Object, e As EventArgs) Handles RemoveCard.Click
 
         Dim resp As DialogResult
         Dim numCard As String
@@ -338,7 +338,7 @@ Partial Public Class CardAndUser
     End Sub
     '============================ SALVA DATI CARD =================
     'qui gestisco il salvataggio delle carte
-    Private Sub SaveCard_Click(sender As Object, e As EventArgs)
+    Private Sub SaveCard_Click(sender As Object, e As EventArgs) Handles SaveCard.Click
         Dim res As Boolean
         Dim mess As String
         ' Nothing is sent to the reader unless the selected services pass checkDataServices.
@@ -384,7 +384,7 @@ Partial Public Class CardAndUser
         ' remote mode.
         ToolStripUser.Enabled = True
     End Sub
-    Private Sub timeProgress_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub timeProgress_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timeProgress.Tick
         ' The bar advances by 2 per tick and wraps to 0 on reaching Maximum. With a Maximum of 100
         ' a cycle takes 50 ticks.
         jProgressStatus.Value += 2
@@ -398,7 +398,7 @@ Partial Public Class CardAndUser
     ''' read id, write user data, read id again, then one write per selected calendar, then blank
     ''' each removed calendar, then a final id check before the database is updated.
     ''' </summary>
-    Private Sub timeRfid_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub timeRfid_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timeRfid.Tick
 
         Dim i As UInteger
         Dim rowStCard As DataRow

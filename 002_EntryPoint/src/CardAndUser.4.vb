@@ -64,11 +64,76 @@ Partial Public Class CardAndUser
 
     End Enum
 
+#Region "Costruttore"
+    Public Sub New()
+        ' Chiamata richiesta da Progettazione Windows Form.
+        InitializeComponent()
+        ' La colonna "0" della logica tiene il controllo, le altre sono i Formstate da 1 a 6.
+        AllFormState = New String() {"0", "1", "2", "3", "4", "5", "6"}
+        StripFormState = New String() {"0", "1", "2", "3", "4", "5"}
+        stripMenuUser = New Object() {NewUser, EditUser, RemoveUser, SaveUser, TrashUser}
+        stipMenuCard = New Object() {NewCard, EditCard, RemoveCard, SaveCard, TrashCard}
+        allUserString = New String(SqlTBUserList.Table_UserList._AllColumnsName.Length - 1) {}
+        allCardString = New String(SqlTBCardList.Table_CardList._AllColumnsName.Length - 1) {}
+        descColumn = New String() {"Id", "Codice fiscale", "Cognome", "Nome", "Sesso", "Luogo di nascita", "Data di nascita", "Indirizzo", "Istat", "Titolo di studio",
+                                   "Professione", "Stato civile", "Privacy", "Mailing", "PP", "Telefono", "Cellulare", "E-mail", "Rimosso"}
+        descColumnReport = New String() {"Cognome", "Nome", "Telefono", "Cellulare", "E-mail"}
+        remListServ = New List(Of String)
+        dataTraceCard = New DataTable
+        For Each col As String In GestioneDb.Table_OperationCard._AllColumnsName
+            dataTraceCard.Columns.Add(col)
+        Next
+        waitForm = ShareForms.WaitForm(False)
+        configGrids()
+        logic_UserList()
+        logic_CardList()
+        ' Ricerca utenti: ogni lista passa la sua colonna alla successiva, l'ultima (ListSName) solleva gli eventi.
+        ListSName = New ListSearch(namee, SqlTBUserList.Table_UserList.name)
+        ListSSurname = New ListSearch(surname, ListSName, SqlTBUserList.Table_UserList.surname)
+        ListSBirthday = New ListSearch(birthday, ListSSurname, SqlTBUserList.Table_UserList.birthday)
+        ListSCF = New ListSearch(cf, ListSBirthday, SqlTBUserList.Table_UserList.cf)
+        ListSCity = New ListSearch(city, SqlListCountry.Table_ListCountry.Municipality)
+        ListSCity.numCharsForStartSearch = 2
+        statusDataUser = BgEvents.LoadAllData
+        statusDataCard = BgEvents.LoadAllData
+        '---- inizializzo la posta-------
+        PutMailBox = AddressOf MailBox
+        AddHandler ShareData.PostMan.PutIntoMailbox, AddressOf PutIntoMailbox
+    End Sub
+
+    ''' <summary>
+    ''' Colonne delle griglie, con i nomi che il codice legge (Id, IdCls, IdServ, CreditValue, ...).
+    ''' </summary>
+    Private Sub configGrids()
+        Dim ct() As DataGridViewTextBoxColumn
+        ct = User_List.dataGridViewTextBoxColumn(SqlTBUserList.Table_UserList._AllColumnsName.Length, "", SqlTBUserList.Table_UserList._AllColumnsName)
+        User_List.dataGridViewTextBoxColumnHeaderText(descColumn)
+        ct(0).Visible = False
+        ct = Card_List.dataGridViewTextBoxColumn(SqlTBCardList.Table_CardList._AllColumnsName.Length, "", SqlTBCardList.Table_CardList._AllColumnsName)
+        Card_List.dataGridViewTextBoxColumnHeaderText(New String() {"Id card", "Stato", "Inizio validita'", "Fine validita'", "Messaggio", "Data messaggio"})
+        ct = AllCalendar.dataGridViewTextBoxColumn(ObjectForCard.columnsForCardCount, "", ObjectForCard.columnsForCard)
+        ct(0).Visible = False
+        ct(1).Visible = False
+        ct(5).Visible = False
+        ct = SelectCalendar.dataGridViewTextBoxColumn(GestioneDb.VirtualTable_SelectCalendar._ColumnCount, "", GestioneDb.VirtualTable_SelectCalendar._AllColumnsName)
+        SelectCalendar.dataGridViewTextBoxColumnHeaderText(New String() {"IdServ", "IdClassList", "Calendario", "Servizio", "D.Servizio", "Credito",
+                                                                          "CheckSector", "IdReader1", "IdReader2", "VCStart", "VCStop"})
+        ct(0).Visible = False
+        ct(1).Visible = False
+        For Each grid As ObjectGraphic.DataView In New ObjectGraphic.DataView() {User_List, Card_List, AllCalendar, SelectCalendar}
+            grid.configDefaultDataView()
+            grid.RowHeadersVisible = False
+            grid.ColumnHeadersDefaultCellStyle.Font = ShareData.Fonts.FontsDataGridView.ColumnHeadersDefaultCellStyle
+            grid.DefaultCellStyle.Font = ShareData.Fonts.FontsDataGridView.DefaultCellStyle
+        Next
+    End Sub
+#End Region
+
     ''' <summary>
     ''' Polls the reader while a card search is running; only the ReadId step does anything, and
     ''' nothing happens until the reader reports a card.
     ''' </summary>
-    Private Sub timeReadCard_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub timeReadCard_Tick(sender As System.Object, e As System.EventArgs) Handles timeReadCard.Tick
         Dim cardId As String
         Dim RowCard As DataRow
         Dim state As LoggerEnumShare.StateCard
@@ -118,18 +183,18 @@ Partial Public Class CardAndUser
     End Sub
 
 
-    Private Sub TrashCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub TrashCard_Click(sender As System.Object, e As System.EventArgs) Handles TrashCard.Click
         CardTabState = Formstate.StartState
         Me.logicCardList.loadDataLogic(CType(BgEvents.NoEvents, Integer), CType(BgEvents.DbChanged, Integer))
         Me.ToolStripUser.Enabled = True
     End Sub
 
 
-    Private Sub OneDayCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub OneDayCard_Click(sender As System.Object, e As System.EventArgs) Handles OneDayCard.Click
         Dim form As OnlyOneDay = ShareForms.OnlyOneDay(True)
     End Sub
 
-    Private Sub LogCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub LogCard_Click(sender As System.Object, e As System.EventArgs) Handles LogCard.Click
         If (Me.Card_List.CurrentRow Is Nothing) Then
             ShareMessageBox.cardNotSelected()
             Exit Sub
@@ -140,11 +205,11 @@ Partial Public Class CardAndUser
     End Sub
 
 
-    Private Sub InitCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub InitCard_Click(sender As System.Object, e As System.EventArgs) Handles InitCard.Click
         ShareForms._ConfigureKey.Show()
     End Sub
 
-    Private Sub ReadCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ReadCard_Click(sender As System.Object, e As System.EventArgs) Handles ReadCard.Click
         Dim ris As Boolean
         ' The reader must enter remote mode and then start the id read; if either fails, no wait
         ' form, progress bar or timers are started.
@@ -169,11 +234,11 @@ Partial Public Class CardAndUser
 
     End Sub
 
-    Private Sub StopCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub StopCard_Click(sender As System.Object, e As System.EventArgs) Handles StopCard.Click
 
     End Sub
 
-    Private Sub AddCalendar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AddCalendar_Click(sender As System.Object, e As System.EventArgs) Handles AddCalendar.Click
         ' Y is -1 when the grid has no current cell.
         Dim indRow As Integer = (Me.AllCalendar.CurrentCellAddress.Y)
         If (indRow = -1) Then
@@ -219,7 +284,7 @@ Partial Public Class CardAndUser
         Me.SelectCalendar.Rows(Me.SelectCalendar.Rows.Count - 1).DefaultCellStyle = cellStyle
     End Sub
 
-    Private Sub AddWizard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AddWizard_Click(sender As System.Object, e As System.EventArgs) Handles AddWizard.Click
         Me.SelectCalendar.dataSource = TabCardDefault.getSelectCalendar(Me.SelectCalendar.Columns)
         Me.CardWMessageTxt.Text = TabCardDefault.getWarningMessage
         ' The default end of validity is a day count from now, for example "30" gives 30 days
@@ -227,7 +292,7 @@ Partial Public Class CardAndUser
         Me.stopValidCard.Value = Now.AddDays(Double.Parse(TabCardDefault.getEndValidCard))
     End Sub
 
-    Private Sub RemoveCalendar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub RemoveCalendar_Click(sender As System.Object, e As System.EventArgs) Handles RemoveCalendar.Click
 
         Dim indRow As Integer = (Me.SelectCalendar.CurrentCellAddress.Y)
         If (indRow = -1) Then
@@ -240,7 +305,7 @@ Partial Public Class CardAndUser
 
     End Sub
 
-    Private Sub dgvCard_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub dgvCard_Click(sender As System.Object, e As System.EventArgs) Handles Card_List.Click
         If (Me.Card_List.CurrentRow Is Nothing) Then
             Exit Sub
         End If
@@ -257,7 +322,7 @@ Partial Public Class CardAndUser
 
     End Sub
 
-    Private Sub dgvService_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub dgvService_Click(sender As System.Object, e As System.EventArgs) Handles SelectCalendar.Click
         If (Me.SelectCalendar.CurrentRow Is Nothing) Then
             Exit Sub
         End If

@@ -132,7 +132,7 @@ Partial Class CardAndUser
 
     Private AllFormState As String()
     Private StripFormState As String()
-    Private stripMenuUser As System.Windows.Forms.ToolStripButton()
+    Private stripMenuUser As Object()
     Private allUserString As String()
     Private descColumn As String()
     Private descColumnReport As String()
@@ -144,7 +144,7 @@ Partial Class CardAndUser
     Private statusDataUser As CardAndUser.BgEvents
     Private UserTabState As CardAndUser.Formstate
     Private logicUserList As GraficLogic.WorksProperty
-    Private stipMenuCard As System.Windows.Forms.ToolStripButton()
+    Private stipMenuCard As Object()
     Private textBox As System.Windows.Forms.TextBox()
     Private allCardString As String()
     Private textSearch As String()

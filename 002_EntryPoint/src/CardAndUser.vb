@@ -386,6 +386,81 @@ Partial Public Class CardAndUser
 
     End Sub
 
+    ''' <summary>
+    ''' Come logic_UserList per la scheda card: slot 1 inizio, 2 nuova, 3 modifica, 4 salva (Get
+    ''' dei campi in allCardString), 5 vista (Set dei campi da allCardString).
+    ''' </summary>
+    Private Sub logic_CardList()
+        logicCardList = New WorksProperty
+        logicCardList.addRangeState(AllFormState)
+        logicCardList.addDefaultStripMenu(StripFormState, stipMenuCard)
+        ' Il codice della card arriva dal lettore: il campo resta sempre in sola lettura.
+        Dim eLock As Properties = New Properties
+        eLock.addSetProperty(Properties.ManProperties.TextProperty, "")
+        eLock.addSetProperty(Properties.ManProperties.ReadOnlyProperty, True)
+        Dim eGet As Properties = New Properties
+        eGet.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, SqlTBCardList.Table_CardList.ColumnsPosition.id, allCardString)
+        Dim eSet As Properties = New Properties
+        eSet.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, SqlTBCardList.Table_CardList.ColumnsPosition.id, allCardString)
+        logicCardList.addDataLogic(0, IdCard)
+        logicCardList.updateDataLogic(1, eLock)
+        logicCardList.updateDataLogic(2, eLock)
+        logicCardList.updateDataLogic(4, eGet)
+        logicCardList.updateDataLogic(5, eSet)
+
+        Dim eOff As Properties = New Properties
+        eOff.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        Dim eOn As Properties = New Properties
+        eOn.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        Dim eClear As Properties = New Properties
+        eClear.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+        eClear.addSetProperty(Properties.ManProperties.TextProperty, "")
+        eGet = New Properties
+        eGet.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, SqlTBCardList.Table_CardList.ColumnsPosition.WarningMessage, allCardString)
+        eSet = New Properties
+        eSet.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, SqlTBCardList.Table_CardList.ColumnsPosition.WarningMessage, allCardString)
+        eSet.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+        logicCardList.addDataLogic(0, CardWMessageTxt)
+        logicCardList.updateDataLogic(1, eOff)
+        logicCardList.updateDataLogic(2, eClear)
+        logicCardList.updateDataLogic(3, eOn)
+        logicCardList.updateDataLogic(4, eGet)
+        logicCardList.updateDataLogic(5, eSet)
+
+        ' Le date: Value in allCardString al salvataggio e di ritorno nella vista.
+        Dim picker() As DateTimePicker = {startValidCard, stopValidCard, dateWM}
+        Dim column() As SqlTBCardList.Table_CardList.ColumnsPosition = {SqlTBCardList.Table_CardList.ColumnsPosition.ValidStartTime,
+            SqlTBCardList.Table_CardList.ColumnsPosition.ValidStopTime, SqlTBCardList.Table_CardList.ColumnsPosition.EndDataWarning}
+        For i As Integer = 0 To picker.Length - 1
+            eGet = New Properties
+            eGet.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.GetP, column(i), allCardString)
+            eSet = New Properties
+            eSet.addProperty(Properties.ManProperties.ValueProperty, Properties.GetSet.SetP, column(i), allCardString)
+            eSet.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+            logicCardList.addDataLogic(0, picker(i))
+            logicCardList.updateDataLogic(1, eOff)
+            logicCardList.updateDataLogic(2, eOn)
+            logicCardList.updateDataLogic(3, eOn)
+            logicCardList.updateDataLogic(4, eGet)
+            logicCardList.updateDataLogic(5, eSet)
+        Next
+
+        ' Calendari scelti: svuotati all'inizio e per una card nuova; i pulsanti solo in nuova e modifica.
+        Dim eRows As Properties = New Properties
+        eRows.addSetProperty(Properties.ManProperties.RowsClearProperty, True)
+        logicCardList.addDataLogic(0, SelectCalendar)
+        logicCardList.updateDataLogic(1, eRows)
+        logicCardList.updateDataLogic(2, eRows)
+        For Each item As Object In New Object() {AddCalendar, RemoveCalendar, AddWizard}
+            logicCardList.addDataLogic(0, item)
+            logicCardList.updateDataLogic(1, eOff)
+            logicCardList.updateDataLogic(2, eOn)
+            logicCardList.updateDataLogic(3, eOn)
+            logicCardList.updateDataLogic(4, eOff)
+            logicCardList.updateDataLogic(5, eOff)
+        Next
+    End Sub
+
 #End Region
 
 End Class
