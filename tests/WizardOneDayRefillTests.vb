@@ -1,0 +1,281 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports Xunit
+Imports Program = EntryPoint
+
+''' <summary>
+''' Defaults (Wizard), day passes (OnlyOneDay) and credit (RefillMoney), each opened from the
+''' menu of a started program with a new working database and the simulated reader open, as
+''' Lettore leaves it. The program writes and reads card dates in the Italian format.
+''' </summary>
+Public Class WizardOneDayRefillTests : Implements IDisposable
+
+    Private Const cardHex As String = "1A2B3C4D"
+    Private ReadOnly cardId As String = UInteger.Parse(cardHex, NumberStyles.HexNumber).ToString()
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "wodr" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
+    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
+    Private ReadOnly oldCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+    Private ReadOnly messages As New List(Of String)
+    Private WithEvents closer As New Windows.Forms.Timer With {.Interval = 200}
+    Private ReadOnly main As Program.EntryPoint
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        Environment.CurrentDirectory = folder
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        ' Readers watched by earlier tests' main windows see the folder change within a second and
+        ' send ConnDevices: let them reach a post office no screen listens to, so that two
+        ' deliveries in a row cannot meet a screen waiting on this thread.
+        Program.ShareData.PostMan = New GlobalEvents.Postman
+        waitFor(Function() False, 1.2)
+        closer.Start()
+        main = New Program.EntryPoint
+        main.Show()
+        Application.DoEvents()
+        Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf")))
+        Program.ShareData.h680P._deviceManaged = Program.ShareData.h680P.FindTheHid()(0)
+        Program.ShareData.h680P.openConnection()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        closer.Stop()
+        Program.ShareData.h680P.closeConnection()
+        Program.ShareData.h680P.disableHandler()
+        main.Close()
+        main.Dispose()
+        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+        Thread.CurrentThread.CurrentCulture = oldCulture
+        Environment.CurrentDirectory = oldDirectory
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
+        Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>Closes the message boxes the screens show, keeping their captions.</summary>
+    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.GetType().Name = "MessageBoxForm" Then
+                messages.Add(f.Text)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Lets the screens' timers run until cond holds (at most 20 s).</summary>
+    Private Function waitFor(cond As Func(Of Boolean), Optional seconds As Double = 20) As Boolean
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not cond() AndAlso DateTime.Now < limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return cond()
+    End Function
+
+    ''' <summary>Puts the card in the simulated reader's field, or takes it away with Nothing.</summary>
+    Private Sub present(hex As String)
+        File.WriteAllText(Path.Combine(folder, "card"), If(hex, ""))
+    End Sub
+
+    ''' <summary>One sector (48 bytes) of the simulated card's memory.</summary>
+    Private Function cardSector(sector As Integer) As Byte()
+        Dim all() As Byte = File.ReadAllBytes(Path.Combine(folder, "card_" & cardHex & ".bin"))
+        Dim s(47) As Byte
+        Array.Copy(all, sector * 48, s, 0, 48)
+        Return s
+    End Function
+
+    ''' <summary>Service 0 ("Piscina") in calendar 1, as OnlySetup stores them.</summary>
+    Private Sub addService()
+        Assert.Equal(0S, Program.SqlService.newServiceList("Piscina", "Ingresso piscina"))
+        Assert.True(Program.SqlTBClassList.addNewClassList({"1", "Mattino", "True", "True", "True", "False", "False", "0", "10"}))
+        Assert.True(Program.SqlServiceClassRelations.newSerClassRelations("1", "0"))
+    End Sub
+
+    ''' <summary>Picks the first calendar and adds it, giving the values ConfigService sets.</summary>
+    Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView)
+        allCalendar.CurrentCell = allCalendar.Rows(0).Cells(2)
+        add.PerformClick()
+        Dim row As DataGridViewRow = selectCalendar.Rows(0)
+        For Each col As String In {"IdReader1", "IdReader2", "VCStart", "VCStop"}
+            If selectCalendar.Columns.Contains(col) Then row.Cells(col).Value = "1"
+        Next
+    End Sub
+
+#Region "Wizard"
+    <Fact>
+    Public Sub ReaderDefaultsAreSavedAndReadBack()
+        main.MenuTools.PerformClick()
+        Dim wiz As Program.Wizard = Program.ShareForms.Tools(False)
+        wiz.TxtTabReader.Text = "Lettori"
+        wiz.IncReaderCk.Checked = True
+        wiz.IdReaderTxt.Text = "41"
+        wiz.TxtRow1.Text = "Benvenuto"
+        wiz.TxtRow2.Text = "Piscina"
+        wiz.SaveReader.PerformClick()
+        Assert.Equal("Lettori", Program.TabReaderDefault.getTxtForm())
+        Assert.True(Program.TabReaderDefault.getAutoInc())
+        Assert.Equal("41", Program.TabReaderDefault.getDataReaderTxt())
+        Assert.Equal("Benvenuto", Program.TabReaderDefault.getDataTxtRow1())
+        Assert.Equal("Piscina", Program.TabReaderDefault.getDataTxtRow2())
+        Assert.True(Program.ShareForms.TaskDone(False, Nothing).Visible)
+        ' The next "new" reader takes the following id.
+        Program.TabReaderDefault.setAutoIncId()
+        Assert.Equal("42", Program.TabReaderDefault.getDataReaderTxt())
+    End Sub
+
+    <Fact>
+    Public Sub CardDefaultsKeepTheirCalendars()
+        addService()
+        main.MenuTools.PerformClick()
+        Dim wiz As Program.Wizard = Program.ShareForms.Tools(False)
+        CType(wiz.TabDataCard.Parent, TabControl).SelectedTab = wiz.TabDataCard
+        selectService(wiz.AllCalendar, wiz.AddCalendar, wiz.SelectCalendar)
+        wiz.cardWMessageTxt.Text = "Credito finito"
+        wiz.stopValidCard.Text = "30"
+        wiz.SaveCard.PerformClick()
+        Assert.Equal("Credito finito", Program.TabCardDefault.getWarningMessage())
+        Assert.Equal("30", Program.TabCardDefault.getEndValidCard())
+        Dim saved As DataTable = Program.TabCardDefault.getSelectCalendar(wiz.SelectCalendar.Columns)
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal("Mattino", saved.Rows(0)(2))
+    End Sub
+#End Region
+
+#Region "OnlyOneDay"
+    <Fact>
+    Public Sub DayCardIsWrittenAndReadBack()
+        addService()
+        main.MenuOnlyOneDay.PerformClick()
+        Dim day As Program.OnlyOneDay = Program.ShareForms.OnlyOneDay(False)
+        selectService(day.AllCalendar, day.AddCalendar, day.SelectCalendar)
+        day.NCard.Value = 1
+        day.TxtRow1.Text = "Giorno %c"
+        day.TxtRow2.Text = "Piscina"
+        present(cardHex)
+        day.CardSave.PerformClick()
+        Assert.True(waitFor(Function() day.NCardCount.Text = "1"))
+        present(Nothing)
+        Assert.True(waitFor(Function() day.CardSave.Enabled))
+        Assert.Empty(messages)
+        ' Sector 1: the two display rows; sector 2 (service 0): start and stop, class, credit.
+        Dim rows() As Byte = cardSector(1)
+        Assert.Equal("Giorno 0", Text.Encoding.GetEncoding(28591).GetString(rows, 0, 16).TrimEnd(ChrW(0)))
+        Assert.Equal("Piscina", Text.Encoding.GetEncoding(28591).GetString(rows, 16, 16).TrimEnd(ChrW(0)))
+        Dim service As New H680Protocol.FormatCard0001(cardSector(2), Nothing)
+        Assert.Equal(0UI, service.getDataCredit())
+        Assert.Equal(1, cardSector(2)(20))
+        Assert.Equal(day.stopValidCard.Value.Date, CDate(service.getStopDate()).Date)
+    End Sub
+
+    <Fact>
+    Public Sub DayCardsNeedAConfiguredService()
+        addService()
+        main.MenuOnlyOneDay.PerformClick()
+        Dim day As Program.OnlyOneDay = Program.ShareForms.OnlyOneDay(False)
+        present(cardHex)
+        day.CardSave.PerformClick()
+        ' A calendar added but not yet configured (readers and values through ConfigService).
+        day.AllCalendar.CurrentCell = day.AllCalendar.Rows(0).Cells(2)
+        day.AddCalendar.PerformClick()
+        day.CardSave.PerformClick()
+        Assert.True(waitFor(Function() messages.Count = 2))
+        Assert.Equal({"Servizio non presente", "Servizio non valido"}, messages.ToArray())
+        Assert.True(day.CardSave.Enabled)
+        Assert.False(File.Exists(Path.Combine(folder, "card_" & cardHex & ".bin")))
+    End Sub
+#End Region
+
+#Region "RefillMoney"
+    ''' <summary>
+    ''' The card of user "U1", linked to calendar 1, with credit on its service sector (2) as
+    ''' CardAndUser writes it.
+    ''' </summary>
+    Private Sub addUserCard(credit As UInteger)
+        addService()
+        Dim user(18) As String
+        user(0) = "U1" : user(1) = "RSSMRA80A01H501U" : user(2) = "Rossi" : user(3) = "Mario" : user(4) = "True" : user(18) = "False"
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBUserList.addNewUser(user))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing}))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewRelationUserCard("U1", cardId))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlClClRelations.addNewClClRelationCard({cardId, "1", "15", "1", "1", credit.ToString(), "0", "0", Nothing}))
+        Dim sector(47) As Byte
+        Dim card As New H680Protocol.FormatCard0001(sector, Nothing)
+        card.setDataCredit(credit)
+        Using picker As New DateTimePicker With {.Value = New DateTime(2027, 6, 30, 20, 0, 0)}
+            card.setStopDate(picker)
+            card.setWarningDayDate(picker)
+        End Using
+        Dim memory(16 * 48 + 16 * 6 - 1) As Byte
+        Array.Copy(BitConverter.GetBytes(UInteger.Parse(cardHex, NumberStyles.HexNumber)), memory, 4)
+        Array.Copy(sector, 0, memory, 2 * 48, 48)
+        File.WriteAllBytes(Path.Combine(folder, "card_" & cardHex & ".bin"), memory)
+    End Sub
+
+    Private Function openRefill() As Program.RefillMoney
+        main.MenuRefillMoney.PerformClick()
+        Dim refill As Program.RefillMoney = Program.ShareForms.RefillMoney(False)
+        present(cardHex)
+        Assert.True(waitFor(Function() refill.refillMoneyButton.Enabled))
+        Return refill
+    End Function
+
+    <Fact>
+    Public Sub RefillRaisesTheCreditOnTheCard()
+        addUserCard(100)
+        Dim refill As Program.RefillMoney = openRefill()
+        Assert.Equal("Rossi", refill.surnameText.Text)
+        Assert.Equal("100", refill.moneyTextNow.Text)
+        refill.moneyTextNew.Text = "50"
+        refill.refillMoneyButton.PerformClick()
+        Assert.True(waitFor(Function() refill.moneyTextNow.Text = "150"))
+        Assert.Equal(150UI, New H680Protocol.FormatCard0001(cardSector(2), Nothing).getDataCredit())
+        Assert.Equal({"Credito aggiornato"}, messages.ToArray())
+        ' Closing puts the reader back in stand-alone.
+        refill.Close()
+        Assert.Equal(H680Protocol.HidDataProtocol.RemoteResultStatus.REMOTE_RESULT_STAND_ALONE_MODE, Program.ShareCommunicationDev.isWriteCard())
+    End Sub
+
+    <Fact>
+    Public Sub RenewalWritesTheNewDatesOnTheCard()
+        addUserCard(100)
+        Dim refill As Program.RefillMoney = openRefill()
+        refill.editDateButton.PerformClick()
+        refill.stopValidCard.Value = New DateTime(2028, 1, 31, 18, 30, 0)
+        refill.dateEndWarningMessage.Value = New DateTime(2028, 1, 20, 9, 0, 0)
+        refill.editDateButton.PerformClick()
+        Assert.True(waitFor(Function() messages.Count = 1))
+        Assert.Equal("Date aggiornate", messages(0))
+        Dim service As New H680Protocol.FormatCard0001(cardSector(2), Nothing)
+        Assert.Equal(New DateTime(2028, 1, 31, 18, 30, 0), CDate(service.getStopDate()))
+        Assert.Equal(New DateTime(2028, 1, 20, 9, 0, 0), CDate(service.getWarningDayDate()))
+        Assert.Equal(100UI, service.getDataCredit())
+    End Sub
+
+    <Fact>
+    Public Sub CreditOverTheCapIsRefused()
+        addUserCard(65000)
+        Dim refill As Program.RefillMoney = openRefill()
+        refill.moneyTextNew.Text = "70000"
+        refill.refillMoneyButton.PerformClick()
+        refill.moneyTextNew.Text = "600"
+        refill.refillMoneyButton.PerformClick()
+        Assert.True(waitFor(Function() messages.Count = 2))
+        Assert.Equal({"Valore credito", "Valore credito"}, messages.ToArray())
+        Assert.Equal(65000UI, New H680Protocol.FormatCard0001(cardSector(2), Nothing).getDataCredit())
+    End Sub
+
+    <Fact>
+    Public Sub AnUnregisteredCardIsNotLoaded()
+        main.MenuRefillMoney.PerformClick()
+        Dim refill As Program.RefillMoney = Program.ShareForms.RefillMoney(False)
+        present(cardHex)
+        Assert.True(waitFor(Function() messages.Count = 1))
+        Assert.Equal("Errore card", messages(0))
+        Assert.False(refill.refillMoneyButton.Enabled)
+        Assert.Equal("", refill.cardIdText.Text)
+    End Sub
+#End Region
+
+End Class
