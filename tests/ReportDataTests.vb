@@ -143,20 +143,16 @@ Public Class ReportDataTests : Implements IDisposable
     End Sub
 
     <Fact>
-    Public Sub ReportButtonOpensReportTableWithTheReportData()
-        Dim reports As Program.ReportData = openReports()
-        storeReport(reports, "Utenti", usersSql)
-        Dim adv As Reports.AdvReport = showTab(reports, "Utenti")
-        CType(adv.Controls.Find("ToolStrip2", True)(0), ToolStrip).Items("ReportData").PerformClick()
+    Public Sub ReportTableOpensWithTheUsersItIsGiven()
+        ' as CardAndUser's users report opens it, a child of the main window
+        Dim report As Reports.ReportTable = Program.ShareForms.ReportTable(False)
+        report.dataSource = Program.SqlTBUserList.selectUser.Tables(0)
+        report.headerReport = "Lista elenco clienti"
+        report.Show()
         Application.DoEvents()
-        Dim table As Reports.ReportTable = Application.OpenForms.OfType(Of Reports.ReportTable).Single
-        Try
-            Dim grid = CType(table.Controls.Find("ReportPrint", True)(0), DataGridView)
-            Assert.Equal("Utenti", table.Text)
-            Assert.Equal({"Bianchi", "Rossi"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Surname").Value)).ToArray)
-        Finally
-            table.Dispose()
-        End Try
+        Dim grid = CType(report.Controls.Find("ReportPrint", True)(0), DataGridView)
+        Assert.Equal("Lista elenco clienti", report.Text)
+        Assert.Equal({"Rossi", "Bianchi"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Surname").Value)).ToArray)
     End Sub
 
     <Fact>

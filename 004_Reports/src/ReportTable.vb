@@ -15,9 +15,6 @@ Public Class ReportTable
         ReportPrint.SelectionMode = DataGridViewSelectionMode.FullRowSelect
 
         PageSetup.PageSettings = New Printing.PageSettings
-        ' This is the width of one space in FontColumn, in window pixels. Column padding changes
-        ' in steps of this width.
-        lenspace = Math.Round(Drawing.Graphics.FromHwnd(Me.Handle).MeasureString(" ", FontColumn).Width)
     End Sub
 
 
@@ -90,13 +87,12 @@ Public Class ReportTable
     ''' together with table column i.
     ''' </summary>
     Private Function loadColumnsParameters(ByRef grapUnits As Drawing.GraphicsUnit) As Boolean
+        If table Is Nothing Then Return False
         ReDim maxString(table.Columns.Count - 1)
         Dim graph As Drawing.Graphics = Drawing.Graphics.FromHwnd(Me.Handle)
         graph.PageUnit = grapUnits
         Dim numCol As Integer = maxString.Count
         lenStrings = 0
-
-        If table Is Nothing Then Return False
 
         For i As Integer = 0 To numCol - 1
             Dim text As String = ReportPrint.Columns(i).Name
@@ -124,6 +120,10 @@ Public Class ReportTable
     End Function
 
     Private Sub ReportTable_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' This is the width of one space in FontColumn, in window pixels. Column padding changes
+        ' in steps of this width. It is measured here, once the window has its handle: a handle
+        ' made in the constructor, before MdiParent is set, keeps Mono from raising VisibleChanged.
+        lenspace = Math.Round(Drawing.Graphics.FromHwnd(Me.Handle).MeasureString(" ", FontColumn).Width)
         ' 100 tenths of a millimetre is the 10 mm that the 39 hundredths of an inch below round
         ' to.
         defMargins = New System.Drawing.Printing.Margins(100, 100, 100, 100)
