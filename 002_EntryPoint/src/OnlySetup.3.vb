@@ -77,11 +77,11 @@ Partial Public Class OnlySetup
         logisticsTabCalendar.updateDataLogic(6, historicEnable)
         readEnable = New Properties
         readEnable.addSetProperty(Properties.ManProperties.EnabledProperty, False)
-        ' TextProperty is set to an empty string in states 2 and 3 only.
-        readEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
+        ' The time-range rows are cleared in states 2 and 3 only.
+        readEnable.addSetProperty(Properties.ManProperties.RowsClearProperty, "")
         writeEnable = New Properties
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
-        writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "")
+        writeEnable.addSetProperty(Properties.ManProperties.RowsClearProperty, "")
         executeEnable = New Properties
         executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         logisticsTabCalendar.addDataLogic(0, RTimeAss, 0, True)
@@ -95,7 +95,7 @@ Partial Public Class OnlySetup
         writeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         ' This default text applies in state 3, while state 2 gets an empty default.
         writeEnable.addSetProperty(Properties.ManProperties.TextProperty, "Nome calendario")
-        writeEnable.addSetProperty(Properties.ManProperties.BackColorProperty, "")
+        writeEnable.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
         executeEnable = New Properties
         executeEnable.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         operatEnable = New Properties

@@ -14,7 +14,20 @@ Partial Public Class OnlySetup
     Protected WithEvents ServiceList As ComboBox
 
 
-    Private Sub ClassListRemove_Click(sender As Object, e As EventArgs)
+    Private Sub ClassListNew_Click(sender As Object, e As EventArgs) Handles ClassListNew.Click
+        RTimeSelect.Enabled = True
+        logisticsTabCalendar.loadDataLogic(0, 3)
+        ServiceList.SelectedIndex = -1
+        statusClassList = FormsState.NewState
+    End Sub
+
+    Private Sub ClassListEdit_Click(sender As Object, e As EventArgs) Handles ClassListEdit.Click
+        RTimeSelect.Enabled = True
+        logisticsTabCalendar.loadDataLogic(0, 4)
+        statusClassList = FormsState.EditState
+    End Sub
+
+    Private Sub ClassListRemove_Click(sender As Object, e As EventArgs) Handles ClassListRemove.Click
         Dim verifyData As DataTable
         Dim currentRowData As ManDataRow
         Dim targetId As String
@@ -71,7 +84,7 @@ Partial Public Class OnlySetup
 
     End Sub
 
-    Private Sub ClassListSave_Click(sender As Object, e As EventArgs)
+    Private Sub ClassListSave_Click(sender As Object, e As EventArgs) Handles ClassListSave.Click
         Dim res As DialogResult
         Dim messageShow As String
 
@@ -204,7 +217,7 @@ Partial Public Class OnlySetup
     ''' In edit mode, a new service choice is written to the relation at once, before Save is
     ''' pressed.
     ''' </summary>
-    Private Sub ReaderList_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ReaderList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ServiceList.SelectedIndexChanged
         If statusClassList = FormsState.EditState Then
             Dim ok As Boolean
             Dim newL As ListComboBoxView
@@ -216,13 +229,13 @@ Partial Public Class OnlySetup
     ''' <summary>
     ''' Discards the edit and returns to the start state without saving anything.
     ''' </summary>
-    Private Sub ClassListTrash_Click(sender As Object, e As EventArgs)
+    Private Sub ClassListTrash_Click(sender As Object, e As EventArgs) Handles ClassListTrash.Click
         RTimeSelect.Enabled = False
         logisticsTabCalendar.loadDataLogic(0, 2)
         statusClassList = FormsState.StartState
     End Sub
 
-    Private Sub ClassListART_Click(sender As Object, e As EventArgs)
+    Private Sub ClassListART_Click(sender As Object, e As EventArgs) Handles ClassListART.Click
         Dim newRW As DataGridViewRow
         Dim singleElement As ConfigDataTime
         ' No more than 8 time ranges can be linked to one calendar. The check runs before adding,
@@ -238,9 +251,9 @@ Partial Public Class OnlySetup
         End If
 
 
-        ' A time range is refused if any grid row already holds it in cell 1.
+        ' A time range is refused if any grid row already holds its id in cell 0.
         For Each newRW In RTimeAss.Rows
-            If newRW.Cells(1).Value = singleElement._data(0) Then
+            If newRW.Cells(0).Value = singleElement._data(0) Then
                 MessageBox.Show("Associazione gia' presente", "Errore associazione", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
             End If
@@ -248,11 +261,11 @@ Partial Public Class OnlySetup
         RTimeAss.addRow(singleElement._data, True)
     End Sub
 
-    Private Sub ClassListRRT_Click(sender As Object, e As EventArgs)
+    Private Sub ClassListRRT_Click(sender As Object, e As EventArgs) Handles ClassListRRT.Click
         RTimeAss.Rows.RemoveAt(RTimeAss.CurrentCellAddress.Y)
     End Sub
 
-    Private Sub CLassListClose_Click(sender As Object, e As EventArgs)
+    Private Sub CLassListClose_Click(sender As Object, e As EventArgs) Handles Button22.Click
         Me.Close()
     End Sub
 
@@ -301,7 +314,7 @@ Partial Public Class OnlySetup
     End Sub
 
 
-    Private Sub ReaderNew_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderNew_Click(sender As Object, e As EventArgs) Handles ReaderNew.Click
         ' A new reader starts from the default id_UService and display texts.
         storeReaderData(4) = TabReaderDefault.getDataReaderTxt()
         storeReaderData(5) = TabReaderDefault.getDataTxtRow1
@@ -313,12 +326,12 @@ Partial Public Class OnlySetup
     End Sub
 
 
-    Private Sub ReaderEdit_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderEdit_Click(sender As Object, e As EventArgs) Handles ReaderEdit.Click
         logisticsTabReader.loadDataLogic(0, 4)
         statusReader = FormsState.EditState
         IdReaderTxt.Enabled = Not TabReaderDefault.getAutoInc
     End Sub
-    Private Sub ReaderRemove_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderRemove_Click(sender As Object, e As EventArgs) Handles ReaderRemove.Click
         Dim selItem As ListComboBoxView = DirectCast(ReaderListBox.SelectedItem, ListComboBoxView)
 
         If selItem Is Nothing Then
@@ -338,7 +351,7 @@ Partial Public Class OnlySetup
         End If
     End Sub
 
-    Private Sub ReaderSave_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderSave_Click(sender As Object, e As EventArgs) Handles ReaderSave.Click
         If ComboServiceReader.SelectedIndex = -1 Then
             MessBoxReader.readerNoService()
             Return
@@ -407,21 +420,21 @@ Partial Public Class OnlySetup
     End Sub
 
 
-    Private Sub ReaderTrash_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderTrash_Click(sender As Object, e As EventArgs) Handles ReaderTrash.Click
         logisticsTabReader.loadDataLogic(0, 2)
         statusReader = FormsState.StartState
     End Sub
 
-    Private Sub ReaderPrint_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderPrint_Click(sender As Object, e As EventArgs) Handles ReaderPrint.Click
 
     End Sub
 
 
-    Private Sub ReaderClose_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderClose_Click(sender As Object, e As EventArgs) Handles ReaderClose.Click
         Me.Close()
     End Sub
 
-    Private Sub ReaderSearch_Click(sender As Object, e As EventArgs)
+    Private Sub ReaderSearch_Click(sender As Object, e As EventArgs) Handles ReaderSearch.Click
 
     End Sub
     ''' <summary>
@@ -476,7 +489,7 @@ Partial Public Class OnlySetup
     End Sub
 
 
-    Private Sub ReaderListBox_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub ReaderListBox_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles ReaderListBox.MouseDoubleClick
         Dim idr As String
         Dim item As ListComboBoxView
         Dim targetIdSer As Integer
@@ -527,7 +540,7 @@ Partial Public Class OnlySetup
     End Sub
 
 
-    Private Sub ServicesNew_Click(sender As Object, e As EventArgs)
+    Private Sub ServicesNew_Click(sender As Object, e As EventArgs) Handles ServicesNew.Click
         ' At most 14 services can exist; New is refused at that count.
         If ListBoxServices.Items.Count = 14 Then
             MessBoxService.serviceFull()
@@ -537,13 +550,13 @@ Partial Public Class OnlySetup
         statusTabServices = FormsState.NewState
     End Sub
 
-    Private Sub ServicesEdit_Click(sender As Object, e As EventArgs)
+    Private Sub ServicesEdit_Click(sender As Object, e As EventArgs) Handles ServicesEdit.Click
         ' Edit opens the same field layout as New; only the state differs.
         logisticsTabServices.loadDataLogic(0, 3)
         statusTabServices = FormsState.EditState
     End Sub
 
-    Private Sub ServicesRemove_Click(sender As Object, e As EventArgs)
+    Private Sub ServicesRemove_Click(sender As Object, e As EventArgs) Handles ServicesRemove.Click
         Dim service As ListComboBoxView = DirectCast(ListBoxServices.SelectedItem, ListComboBoxView)
         Dim row As DataRow
         Dim resClass As DataTable
@@ -600,7 +613,170 @@ Partial Public Class OnlySetup
         End If
     End Sub
 
+    ''' <summary>
+    ''' Il servizio scelto nell'elenco si mostra nei campi (stato 5), pronto per Modifica o Rimuovi.
+    ''' </summary>
+    Private Sub ListBoxServices_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBoxServices.SelectedIndexChanged
+        Dim service As ListComboBoxView = DirectCast(ListBoxServices.SelectedItem, ListComboBoxView)
+        If service Is Nothing Then
+            Return
+        End If
+        For i As Integer = 0 To 2
+            storeServiceData(i) = DirectCast(service.getObject(), DataRow)(i).ToString
+        Next
+        logisticsTabServices.loadDataLogic(0, 5)
+        statusTabServices = FormsState.ViewState
+    End Sub
+
+    Private Sub ServicesSave_Click(sender As Object, e As EventArgs) Handles ServicesSave.Click
+        logisticsTabServices.loadDataLogic(0, 4)
+        If statusTabServices = FormsState.NewState Then
+            If SqlService.newServiceList(storeServiceData(1), storeServiceData(2)) = -1 Then
+                MessageBox.Show("Errore nei dati immessi", "Errore di inserimento", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
+        Else
+            SqlService.editServiceList(storeServiceData(0), storeServiceData(1), storeServiceData(2))
+        End If
+        logisticsTabServices.loadDataLogic(0, 1)
+        statusTabServices = FormsState.StartState
+        statusDataServices = BgEvents.ReloadData
+        setTabServices()
+        Dim bgi As New Envelope(Nothing, Me.GetType, ShareData.DataCommandMessage.StoreServices, Nothing)
+        bgi.loadObjectNames(New String() {TabServices.Name})
+        ShareData.PostMan.loadEnvelope(bgi)
+        ShareData.PostMan.deliveryLetters()
+    End Sub
+
+    Private Sub ServicesTrash_Click(sender As Object, e As EventArgs) Handles ServicesTrash.Click
+        logisticsTabServices.loadDataLogic(0, 1)
+        statusTabServices = FormsState.StartState
+    End Sub
+
+    Private Sub ServicesClose_Click(sender As Object, e As EventArgs) Handles ServicesClose.Click
+        Me.Close()
+    End Sub
+
 #Region "Caricamento dei tab"
+    ''' <summary>
+    ''' Prepara ogni tab: la logica degli oggetti (OnlySetup.2-.5 e servizi), le colonne delle
+    ''' griglie e la posta. I dati di ogni tab si caricano quando il tab viene mostrato.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+
+        ' Gli array devono esistere prima delle routine, che ne legano gli elementi ai controlli.
+        ReDim storeReaderData(6)
+        ReDim storeServiceData(2)
+        ReDim storeTxtMessage(23)
+        EditDisplayTxtCheckedChanged = AddressOf EditDisplayTxt_CheckedChanged
+        ViewDisplayTxtCheckedChanged = AddressOf ViewDisplayTxt_CheckedChanged
+        logisticsTabReader = New WorksProperty
+        initLogisticsObjectTabRangeTime()
+        initLogisticsObjectCalendar()
+        initLogisticsObjectTabReader()
+        initLogicObjectTxtMess()
+        initLogisticsObjectTabServices()
+
+        ' Colonne nell'ordine della tabella ClassList.
+        ClassListDV.dataGridViewTextBoxColumn(2, "", {Table_ClassList.id, Table_ClassList.description})
+        ClassListDV.dataGridViewCheckBoxColumn(5, False, {Table_ClassList.enabled, Table_ClassList.enableStartCard, Table_ClassList.enableEndCard, Table_ClassList.enableOut1, Table_ClassList.enableOut2})
+        ClassListDV.dataGridViewTextBoxColumn(2, "", {Table_ClassList.credit, Table_ClassList.overbooking})
+        ClassListDV.dataGridViewTextBoxColumnHeaderText({"Id", "Calendario", "Costo", "Overbooking"})
+        ClassListDV.dataGridViewCheckBoxColumnHeaderText({"Abilitato", "Data inizio", "Data fine", "Uscita 1", "Uscita 2"})
+
+        ' Colonne nell'ordine della tabella RangeTime, come ConfigDataTime._data.
+        idDesc = {GestioneDb.Table_RangeTime.id, GestioneDb.Table_RangeTime.description}
+        dataWeek = {"mon", "tue", "wed", "thu", "fri", "sat", "sun"}
+        dataTime = {"startH0", "startM0", "endH0", "endM0", "startH1", "startM1", "endH1", "endM1"}
+        RTimeAss.configDefaultDataView()
+        RTimeAss.dataGridViewTextBoxColumn(2, "", idDesc)
+        RTimeAss.dataGridViewCheckBoxColumn(7, False, dataWeek)
+        RTimeAss.dataGridViewTextBoxColumn(8, "", dataTime)
+        RTimeAss.dataGridViewTextBoxColumnHeaderText({"Id", "Fascia oraria", "Inizio 1 h", "Inizio 1 m", "Fine 1 h", "Fine 1 m", "Inizio 2 h", "Inizio 2 m", "Fine 2 h", "Fine 2 m"})
+        RTimeAss.dataGridViewCheckBoxColumnHeaderText({"Lun", "Mar", "Mer", "Gio", "Ven", "Sab", "Dom"})
+
+        logisticsTabRangeTime.loadDataLogic(0, 2)
+        logisticsTabCalendar.loadDataLogic(0, 2)
+        logisticsTabReader.loadDataLogic(0, 2)
+        logisticsTabServices.loadDataLogic(0, 1)
+        RTimeSelect.Enabled = False
+        statusDataCalendar = BgEvents.LoadAllData
+        statusDataReader = BgEvents.LoadAllData
+        statusDataServices = BgEvents.LoadAllData
+
+        AddHandler ClassListDV.DataGridViewObject.DoubleClick, AddressOf DGV_Summ_Class_DoubleClick
+
+        '---- inizializzo la posta-------
+        PutMailBox = AddressOf MailBox
+        AddHandler ShareData.PostMan.PutIntoMailbox, AddressOf PutIntoMailbox
+    End Sub
+
+    ''' <summary>
+    ''' Servizi: New, Edit, Remove, Save e Annulla con la logica standard della barra (stati 1-5);
+    ''' i campi sono vuoti e spenti in 1, attivi in 3, letti in 4 e mostrati in 5.
+    ''' </summary>
+    Private Sub initLogisticsObjectTabServices()
+        StripFormState = {"0", "1", "2", "3", "4", "5"}
+        stripMenuServices = {ServicesNew, ServicesEdit, ServicesRemove, ServicesSave, ServicesTrash}
+        logisticsTabServices = New WorksProperty
+        logisticsTabServices.addRangeState(StripFormState)
+        logisticsTabServices.addDefaultStripMenu(StripFormState, New List(Of Object)(stripMenuServices).ToArray)
+        Dim pos As Byte = 1
+        For Each txt As TextBox In {NameServicesTxt, DescServicesTxt}
+            Dim startP As New Properties
+            startP.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+            startP.addSetProperty(Properties.ManProperties.TextProperty, "")
+            Dim editP As New Properties
+            editP.addSetProperty(Properties.ManProperties.EnabledProperty, True)
+            Dim getP As New Properties
+            getP.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.GetP, pos, storeServiceData)
+            Dim viewP As New Properties
+            viewP.addSetProperty(Properties.ManProperties.EnabledProperty, False)
+            viewP.addProperty(Properties.ManProperties.TextProperty, Properties.GetSet.SetP, pos, storeServiceData)
+            logisticsTabServices.addDataLogic(0, txt, 0, True)
+            logisticsTabServices.updateDataLogic(1, startP)
+            logisticsTabServices.updateDataLogic(3, editP)
+            logisticsTabServices.updateDataLogic(4, getP)
+            logisticsTabServices.updateDataLogic(5, viewP)
+            pos += 1
+        Next
+    End Sub
+
+    Private Sub Tab_Main_Selected(sender As Object, e As TabControlEventArgs) Handles Tab_Main.Selected
+        configTabCalendar(Tab_Main.SelectedTab)
+        If Tab_Main.SelectedTab.Equals(TabReader) Then setTabReader()
+        If Tab_Main.SelectedTab.Equals(TabServices) Then setTabServices()
+    End Sub
+
+    Private Sub OnlySetup_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then
+            Tab_Main_Selected(Nothing, Nothing)
+        End If
+    End Sub
+
+    Private Sub OnlySetup_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Chiudere nasconde soltanto: ShareForms riusa la stessa istanza.
+        e.Cancel = True
+        Me.Visible = False
+    End Sub
+
+    Private Sub PutIntoMailbox(ByRef message As Envelope)
+        If message.isMessageForMe(ShareData.DataCommandMessage.DataBaseChanged) Then
+            Me.Invoke(PutMailBox, message)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Un altro file di lavoro: ogni tab ricarica i suoi dati.
+    ''' </summary>
+    Private Sub MailBox(ByRef message As Envelope)
+        statusDataCalendar = BgEvents.ReloadData
+        statusDataReader = BgEvents.ReloadData
+        statusDataServices = BgEvents.ReloadData
+        Tab_Main_Selected(Nothing, Nothing)
+    End Sub
+
     Private Sub configTabCalendar(ByVal tabPage As TabPage)
         If tabPage.Equals(Tab_Calendar) Then
             setTabCalendar()
@@ -608,22 +784,32 @@ Partial Public Class OnlySetup
     End Sub
 
     ''' <summary>
-    ''' I calendari (select_ALL_Calendar) in ClassListDV, ricaricati una volta per evento.
+    ''' I calendari (select_ALL_Calendar) in ClassListDV e allCalendar, le fasce orarie in
+    ''' RTimeSelect e i servizi in ServiceList, ricaricati una volta per evento.
     ''' </summary>
     Private Sub setTabCalendar()
         If statusDataCalendar <> BgEvents.NoEvents Then
-            ClassListDV.setDataSet = SqlTBClassList.select_ALL_Calendar()
+            Dim ds As DataSet = SqlTBClassList.select_ALL_Calendar()
+            ClassListDV.setDataSet = ds
+            allCalendar = ds.Tables(0)
+            Dim rt As List(Of ConfigDataTime) = ConfigDataTime.extractConfigDataTimeFromDataset(ShareSql.extData_Form_rangeTime(), 0, idDesc, dataWeek, dataTime)
+            If rt IsNot Nothing Then RTimeSelect._setDataList = rt.ToArray
+            ServiceList.Items.Clear()
+            ServiceList.Items.AddRange(SqlService.loadComboServicesList())
         End If
         statusDataCalendar = BgEvents.NoEvents
     End Sub
 
     ''' <summary>
-    ''' I lettori (loadComboReaderList) in ReaderListBox, ricaricati una volta per evento.
+    ''' I lettori (loadComboReaderList) in ReaderListBox e i servizi in ComboServiceReader,
+    ''' ricaricati una volta per evento.
     ''' </summary>
     Private Sub setTabReader()
         If statusDataReader <> BgEvents.NoEvents Then
             ReaderListBox.Items.Clear()
             ReaderListBox.Items.AddRange(SqlTBReaderList.loadComboReaderList())
+            ComboServiceReader.Items.Clear()
+            ComboServiceReader.Items.AddRange(SqlService.loadComboServicesList())
         End If
         statusDataReader = BgEvents.NoEvents
     End Sub
@@ -635,6 +821,9 @@ Partial Public Class OnlySetup
         If statusDataServices <> BgEvents.NoEvents Then
             ListBoxServices.Items.Clear()
             ListBoxServices.Items.AddRange(SqlService.loadComboServicesList())
+            ' Anche gli elenchi dei servizi di calendari e lettori vanno ricaricati.
+            statusDataCalendar = BgEvents.ReloadData
+            statusDataReader = BgEvents.ReloadData
         End If
         statusDataServices = BgEvents.NoEvents
     End Sub

@@ -1,0 +1,244 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports Program = EntryPoint
+
+''' <summary>
+''' The setup screen (OnlySetup, menu Gestione > Setup): calendars, readers and services, worked
+''' through its controls against a working database made with newDbUser.
+''' </summary>
+Public Class OnlySetupTests : Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "setup" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
+    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
+    Private ReadOnly messages As New List(Of String)
+    ''' <summary>The button the next message boxes get; with none, the box is closed.</summary>
+    Private answer As String = "Cancel"
+    Private WithEvents closer As New Timer With {.Interval = 100}
+    Private ReadOnly main As Program.EntryPoint
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+        Environment.CurrentDirectory = folder
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
+        closer.Start()
+        ' A working database stored on one start and opened on the next, as the program does.
+        main = New Program.EntryPoint
+        main.Show()
+        Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf"))
+        Program.ShareData.dbGestione.setUserDbPath(Path.Combine(folder, "work.sdf"))
+        finish()
+        main = New Program.EntryPoint
+        main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        finish()
+        closer.Stop()
+        Program.ShareData.dbGestione.closeAllDbConnection()
+        Environment.CurrentDirectory = oldDirectory
+        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
+        Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub finish()
+        main.Close()
+        main.Dispose()
+        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+    End Sub
+
+    ''' <summary>Answers the message boxes the screen shows, keeping their captions.</summary>
+    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.GetType().Name = "MessageBoxForm" Then
+                messages.Add(f.Text)
+                Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = answer)
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The screen as the menu opens it, on the given tab.</summary>
+    Private Function setup(tab As TabOf) As Program.OnlySetup
+        main.MenuOnlySetup.PerformClick()
+        Dim form As Program.OnlySetup = Program.ShareForms.OnlySetup(False)
+        form.Tab_Main.SelectedTab = tab(form)
+        Application.DoEvents()
+        Return form
+    End Function
+
+    Private Delegate Function TabOf(form As Program.OnlySetup) As TabPage
+
+    Private Shared Function find(Of T As Control)(form As Control, name As String) As T
+        Return DirectCast(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Function query(sql As String) As DataTable
+        Return Program.ShareData.dbGestione._userDB.executeQuery(sql, "t").Tables(0)
+    End Function
+
+    Private Shared Sub click(b As Button)
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A time range through the code the Fasce Orarie data goes through.</summary>
+    Private Shared Sub addRangeTime(name As String)
+        Program.ShareSql.addData_Form_RangeTime({"", name, "True", "True", "True", "True", "True", "False", "False",
+                                                "08", "00", "12", "00", "14", "00", "18", "00"})
+    End Sub
+
+    ''' <summary>Picks the pos-th time range in RTimeSelect and adds it to the calendar.</summary>
+    Private Shared Sub addToCalendar(form As Program.OnlySetup, pos As Integer)
+        find(Of ComboBox)(form.RTimeSelect, "ComboBoxListDataTime").SelectedIndex = pos
+        click(form.ClassListART)
+    End Sub
+
+    Private Shared Sub doubleClick(grid As DataGridView)
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+#Region "Calendari"
+    <Fact>
+    Public Sub CalendarSavedWithTwoTimeRangesIsReadBack()
+        Program.SqlService.newServiceList("Piscina", "Vasca coperta")
+        addRangeTime("Mattina")
+        addRangeTime("Sera")
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+
+        click(form.ClassListNew)
+        form.ClassListDesc.Text = "Corso nuoto"
+        addToCalendar(form, 0)
+        addToCalendar(form, 1)
+        find(Of ComboBox)(form, "ServiceList").SelectedIndex = 0
+        click(form.ClassListSave)
+
+        Assert.Equal("Corso nuoto", query("select description from ClassList where Id = 0").Rows(0)(0))
+        Assert.Equal(2, query("select * from RRRelations where IdCL = 0").Rows.Count)
+        Assert.Equal(1, query("select * from ServiceClassRelations where IdClass = 0 and IdService = 0").Rows.Count)
+
+        ' Read back: a double-click on the calendar shows it with its ranges and service.
+        form.ClassListDesc.Text = ""
+        doubleClick(form.ClassListDV.DataGridViewObject)
+        Assert.Equal("Corso nuoto", form.ClassListDesc.Text)
+        Assert.Equal(2, form.RTimeAss.Rows.Count)
+        Assert.Equal("Piscina", find(Of ComboBox)(form, "ServiceList").Text)
+    End Sub
+
+    <Fact>
+    Public Sub CalendarSaveRefusedWithoutTimeRangeOrWhenNoServiceIsDeclined()
+        addRangeTime("Mattina")
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+        click(form.ClassListNew)
+        click(form.ClassListSave)
+        addToCalendar(form, 0)
+        answer = "No"
+        click(form.ClassListSave)
+        Assert.Equal({"Selezione mancante", "Selezione mancante"}, messages.ToArray())
+        Assert.Equal(0, query("select * from ClassList").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CalendarTakesAtMostEightDistinctTimeRanges()
+        For i As Integer = 0 To 8
+            addRangeTime("Fascia " & i)
+        Next
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+        click(form.ClassListNew)
+        addToCalendar(form, 0)
+        addToCalendar(form, 0)
+        Assert.Equal({"Errore associazione"}, messages.ToArray())
+        For i As Integer = 1 To 8
+            addToCalendar(form, i)
+        Next
+        Assert.Equal(8, form.RTimeAss.Rows.Count)
+        Assert.Equal("Massimo numero raggiunto", messages.Last())
+    End Sub
+#End Region
+
+#Region "Lettori"
+    <Fact>
+    Public Sub ReaderSavedWithItsResources()
+        Program.SqlService.newServiceList("Palestra", "Sala pesi")
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabReader)
+
+        click(form.ReaderNew)
+        form.NameReaderTxt.Text = "Ingresso"
+        form.DescReaderTxt.Text = "Porta nord"
+        find(Of ComboBox)(form, "ComboServiceReader").SelectedIndex = 0
+        form.TxtRow1.Text = "%l %i"
+        form.TxtRow2.Text = "%s"
+        form.ViewDisplayTxt.Checked = True
+        click(form.ReaderSave)
+
+        Assert.Equal("Ingresso", query("select nservice from ReaderList where Id = 0").Rows(0)(0))
+        Assert.Equal("0", Program.SqlTBResources.extract_DeviceResource("0", H680Protocol.SetupCommand.sect_block_work)(2))
+        Assert.Equal("Ingresso " & form.IdReaderTxt.Text, Program.SqlTBResources.extract_DeviceResource("0", H680Protocol.SetupCommand.message_rdr_up)(2))
+        Assert.Equal("Palestra", Program.SqlTBResources.extract_DeviceResource("0", H680Protocol.SetupCommand.message_rdr_down)(2))
+        Assert.Equal(0, Program.SqlTBReaderList.getServiceByIdReader("0"))
+        Assert.Single(form.ReaderListBox.Items)
+    End Sub
+
+    <Fact>
+    Public Sub ReaderSaveRefusedWithoutServiceOrInEditView()
+        Program.SqlService.newServiceList("Palestra", "Sala pesi")
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabReader)
+        click(form.ReaderNew)
+        form.NameReaderTxt.Text = "Ingresso"
+        click(form.ReaderSave)
+        find(Of ComboBox)(form, "ComboServiceReader").SelectedIndex = 0
+        click(form.ReaderSave)
+        Assert.Equal({"Seleziona servizio", "Visualizza servizio"}, messages.ToArray())
+        Assert.Equal(0, query("select * from ReaderList where Id < 15").Rows.Count)
+    End Sub
+#End Region
+
+#Region "Servizi"
+    <Fact>
+    Public Sub ServiceAddedFromTheScreen()
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabServices)
+        click(form.ServicesNew)
+        form.NameServicesTxt.Text = "Sauna"
+        form.DescServicesTxt.Text = "Bagno turco"
+        click(form.ServicesSave)
+        Assert.Equal("Sauna", query("select Name from ServiceList where Id = 0").Rows(0)(0))
+        Assert.Single(form.ListBoxServices.Items)
+    End Sub
+
+    <Fact>
+    Public Sub LinkedServiceIsRefusedRemoval()
+        Program.SqlService.newServiceList("Palestra", "Sala pesi")
+        Program.SqlService.newServiceList("Sauna", "Bagno turco")
+        Program.SqlTBReaderList.newReaderList("Ingresso", "Porta nord")
+        Program.SqlServiceReaderRelations.updateReaderService(0, 0)
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabServices)
+
+        form.ListBoxServices.SelectedIndex = 0
+        click(form.ServicesRemove)
+        Assert.Equal({"Rimozione servizio"}, messages.ToArray())
+        Assert.Equal(2, query("select * from ServiceList").Rows.Count)
+
+        ' The service nobody uses goes at once.
+        form.ListBoxServices.SelectedIndex = 1
+        click(form.ServicesRemove)
+        Assert.Equal(1, query("select * from ServiceList").Rows.Count)
+        Assert.Single(form.ListBoxServices.Items)
+    End Sub
+
+    <Fact>
+    Public Sub FifteenthServiceIsRefused()
+        For i As Integer = 0 To 13
+            Program.SqlService.newServiceList("S" & i, "")
+        Next
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabServices)
+        click(form.ServicesNew)
+        Assert.Equal({" Limite servizi raggiunto."}, messages.ToArray())
+        Assert.False(form.NameServicesTxt.Enabled)
+    End Sub
+#End Region
+
+End Class
