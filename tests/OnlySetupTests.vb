@@ -44,6 +44,8 @@ Public Class OnlySetupTests : Implements IDisposable
     End Sub
 
     Private Sub finish()
+        ' The reader watch of this start must not reach later starts.
+        Program.ShareData.h680P.disableHandler()
         main.Close()
         main.Dispose()
         Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
