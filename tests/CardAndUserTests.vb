@@ -14,7 +14,6 @@ Public Class CardAndUserTests : Implements IDisposable
     Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
     Private ReadOnly messages As New List(Of String)
     Private WithEvents closer As New Timer With {.Interval = 100}
-    Private answer As DialogResult = DialogResult.Yes
     Private main As Program.EntryPoint
     Private form As Program.CardAndUser
 
@@ -49,6 +48,8 @@ Public Class CardAndUserTests : Implements IDisposable
     End Sub
 
     Private Sub finish()
+        ' The reader watch of each start must not reach later starts.
+        Program.ShareData.h680P.disableHandler()
         For Each f As Form In Program.ShareForms.forms
             If f IsNot Nothing Then f.Dispose()
         Next
@@ -57,12 +58,12 @@ Public Class CardAndUserTests : Implements IDisposable
         Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
     End Sub
 
-    ''' <summary>Answers the message boxes (Yes, or OK), keeping their captions.</summary>
+    ''' <summary>Answers the message boxes Yes (or OK), keeping their captions.</summary>
     Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.GetType().Name = "MessageBoxForm" Then
                 messages.Add(f.Text)
-                Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.DialogResult = answer)
+                Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = "Yes")
                 If b Is Nothing Then f.Close() Else b.PerformClick()
             End If
         Next
@@ -114,5 +115,143 @@ Public Class CardAndUserTests : Implements IDisposable
         Assert.Equal("RM", form.province.Text)
         Assert.Equal(id, form.User_List.CurrentRow.Cells("Id").Value)
         Assert.Empty(messages)
+    End Sub
+
+    ''' <summary>A calendar with its service and a reader, as the setup screen stores them.</summary>
+    Private Sub calendarAndReader()
+        Dim service As Short = Program.SqlService.newServiceList("Piscina", "Nuoto libero")
+        Program.SqlTBClassList.addNewClassList(New String() {"3", "Mattino", "True", "True", "True", "False", "False", "0", "20"})
+        Program.SqlServiceClassRelations.newSerClassRelations("3", CStr(service))
+        Program.SqlTBResources.addResDefault(Program.SqlTBReaderList.newReaderList("Tornello", "Ingresso"))
+    End Sub
+
+    Private Sub waitFor(done As Func(Of Boolean))
+        Dim limit As Date = Now.AddSeconds(30)
+        While Not done() AndAlso Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Assert.True(done())
+    End Sub
+
+    ''' <summary>
+    ''' A new card for the selected user with the first calendar, its service given a reader and a
+    ''' credit in ConfigService, saved while the card 1A2B3C4D is presented to the reader.
+    ''' </summary>
+    Private Sub writeCard()
+        click(form.User_List)
+        click(form.NewCardUser)
+        click(form.NewCard)
+        form.AllCalendar.CurrentCell = form.AllCalendar.Rows(0).Cells(2)
+        click(form.AddCalendar)
+        click(form.SelectCalendar)
+        Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
+        config.Reader1.SelectedIndex = 0
+        config.Reader2.SelectedIndex = 0
+        config.CreditValue.Text = "25"
+        click(config.SaveService)
+        form.CardWMessageTxt.Text = "Benvenuto"
+        click(form.SaveCard)
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
+    End Sub
+
+    <Fact>
+    Public Sub ACardIsWrittenThroughTheReaderAndReadBackToItsOwner()
+        calendarAndReader()
+        Dim id As String = newUser("Rossi", "Mario")
+        writeCard()
+        ' The card id is the reader's number for 1A2B3C4D.
+        Assert.Equal(id, query("select IdUL from UserCardRelations where IdCL = '439041101'").Rows(0)(0))
+        Assert.Equal("Benvenuto", query("select WarningMessage from CardList").Rows(0)(0))
+        Assert.Equal("25", CStr(query("select CreditValue from CLCLRelations").Rows(0)(0)))
+        ' On the card: the owner's name in sector 1, the service (id 0) in sector 2 with its credit.
+        Dim card() As Byte = File.ReadAllBytes(Path.Combine(folder, "card_1A2B3C4D.bin"))
+        Assert.Equal("Mario", Text.Encoding.ASCII.GetString(card, 48, 5))
+        Assert.Equal(25, card(2 * 48 + 16))
+        ' Leggi card: the presented card finds its owner on the users tab.
+        messages.Clear()
+        click(form.ReadCard)
+        waitFor(Function() messages.Contains("Lettura completata"))
+        Assert.Equal(0, form.MainTab.SelectedIndex)
+        Assert.Equal("Rossi", form.surname.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ALinkedUserIsRefusedRemovalUntilItsCardIsRemoved()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        writeCard()
+        form.MainTab.SelectedIndex = 0
+        click(form.User_List)
+        messages.Clear()
+        click(form.RemoveUser)
+        Assert.Equal(New String() {"Conferma operazione", "Info"}, messages.ToArray())
+        Assert.Equal(1, query("select * from UserList").Rows.Count)
+        ' Rimuovi card: links, logger rows and the card go; then the user can go too.
+        form.MainTab.SelectedIndex = 1
+        form.Card_List.CurrentCell = form.Card_List.Rows(0).Cells(0)
+        click(form.Card_List)
+        click(form.RemoveCard)
+        For Each table As String In {"CardList", "UserCardRelations", "CLCLRelations", "LoggerCard", "OperationCard"}
+            Assert.Equal(0, query("select * from " & table).Rows.Count)
+        Next
+        form.MainTab.SelectedIndex = 0
+        click(form.User_List)
+        click(form.RemoveUser)
+        Assert.Equal(0, query("select * from UserList").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AUserWithNoSexChosenIsNotSaved()
+        click(form.NewUser)
+        form.surname.Text = "Rossi"
+        form.namee.Text = "Mario"
+        click(form.SaveUser)
+        Assert.Equal(New String() {"Controllare dati"}, messages.ToArray())
+        Assert.Equal(0, query("select * from UserList").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ACardWithNoServiceIsNotWritten()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        click(form.User_List)
+        click(form.NewCardUser)
+        click(form.NewCard)
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        click(form.SaveCard)
+        Assert.Equal(New String() {"Servizio non presente"}, messages.ToArray())
+        Assert.False(File.Exists(Path.Combine(folder, "card_1A2B3C4D.bin")))
+    End Sub
+
+    <Fact>
+    Public Sub AnUnknownCardFindsNoOwner()
+        File.WriteAllText(Path.Combine(folder, "card"), "0BADCAFE")
+        form.MainTab.SelectedIndex = 1
+        click(form.ReadCard)
+        waitFor(Function() messages.Contains("Errore card"))
+        Assert.Equal(1, form.MainTab.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigServiceRefusesACreditThatIsNotANumber()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        click(form.User_List)
+        click(form.NewCardUser)
+        click(form.NewCard)
+        form.AllCalendar.CurrentCell = form.AllCalendar.Rows(0).Cells(2)
+        click(form.AddCalendar)
+        click(form.SelectCalendar)
+        Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
+        config.Reader1.SelectedIndex = 0
+        config.Reader2.SelectedIndex = 0
+        Assert.Equal("65535", config.VCStart.Text)
+        config.CreditValue.Text = "dieci"
+        click(config.SaveService)
+        Assert.Equal(New String() {"Valore errato"}, messages.ToArray())
+        Assert.Equal("0", form.SelectCalendar.Rows(0).Cells("CreditValue").Value)
+        Assert.Null(form.SelectCalendar.Rows(0).Cells("IdReader1").Value)
     End Sub
 End Class
