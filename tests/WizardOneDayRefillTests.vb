@@ -6,8 +6,8 @@ Imports Program = EntryPoint
 
 ''' <summary>
 ''' Defaults (Wizard), day passes (OnlyOneDay) and credit (RefillMoney), each opened from the
-''' menu of a started program with a new working database and the simulated reader open, as
-''' Lettore leaves it. The program writes and reads card dates in the Italian format.
+''' menu of a started program with a new working database and the simulated reader. The
+''' program writes and reads card dates in the Italian format.
 ''' </summary>
 Public Class WizardOneDayRefillTests : Implements IDisposable
 
@@ -36,8 +36,6 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         main.Show()
         Application.DoEvents()
         Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf")))
-        Program.ShareData.h680P._deviceManaged = Program.ShareData.h680P.FindTheHid()(0)
-        Program.ShareData.h680P.openConnection()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -86,21 +84,32 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Return s
     End Function
 
-    ''' <summary>Service 0 ("Piscina") in calendar 1, as OnlySetup stores them.</summary>
+    ''' <summary>Service 0 ("Piscina") in calendar 1 and reader 1, as OnlySetup stores them.</summary>
     Private Sub addService()
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBReaderList.newReaderList(1UI, "Ingresso", "Ingresso piscina"))
+        Program.SqlTBResources.addResDefault(1)
         Assert.Equal(0S, Program.SqlService.newServiceList("Piscina", "Ingresso piscina"))
         Assert.True(Program.SqlTBClassList.addNewClassList({"1", "Mattino", "True", "True", "True", "False", "False", "0", "10"}))
         Assert.True(Program.SqlServiceClassRelations.newSerClassRelations("1", "0"))
     End Sub
 
-    ''' <summary>Picks the first calendar and adds it, giving the values ConfigService sets.</summary>
-    Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView)
+    ''' <summary>
+    ''' Adds the first calendar and double-clicks it: ConfigService takes the default reader for both
+    ''' ways in (where the grid has readers) and the credit.
+    ''' </summary>
+    Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView, credit As String)
         allCalendar.CurrentCell = allCalendar.Rows(0).Cells(2)
         add.PerformClick()
-        Dim row As DataGridViewRow = selectCalendar.Rows(0)
-        For Each col As String In {"IdReader1", "IdReader2", "VCStart", "VCStop"}
-            If selectCalendar.Columns.Contains(col) Then row.Cells(col).Value = "1"
-        Next
+        selectCalendar.CurrentCell = selectCalendar.Rows(0).Cells(2)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selectCalendar, {EventArgs.Empty})
+        Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
+        Assert.True(config.Visible)
+        If config.Reader1.Enabled Then
+            config.Reader1.SelectedIndex = 0
+            config.Reader2.SelectedIndex = 0
+        End If
+        config.CreditValue.Text = credit
+        config.SaveService.PerformClick()
     End Sub
 
 #Region "Wizard"
@@ -131,7 +140,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         main.MenuTools.PerformClick()
         Dim wiz As Program.Wizard = Program.ShareForms.Tools(False)
         CType(wiz.TabDataCard.Parent, TabControl).SelectedTab = wiz.TabDataCard
-        selectService(wiz.AllCalendar, wiz.AddCalendar, wiz.SelectCalendar)
+        selectService(wiz.AllCalendar, wiz.AddCalendar, wiz.SelectCalendar, "50")
         wiz.cardWMessageTxt.Text = "Credito finito"
         wiz.stopValidCard.Text = "30"
         wiz.SaveCard.PerformClick()
@@ -140,6 +149,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Dim saved As DataTable = Program.TabCardDefault.getSelectCalendar(wiz.SelectCalendar.Columns)
         Assert.Equal(1, saved.Rows.Count)
         Assert.Equal("Mattino", saved.Rows(0)(2))
+        Assert.Equal("50", saved.Rows(0)("CreditValue"))
     End Sub
 #End Region
 
@@ -149,7 +159,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         addService()
         main.MenuOnlyOneDay.PerformClick()
         Dim day As Program.OnlyOneDay = Program.ShareForms.OnlyOneDay(False)
-        selectService(day.AllCalendar, day.AddCalendar, day.SelectCalendar)
+        selectService(day.AllCalendar, day.AddCalendar, day.SelectCalendar, "5")
         day.NCard.Value = 1
         day.TxtRow1.Text = "Giorno %c"
         day.TxtRow2.Text = "Piscina"
@@ -164,7 +174,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Assert.Equal("Giorno 0", Text.Encoding.GetEncoding(28591).GetString(rows, 0, 16).TrimEnd(ChrW(0)))
         Assert.Equal("Piscina", Text.Encoding.GetEncoding(28591).GetString(rows, 16, 16).TrimEnd(ChrW(0)))
         Dim service As New H680Protocol.FormatCard0001(cardSector(2), Nothing)
-        Assert.Equal(0UI, service.getDataCredit())
+        Assert.Equal(5UI, service.getDataCredit())
         Assert.Equal(1, cardSector(2)(20))
         Assert.Equal(day.stopValidCard.Value.Date, CDate(service.getStopDate()).Date)
     End Sub

@@ -50,10 +50,16 @@ Partial Public Class ConfigService
                 Reader1.Items.AddRange(readers)
                 Reader2.Items.AddRange(readers)
             End If
-            selectReader(Reader1, row.Cells("IdReader1").Value)
-            selectReader(Reader2, row.Cells("IdReader2").Value)
-            VCStart.Text = CStr(row.Cells("VCStart").Value)
-            VCStop.Text = CStr(row.Cells("VCStop").Value)
+            ' La griglia di Wizard (valori predefiniti della card) non ha i lettori: si modificano credito e settore.
+            For Each field As Control In New Control() {Reader1, Reader2, VCStart, VCStop}
+                field.Enabled = grid.Columns.Contains("IdReader1")
+            Next
+            If Reader1.Enabled Then
+                selectReader(Reader1, row.Cells("IdReader1").Value)
+                selectReader(Reader2, row.Cells("IdReader2").Value)
+                VCStart.Text = CStr(row.Cells("VCStart").Value)
+                VCStop.Text = CStr(row.Cells("VCStop").Value)
+            End If
             CreditValue.Text = CStr(row.Cells("CreditValue").Value)
             CheckSector.Value = If(IsNumeric(row.Cells("CheckSector").Value), CDec(row.Cells("CheckSector").Value), 15)
         End Set
@@ -84,11 +90,11 @@ Partial Public Class ConfigService
 
     Private Sub SaveService_Click(sender As Object, e As EventArgs) Handles SaveService.Click
         Dim credit As Integer
-        If Reader1.SelectedItem Is Nothing Then
+        If Reader1.Enabled And Reader1.SelectedItem Is Nothing Then
             MessBoxCard.ReaderNotSelected("di ingresso")
             Exit Sub
         End If
-        If Reader2.SelectedItem Is Nothing Then
+        If Reader2.Enabled And Reader2.SelectedItem Is Nothing Then
             MessBoxCard.ReaderNotSelected("di uscita")
             Exit Sub
         End If
@@ -101,10 +107,12 @@ Partial Public Class ConfigService
             Exit Sub
         End If
         Dim row As DataGridViewRow = grid.CurrentRow
-        row.Cells("IdReader1").Value = readerId(Reader1.SelectedItem)
-        row.Cells("IdReader2").Value = readerId(Reader2.SelectedItem)
-        row.Cells("VCStart").Value = VCStart.Text
-        row.Cells("VCStop").Value = VCStop.Text
+        If Reader1.Enabled Then
+            row.Cells("IdReader1").Value = readerId(Reader1.SelectedItem)
+            row.Cells("IdReader2").Value = readerId(Reader2.SelectedItem)
+            row.Cells("VCStart").Value = VCStart.Text
+            row.Cells("VCStop").Value = VCStop.Text
+        End If
         row.Cells("CreditValue").Value = credit.ToString
         row.Cells("CheckSector").Value = CheckSector.Value.ToString
         Me.Visible = False
