@@ -254,4 +254,40 @@ Public Class CardAndUserTests : Implements IDisposable
         Assert.Equal("0", form.SelectCalendar.Rows(0).Cells("CreditValue").Value)
         Assert.Null(form.SelectCalendar.Rows(0).Cells("IdReader1").Value)
     End Sub
+
+    <Fact>
+    Public Sub LogCardShowsTheOperationsOfTheCard()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        writeCard()
+        form.Card_List.CurrentCell = form.Card_List.Rows(0).Cells(0)
+        click(form.LogCard)
+        Dim log As Program.LogOperationCard = Program.ShareForms.LoggerOperationCard(False)
+        Assert.True(log.Visible)
+        Assert.Equal("439041101", log._iDCard)
+        Assert.Equal(1, log.Operations.Rows.Count)
+        Assert.Equal(CInt(Program.LoggerEnumShare.OperationLoggerCard.newCard), CInt(log.Operations.Rows(0).Cells("OperationType").Value))
+        ' The traced values of that operation: the card's four fields and the service's five.
+        Assert.Equal(9, log.Details.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub InitCardChangesTheKeysOfTheCardThroughTheReader()
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        form.MainTab.SelectedIndex = 1
+        click(form.InitCard)
+        Dim keys As Program.ConfigureKey = Program.ShareForms._ConfigureKey
+        keys.LastSector.Value = 2
+        keys.NewUserKey.Text = "A1B2C3D4E5F6"
+        click(keys.WriteKeys)
+        waitFor(Function() messages.Contains("Operazione completata"))
+        ' Sectors 1 and 2 now hold the new user key XOR the plant key; sector 3 keeps the blank one.
+        Dim card() As Byte = File.ReadAllBytes(Path.Combine(folder, "card_1A2B3C4D.bin"))
+        Assert.Equal(New Byte() {&H5E, &H4D, &H3C, &H2B, &H1A, &H9}, card.Skip(768 + 6).Take(6).ToArray())
+        Assert.Equal(card.Skip(768 + 6).Take(6), card.Skip(768 + 12).Take(6))
+        Assert.Equal(New Byte(5) {}, card.Skip(768 + 18).Take(6).ToArray())
+        ' The old key no longer opens sector 1.
+        click(keys.WriteKeys)
+        waitFor(Function() messages.Contains("Errore autorizzazione card"))
+    End Sub
 End Class

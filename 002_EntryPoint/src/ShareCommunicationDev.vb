@@ -248,6 +248,41 @@ Module ShareCommunicationDev
         Return False
     End Function
     ''' <summary>
+    ''' Cambia la chiave di un settore della card: il lettore si autentica con la chiave utente XOR
+    ''' la chiave impianto attuali e scrive le nuove. L'esito si legge poi con isWriteCard.
+    ''' </summary>
+    Function writeBlockKey(ByVal sector As HidDataProtocol.RangeCardSectors, ByVal oldUserKey As String, ByVal newUserKey As String, ByVal oldFacKey As String, ByVal newFacKey As String) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.writeBlockKey)
+            p.setWriteKeyCard(sector, oldUserKey, newUserKey, oldFacKey, newFacKey)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Dim result As HidDataProtocol.RemoteResultStatus
+            Dim succ As H680Communication.H680Packet.WriteBlockDataResult
+            Return p.getWriteKeyCard(result, succ) = H680Communication.H680Packet.WriteKeyCard.validMessage
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Da' al lettore la chiave utente con cui leggere e scrivere i settori da startRc a stopRc.
+    ''' </summary>
+    Function writeUserTempKey(ByVal startRc As HidDataProtocol.RangeCardSectors, ByVal stopRc As HidDataProtocol.RangeCardSectors, ByVal userKey As String) As Boolean
+        If h680P.getConnectionState = H680Communication.ConnectionMessageState.connectionOpened Then
+            Dim p As H680Communication.H680Packet
+            p = H680Protocol.H680Communication.getPacketCommand(HidDataProtocol.MainCommand.writeUserTempKey)
+            For sector As Integer = startRc To stopRc
+                p.setWriteUserTempKeyValue(userKey)
+            Next
+            p.setWriteUserTempKeyRange(startRc, stopRc)
+            Dim sendMess As H680Communication.SendPacketMessage = h680P.sendPacket(p)
+            Dim receiveMess As H680Communication.ReceivePacketMessage = h680P.receivePacket(p)
+            Return p.getWriteUserTempKey() = H680Communication.H680Packet.WriteUserTempKey.validMessage
+        End If
+        Return False
+    End Function
+    ''' <summary>
     ''' True when the log-info reply parses; count takes the size in bytes of the log file.
     ''' </summary>
     Function startReadDataLog(ByRef count As UInt32) As Boolean
