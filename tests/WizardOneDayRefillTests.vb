@@ -84,23 +84,26 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Return s
     End Function
 
-    ''' <summary>Service 0 ("Piscina") in calendar 1 and reader 1, as OnlySetup stores them.</summary>
+    ''' <summary>Services 0 ("Piscina") in calendar 1 and 1 ("Palestra") in calendar 2, and reader 1, as OnlySetup stores them.</summary>
     Private Sub addService()
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBReaderList.newReaderList(1UI, "Ingresso", "Ingresso piscina"))
         Program.SqlTBResources.addResDefault(1)
         Assert.Equal(0S, Program.SqlService.newServiceList("Piscina", "Ingresso piscina"))
         Assert.True(Program.SqlTBClassList.addNewClassList({"1", "Mattino", "True", "True", "True", "False", "False", "0", "10"}))
         Assert.True(Program.SqlServiceClassRelations.newSerClassRelations("1", "0"))
+        Assert.Equal(1S, Program.SqlService.newServiceList("Palestra", "Sala pesi"))
+        Assert.True(Program.SqlTBClassList.addNewClassList({"2", "Sera", "True", "True", "True", "False", "False", "0", "10"}))
+        Assert.True(Program.SqlServiceClassRelations.newSerClassRelations("2", "1"))
     End Sub
 
     ''' <summary>
-    ''' Adds the first calendar and double-clicks it: ConfigService takes the default reader for both
+    ''' Adds a calendar (the first unless told) and double-clicks it: ConfigService takes the default reader for both
     ''' ways in (where the grid has readers) and the credit.
     ''' </summary>
-    Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView, credit As String)
-        allCalendar.CurrentCell = allCalendar.Rows(0).Cells(2)
+    Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView, credit As String, Optional row As Integer = 0)
+        allCalendar.CurrentCell = allCalendar.Rows(row).Cells(2)
         add.PerformClick()
-        selectCalendar.CurrentCell = selectCalendar.Rows(0).Cells(2)
+        selectCalendar.CurrentCell = selectCalendar.Rows(row).Cells(2)
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selectCalendar, {EventArgs.Empty})
         Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
         Assert.True(config.Visible)
@@ -160,6 +163,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         main.MenuOnlyOneDay.PerformClick()
         Dim day As Program.OnlyOneDay = Program.ShareForms.OnlyOneDay(False)
         selectService(day.AllCalendar, day.AddCalendar, day.SelectCalendar, "5")
+        selectService(day.AllCalendar, day.AddCalendar, day.SelectCalendar, "7", 1)
         day.NCard.Value = 1
         day.TxtRow1.Text = "Giorno %c"
         day.TxtRow2.Text = "Piscina"
@@ -169,7 +173,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         present(Nothing)
         Assert.True(waitFor(Function() day.CardSave.Enabled))
         Assert.Empty(messages)
-        ' Sector 1: the two display rows; sector 2 (service 0): start and stop, class, credit.
+        ' Sector 1: the two display rows; sector 2 (service 0): start and stop, calendar, credit.
         Dim rows() As Byte = cardSector(1)
         Assert.Equal("Giorno 0", Text.Encoding.GetEncoding(28591).GetString(rows, 0, 16).TrimEnd(ChrW(0)))
         Assert.Equal("Piscina", Text.Encoding.GetEncoding(28591).GetString(rows, 16, 16).TrimEnd(ChrW(0)))
@@ -177,6 +181,9 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Assert.Equal(5UI, service.getDataCredit())
         Assert.Equal(1, cardSector(2)(20))
         Assert.Equal(day.stopValidCard.Value.Date, CDate(service.getStopDate()).Date)
+        ' Sector 3: service 1, calendar 2.
+        Assert.Equal(7UI, New H680Protocol.FormatCard0001(cardSector(3), Nothing).getDataCredit())
+        Assert.Equal(2, cardSector(3)(20))
     End Sub
 
     <Fact>

@@ -571,7 +571,7 @@ Public Class OnlyOneDay
 
                     Else
                         stateCard = OneDayState.stepSecondWrite
-                        serToWrite = SelectCalendar.Rows(posToWrite).Cells(1).Value
+                        serToWrite = SelectCalendar.Rows(posToWrite).Cells("IdServ").Value
                     End If
                 End If
             ' Lasts a single tick. It collects the sectors requested in checkSecondWrite, then
