@@ -271,15 +271,16 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
     End Sub
 
     <Fact>
-    Public Sub CreditOverTheCapIsRefused()
+    Public Sub WrongCreditsAreRefused()
         addUserCard(65000)
         Dim refill As Program.RefillMoney = openRefill()
-        refill.moneyTextNew.Text = "70000"
-        refill.refillMoneyButton.PerformClick()
-        refill.moneyTextNew.Text = "600"
-        refill.refillMoneyButton.PerformClick()
-        Assert.True(waitFor(Function() messages.Count = 2))
-        Assert.Equal({"Valore credito", "Valore credito"}, messages.ToArray())
+        ' Empty, not a number, over the cap, over the cap once added to the credit on the card.
+        For Each credit As String In {"", "dieci", "70000", "600"}
+            refill.moneyTextNew.Text = credit
+            refill.refillMoneyButton.PerformClick()
+        Next
+        Assert.True(waitFor(Function() messages.Count = 4))
+        Assert.Equal({"Errore credito", "Valore errato", "Valore credito", "Valore credito"}, messages.ToArray())
         Assert.Equal(65000UI, New H680Protocol.FormatCard0001(cardSector(2), Nothing).getDataCredit())
     End Sub
 
