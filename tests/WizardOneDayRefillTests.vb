@@ -84,7 +84,10 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Return s
     End Function
 
-    ''' <summary>Services 0 ("Piscina") in calendar 1 and 1 ("Palestra") in calendar 2, and reader 1, as OnlySetup stores them.</summary>
+    ''' <summary>
+    ''' Services 0 ("Piscina") in calendar 1 and 1 ("Palestra") in calendar 2, and reader 1, as
+    ''' OnlySetup stores them.
+    ''' </summary>
     Private Sub addService()
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBReaderList.newReaderList(1UI, "Ingresso", "Ingresso piscina"))
         Program.SqlTBResources.addResDefault(1)
@@ -97,8 +100,8 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
     End Sub
 
     ''' <summary>
-    ''' Adds a calendar (the first unless told) and double-clicks it: ConfigService takes the default reader for both
-    ''' ways in (where the grid has readers) and the credit.
+    ''' Adds a calendar (the first unless told) and double-clicks it: ConfigService takes reader 1
+    ''' both ways (where the grid has readers) and the credit.
     ''' </summary>
     Private Sub selectService(allCalendar As DataGridView, add As Button, selectCalendar As DataGridView, credit As String, Optional row As Integer = 0)
         allCalendar.CurrentCell = allCalendar.Rows(row).Cells(2)
@@ -206,8 +209,8 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
 
 #Region "RefillMoney"
     ''' <summary>
-    ''' The card of user "U1", linked to calendar 1, with credit on its service sector (2) as
-    ''' CardAndUser writes it.
+    ''' The card of user "U1", linked to both calendars, with credit and dates on the sector of
+    ''' service 0 (2) as CardAndUser writes it.
     ''' </summary>
     Private Sub addUserCard(credit As UInteger)
         addService()
@@ -217,6 +220,7 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing}))
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewRelationUserCard("U1", cardId))
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlClClRelations.addNewClClRelationCard({cardId, "1", "15", "1", "1", credit.ToString(), "0", "0", Nothing}))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlClClRelations.addNewClClRelationCard({cardId, "2", "15", "1", "1", "0", "0", "0", Nothing}))
         Dim sector(47) As Byte
         Dim card As New H680Protocol.FormatCard0001(sector, Nothing)
         card.setDataCredit(credit)
@@ -268,6 +272,8 @@ Public Class WizardOneDayRefillTests : Implements IDisposable
         Assert.Equal(New DateTime(2028, 1, 31, 18, 30, 0), CDate(service.getStopDate()))
         Assert.Equal(New DateTime(2028, 1, 20, 9, 0, 0), CDate(service.getWarningDayDate()))
         Assert.Equal(100UI, service.getDataCredit())
+        ' Every service of the card: service 1 too.
+        Assert.Equal(New DateTime(2028, 1, 31, 18, 30, 0), CDate(New H680Protocol.FormatCard0001(cardSector(3), Nothing).getStopDate()))
     End Sub
 
     <Fact>
