@@ -79,6 +79,15 @@ Public Class ReaderScreensTests : Implements IDisposable
         Assert.Empty(messages)
     End Sub
     <Fact>
+    Public Sub InfoFirmwareShowsTheReleaseOfTheReader()
+        openReader()
+        Program.ShareForms.InfoFirmware().Show()
+        Dim form As Program.InfoFirmware = Program.ShareForms.InfoFirmware()
+        Assert.Equal("FW 1.00", form.releaseTxt.Text.Trim())
+        Assert.Equal("1", form.firmMajor.Text)
+    End Sub
+
+    <Fact>
     Public Sub ClockIsSetToThePcTimeAndReadBack()
         openReader()
         Program.ShareCommunicationDev.setRealTimeClock(New DateTime(2020, 1, 2, 3, 4, 5))
@@ -111,5 +120,86 @@ Public Class ReaderScreensTests : Implements IDisposable
         Assert.Equal("Ingresso libero", view.DataLog.Rows(0).Cells(3).Value)
         Assert.Equal(1, form.eventList.Rows.Count)
         Assert.Empty(messages)
+    End Sub
+    <Fact>
+    Public Sub FirmwareFileSentInBlocksReachesTheReaderWhole()
+        Dim file As String = Path.Combine(folder, "update.bin")
+        Dim data As New List(Of Byte)(Text.Encoding.ASCII.GetBytes(Program.ShareData.targetUpgrade))
+        data.AddRange(Enumerable.Range(0, 1000).Select(Function(i) CByte(i Mod 251)))
+        IO.File.WriteAllBytes(file, data.ToArray())
+        openReader()
+        Dim form As Program.UpdatingForm = Program.ShareForms.UpdatingForm(False)
+        Assert.True(form.sendFirmwareFile(file))
+        Assert.Equal(data.ToArray(), IO.File.ReadAllBytes(Path.Combine(folder, "firmware.bin")))
+        Assert.True(form.Visible)
+        Assert.Equal(form.updateProgress.Maximum, form.updateProgress.Value)
+        Assert.Equal(file, form.pathText.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AFileThatIsNotFirmwareIsRefused()
+        Dim file As String = Path.Combine(folder, "notes.txt")
+        IO.File.WriteAllText(file, "not an update")
+        openReader()
+        Assert.False(Program.ShareForms.UpdatingForm(False).sendFirmwareFile(file))
+        Application.DoEvents()
+        Assert.Equal(New String() {"File non valido"}, messages.ToArray())
+        Assert.False(IO.File.Exists(Path.Combine(folder, "firmware.bin")))
+    End Sub
+    <Fact>
+    Public Sub OperationSummaryShowsTheLoggedOperationsOfEachCard()
+        Program.ShareSql.addNewCard(New String() {"287454020", "0", "", "", "", ""})
+        Dim fields As New DataTable
+        For Each c As String In Program.GestioneDb.Table_OperationCard._AllColumnsName
+            fields.Columns.Add(c)
+        Next
+        fields.Rows.Add("op1", "0", "credit", "Int32", "500")
+        Program.ShareSql.addNewTraceCard(New String() {"287454020", "op1", "0", "01/02/2024 10:00:00"}, fields)
+
+        Program.ShareForms.OperationSummary(True)
+        Dim form As Program.OperationSummary = Program.ShareForms.OperationSummary(False)
+        Assert.Equal(New Object() {"287454020"}, form.cardList.Items.Cast(Of Object).ToArray())
+        form.cardList.SelectedIndex = 0
+        Assert.Equal("newCard", form.operations.Rows(0).Cells(1).Value)
+        form.operations.CurrentCell = form.operations.Rows(0).Cells(1)
+        Assert.Equal("500", form.details.Rows(0).Cells(4).Value)
+    End Sub
+
+    <Fact>
+    Public Sub InfoShowsTheProgramNameAndVersion()
+        Program.ShareForms.Info(True)
+        Dim form As Program.Info = Program.ShareForms.Info(False)
+        Assert.Equal(main.nameForm, form.appName.Text)
+        Assert.Equal("Versione 01.00.00.00", form.appVersion.Text)
+    End Sub
+
+    <Fact>
+    Public Sub WithTheReaderUnpluggedTheSetupIsNotSent()
+        File.WriteAllText(Path.Combine(folder, "unplugged"), "")
+        ' The start's watch sees the reader go and empties the list.
+        Dim until As DateTime = DateTime.Now.AddSeconds(5)
+        While Program.ShareData.deviceAttachedList.Count > 0 And DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Program.ShareForms.Reader(True)
+        Dim form As Program.Lettore = Program.ShareForms.Reader(False)
+        Assert.Equal(0, form.readerList.Items.Count)
+        form.sendSetup.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(New String() {"Seleziona lettore"}, messages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WithoutTheSdCardTheLogIsNotDownloaded()
+        File.WriteAllText(Path.Combine(folder, "nosd"), "")
+        openReader()
+        Program.ShareForms.LogSdCard(True)
+        Dim form As Program.LogSd = Program.ShareForms.LogSdCard(False)
+        form.downloadLog.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(New String() {"Scheda SD"}, messages.ToArray())
+        Assert.Equal("Scheda SD non pronta o lettore non collegato", form.sdState.Text)
+        Assert.Equal(0, Program.SqlTBEventSdLog.selectEventSdLog().Rows.Count)
     End Sub
 End Class

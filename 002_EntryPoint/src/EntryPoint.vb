@@ -170,7 +170,7 @@ Public Class EntryPoint
     End Sub
 
     Private Sub MenuUpdatingForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuUpdatingForm.Click
-        Dim form As UpdatingForm = ShareForms.UpdatingForm(True)
+        ShareForms.UpdatingForm(False).updateFirmware()
     End Sub
 
     Private Sub MenuInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuInfo.Click

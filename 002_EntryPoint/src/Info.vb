@@ -1,12 +1,11 @@
 ''' <summary>
 ''' Nome e versione del programma.
 ''' </summary>
-Partial Public Class Info
-    Inherits System.Windows.Forms.Form
+Public Class Info
 
-    Public Sub New()
-        Me.Text = "Info"
-        Me.Icon = My.Resources.Resources.info
+    Private Sub Info_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        appName.Text = ShareData.mainForm.nameForm
+        appVersion.Text = ShareData.getAppVersion()
     End Sub
 
     ''' <summary>
@@ -17,5 +16,9 @@ Partial Public Class Info
             e.Cancel = True
             Me.Visible = False
         End If
+    End Sub
+
+    Private Sub closeInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeInfo.Click
+        Me.Visible = False
     End Sub
 End Class

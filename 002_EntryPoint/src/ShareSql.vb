@@ -311,6 +311,15 @@ Module ShareSql
         Return dsData
     End Function
 
+    ''' <summary>
+    ''' Le card che hanno operazioni registrate in LoggerCard.
+    ''' </summary>
+    Public Function getAllTraceCard() As DataSet
+        Dim sqlCmd As String = "SELECT DISTINCT IdCL FROM LoggerCard ORDER BY IdCL"
+        Dim dsData As DataSet = ShareData.dbGestione._userDB.executeQuery(sqlCmd, "table")
+        Return dsData
+    End Function
+
     Public Function getOperationCard(ByRef iDOperation As String) As DataSet
         ' The parameter is matched against LoggerCard.IdCL, so a card id must be passed here. All
         ' operations logged for that card are returned.

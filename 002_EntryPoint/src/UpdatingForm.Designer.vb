@@ -102,7 +102,7 @@ Partial Class UpdatingForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.SaddleBrown
-        Me.ClientSize = New System.Drawing.Size(532, 196)
+        Me.ClientSize = New System.Drawing.Size(700, 196)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.logger)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

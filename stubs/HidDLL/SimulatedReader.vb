@@ -12,6 +12,7 @@
 '   nosd       when this file exists the reader has no SD card.
 '   flash.bin  the setup saved to flash; sdlog.txt the SD log (one line per card read in stand-alone:
 '              date time;reader;card id;credit;rule;1 when the rule is enabled in the setup).
+'   firmware.bin  the last firmware installed: the blocks received, whole, when the update starts.
 Imports System.IO
 Imports System.Text
 
@@ -424,10 +425,17 @@ Namespace HID
                     firmware(addr) = chunk
                     r.Add(rWriteOk)
                 Case cmdStartUpdate
-                    If firmware.Count = 0 Then
+                    ' I blocchi ricevuti devono formare un file senza buchi, dal primo indirizzo.
+                    Dim image As New List(Of Byte)
+                    For Each block As KeyValuePair(Of UInteger, Byte()) In firmware
+                        If block.Key <> firmware.Keys.First() + image.Count Then image = Nothing : Exit For
+                        image.AddRange(block.Value)
+                    Next
+                    If firmware.Count = 0 OrElse image Is Nothing Then
                         r.Add(rWriteError)
                     Else
-                        ' Il nuovo firmware si installa e il lettore riparte in stand-alone.
+                        ' Il nuovo firmware (firmware.bin) si installa e il lettore riparte in stand-alone.
+                        File.WriteAllBytes(IO.Path.Combine(folder(), "firmware.bin"), image.ToArray())
                         firmware.Clear()
                         releaseMinor = CByte((releaseMinor + 1) Mod 100)
                         remote = False
