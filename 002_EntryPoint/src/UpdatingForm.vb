@@ -51,7 +51,7 @@ Public Class UpdatingForm
 
         Dim form As UpdatingForm = ShareForms.UpdatingForm(True)
         path = fileName
-        appendLogger(False) = String.Format("Invio di {0} byte", data.Length)
+        appendLogger(False) = String.Format("Invio di {0} byte", data.Length) & vbCrLf
         updateProgressValue(False) = 0
         For inizio As Integer = 0 To data.Length - 1 Step lenBlockFirmware
             Dim fine As Integer = Math.Min(inizio + lenBlockFirmware, data.Length)
