@@ -46,12 +46,15 @@ Public Class Postman
     <System.Security.Permissions.HostProtection(System.Security.Permissions.SecurityAction.LinkDemand, synchronization:=True)> _
     Private Sub goEvent()
         SyncLock Me
-            For Each mes As Envelope In Me.messages
+            ' The batch is a copy: envelopes loaded meanwhile (from any thread) wait for the next
+            ' delivery instead of breaking this loop.
+            Dim batch As Envelope() = Me.messages.ToArray()
+            For Each mes As Envelope In batch
                 RaiseEvent PutIntoMailbox(mes)
             Next
-            ' The list is cleared only after every event is raised, so a throwing handler leaves
-            ' the batch queued.
-            Me.messages.Clear()
+            ' The batch is removed only after every event is raised, so a throwing handler leaves
+            ' it queued.
+            Me.messages.RemoveRange(0, batch.Length)
             Try
                 thread.Abort()
             Catch ex As Exception
