@@ -290,4 +290,37 @@ Public Class CardAndUserTests : Implements IDisposable
         click(keys.WriteKeys)
         waitFor(Function() messages.Contains("Errore autorizzazione card"))
     End Sub
+
+    <Fact>
+    Public Sub AnEditedCardWithItsCalendarRemovedIsBlankedOnTheCard()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        writeCard()
+        form.Card_List.CurrentCell = form.Card_List.Rows(0).Cells(0)
+        click(form.Card_List)
+        click(form.EditCard)
+        Assert.Equal("25", form.SelectCalendar.Rows(0).Cells("CreditValue").Value)
+        click(form.RemoveCalendar)
+        messages.Clear()
+        click(form.SaveCard)
+        waitFor(Function() messages.Contains("Operazione completata"))
+        ' The service's sector is written with zeros and its relation is gone; the card stays.
+        Dim card() As Byte = File.ReadAllBytes(Path.Combine(folder, "card_1A2B3C4D.bin"))
+        Assert.Equal(New Byte(47) {}, card.Skip(2 * 48).Take(48).ToArray())
+        Assert.Equal(0, query("select * from CLCLRelations").Rows.Count)
+        Assert.Equal(1, query("select * from CardList").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TheWizardButtonGivesTheStoredCardDefaults()
+        newUser("Rossi", "Mario")
+        click(form.User_List)
+        click(form.NewCardUser)
+        click(form.NewCard)
+        Program.TabCardDefault.setWarningMessage("Rinnovare")
+        Program.TabCardDefault.setEndValidCard("10")
+        click(form.AddWizard)
+        Assert.Equal("Rinnovare", form.CardWMessageTxt.Text)
+        Assert.Equal(Now.AddDays(10).Date, form.stopValidCard.Value.Date)
+    End Sub
 End Class
