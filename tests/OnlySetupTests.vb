@@ -162,6 +162,29 @@ Public Class OnlySetupTests : Implements IDisposable
     End Sub
 #End Region
 
+#Region "Fasce orarie"
+    <Fact>
+    Public Sub TimeRangeSavedIsOfferedToCalendarsAndKeptWhileLinked()
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_RangeTime)
+        click(form.RTimeNew)
+        form.DescTabFO.Text = "Mattina"
+        form.MonTabF0.Checked = True
+        form.StartH0TabFO.Value = 8
+        click(form.RTimeSave)
+        Dim row As DataRow = query("select * from RangeTime").Rows(0)
+        Assert.Equal({"Mattina", "True", "False", "8"}, {row("Description"), row("mon").ToString, row("tue").ToString, row("startH0")})
+
+        form.Tab_Main.SelectedTab = form.Tab_Calendar
+        click(form.ClassListNew)
+        addToCalendar(form, 0)
+        click(form.ClassListSave)
+        form.Tab_Main.SelectedTab = form.Tab_RangeTime
+        click(form.RTimeRemove)
+        Assert.Equal({"Selezione mancante", "Rimozione fascia oraria"}, messages.ToArray())
+        Assert.Equal(1, query("select * from RangeTime").Rows.Count)
+    End Sub
+#End Region
+
 #Region "Lettori"
     <Fact>
     Public Sub ReaderSavedWithItsResources()

@@ -657,6 +657,91 @@ Partial Public Class OnlySetup
         Me.Close()
     End Sub
 
+#Region "Fasce orarie"
+    ''' <summary>
+    ''' Mostra la fascia oraria numero rangeTimeView (stato 6), se ce ne sono.
+    ''' </summary>
+    Private Sub showRangeTime()
+        Dim rt As DataTable = ShareSql.extData_Form_rangeTime().Tables(0)
+        If rt.Rows.Count = 0 Then
+            Return
+        End If
+        rangeTimeView = Math.Max(0, Math.Min(rangeTimeView, rt.Rows.Count - 1))
+        For i As Integer = 0 To rangeTimeSupport.Length - 1
+            rangeTimeSupport(i) = rt.Rows(rangeTimeView)(i).ToString
+        Next
+        logisticsTabRangeTime.loadDataLogic(0, 6)
+        rangeTimeStatus = FormsState.ViewState
+    End Sub
+
+    Private Sub RTimeNew_Click(sender As Object, e As EventArgs) Handles RTimeNew.Click
+        logisticsTabRangeTime.loadDataLogic(0, 3)
+        rangeTimeStatus = FormsState.NewState
+    End Sub
+
+    Private Sub RTimeEdit_Click(sender As Object, e As EventArgs) Handles RTimeEdit.Click
+        logisticsTabRangeTime.loadDataLogic(0, 4)
+        rangeTimeStatus = FormsState.EditState
+    End Sub
+
+    ''' <summary>
+    ''' Stato 5 legge i campi in rangeTimeSupport, nell'ordine delle colonne di RangeTime.
+    ''' </summary>
+    Private Sub RTimeSave_Click(sender As Object, e As EventArgs) Handles RTimeSave.Click
+        logisticsTabRangeTime.loadDataLogic(0, 5)
+        Dim ok As Boolean
+        If rangeTimeStatus = FormsState.NewState Then
+            ok = ShareSql.addData_Form_RangeTime(rangeTimeSupport)
+            rangeTimeView = Integer.Parse(rangeTimeSupport(0))
+        Else
+            ok = ShareSql.updateData_Form_RangeTime(rangeTimeSupport)
+        End If
+        If Not ok Then
+            MessageBox.Show("Errore nei dati immessi", "Errore di inserimento", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
+        ' Il calendario ricarica le fasce orarie da associare.
+        statusDataCalendar = BgEvents.ReloadData
+        showRangeTime()
+    End Sub
+
+    ''' <summary>
+    ''' Rifiutata finche' la fascia e' associata a dei calendari, che vengono elencati.
+    ''' </summary>
+    Private Sub RTimeRemove_Click(sender As Object, e As EventArgs) Handles RTimeRemove.Click
+        Dim classes As String() = ShareSql.checkForRemove(rangeTimeSupport(0))
+        If classes IsNot Nothing Then
+            MessageBox.Show("Fascia oraria associata ai calendari: " & String.Join(", ", classes), "Rimozione fascia oraria", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        ShareSql.removeData_Form_RangeTime(rangeTimeSupport(0))
+        statusDataCalendar = BgEvents.ReloadData
+        logisticsTabRangeTime.loadDataLogic(0, 2)
+        rangeTimeStatus = FormsState.StartState
+        showRangeTime()
+    End Sub
+
+    Private Sub RTimeTrash_Click(sender As Object, e As EventArgs) Handles RTimeTrash.Click
+        logisticsTabRangeTime.loadDataLogic(0, 2)
+        rangeTimeStatus = FormsState.StartState
+        showRangeTime()
+    End Sub
+
+    Private Sub RTimeClose_Click(sender As Object, e As EventArgs) Handles RTimeClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub PreviousButtonTabFO_Click(sender As Object, e As EventArgs) Handles PreviousButtonTabFO.Click
+        rangeTimeView -= 1
+        showRangeTime()
+    End Sub
+
+    Private Sub NextButtonTabFO_Click(sender As Object, e As EventArgs) Handles NextButtonTabFO.Click
+        rangeTimeView += 1
+        showRangeTime()
+    End Sub
+#End Region
+
 #Region "Caricamento dei tab"
     ''' <summary>
     ''' Prepara ogni tab: la logica degli oggetti (OnlySetup.2-.5 e servizi), le colonne delle
@@ -684,6 +769,9 @@ Partial Public Class OnlySetup
         ClassListDV.dataGridViewTextBoxColumn(2, "", {Table_ClassList.credit, Table_ClassList.overbooking})
         ClassListDV.dataGridViewTextBoxColumnHeaderText({"Id", "Calendario", "Costo", "Overbooking"})
         ClassListDV.dataGridViewCheckBoxColumnHeaderText({"Abilitato", "Data inizio", "Data fine", "Uscita 1", "Uscita 2"})
+        ' Il riepilogo si legge soltanto: si modifica dai campi del calendario.
+        ClassListDV.DataGridViewObject.ReadOnly = True
+        ClassListDV.DataGridViewObject.AllowUserToAddRows = False
 
         ' Colonne nell'ordine della tabella RangeTime, come ConfigDataTime._data.
         idDesc = {GestioneDb.Table_RangeTime.id, GestioneDb.Table_RangeTime.description}
@@ -745,6 +833,7 @@ Partial Public Class OnlySetup
 
     Private Sub Tab_Main_Selected(sender As Object, e As TabControlEventArgs) Handles Tab_Main.Selected
         configTabCalendar(Tab_Main.SelectedTab)
+        If Tab_Main.SelectedTab.Equals(Tab_RangeTime) And Not (rangeTimeStatus = FormsState.NewState Or rangeTimeStatus = FormsState.EditState) Then showRangeTime()
         If Tab_Main.SelectedTab.Equals(TabReader) Then setTabReader()
         If Tab_Main.SelectedTab.Equals(TabServices) Then setTabServices()
     End Sub
