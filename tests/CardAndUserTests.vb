@@ -136,9 +136,15 @@ Public Class CardAndUserTests : Implements IDisposable
 
     ''' <summary>
     ''' A new card for the selected user with the first calendar, its service given a reader and a
-    ''' credit in ConfigService, saved while the card 1A2B3C4D is presented to the reader.
+    ''' credit in ConfigService, saved; writeCard presents the card 1A2B3C4D to the reader.
     ''' </summary>
     Private Sub writeCard()
+        prepareCard()
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
+    End Sub
+
+    Private Sub prepareCard()
         click(form.User_List)
         click(form.NewCardUser)
         click(form.NewCard)
@@ -152,8 +158,6 @@ Public Class CardAndUserTests : Implements IDisposable
         click(config.SaveService)
         form.CardWMessageTxt.Text = "Benvenuto"
         click(form.SaveCard)
-        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
-        waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
     End Sub
 
     <Fact>
@@ -322,5 +326,38 @@ Public Class CardAndUserTests : Implements IDisposable
         click(form.AddWizard)
         Assert.Equal("Rinnovare", form.CardWMessageTxt.Text)
         Assert.Equal(Now.AddDays(10).Date, form.stopValidCard.Value.Date)
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedUserKeepsItsIdAndLosesItsPhotoOnElimina()
+        Dim id As String = newUser("Rossi", "Mario")
+        Program.SqlTBImages.addNewImage(id, Program.ShareFunctions.getImageArray(New Bitmap(8, 8)))
+        click(form.User_List)
+        Assert.Equal(New Size(8, 8), form.UserImage.Image.Size)
+        click(form.EditUser)
+        form.telText.Text = "061234567"
+        click(form.RemoveImage)
+        Assert.Null(Program.SqlTBImages.selectImage(id))
+        click(form.SaveUser)
+        Dim row As DataRow = query("select * from UserList").Rows(0)
+        Assert.Equal(id, row("Id"))
+        Assert.Equal("061234567", row("Phone"))
+    End Sub
+
+    <Fact>
+    Public Sub WritingWithNoCardPresentedWaitsUntilBlocca()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        prepareCard()
+        Dim wait As Form = Program.ShareForms.WaitForm(False)
+        Threading.Thread.Sleep(600)
+        Application.DoEvents()
+        Assert.True(wait.Visible)
+        Assert.False(form.SaveCard.Enabled)
+        click(form.StopCard)
+        Assert.False(wait.Visible)
+        Assert.True(form.SaveCard.Enabled)
+        Assert.Equal(0, query("select * from CardList").Rows.Count)
+        Assert.Empty(messages)
     End Sub
 End Class

@@ -235,7 +235,10 @@ Partial Public Class CardAndUser
     End Sub
 
     Private Sub StopCard_Click(sender As System.Object, e As System.EventArgs) Handles StopCard.Click
-
+        ' Ferma la scrittura o la lettura che aspetta una card e rimette il lettore in stand-alone.
+        endAcquisition()
+        endReadCardError()
+        ShareCommunicationDev.standAlone()
     End Sub
 
     Private Sub AddCalendar_Click(sender As System.Object, e As System.EventArgs) Handles AddCalendar.Click
