@@ -222,6 +222,20 @@ Public Class OnlySetupTests : Implements IDisposable
     End Sub
 #End Region
 
+#Region "Testo messaggi"
+    <Fact>
+    Public Sub ReaderMessagesAreShownForTheChosenReader()
+        Program.SqlTBReaderList.newReaderList("Ingresso", "Porta nord")
+        Program.SqlTBResources.addResDefault(0)
+        Program.ShareSql.updateData_DeviceResources(0, H680Protocol.SetupCommand.message_standby_up, "Benvenuti")
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Message)
+        form.TabTxLstRdr.SelectedIndex = 0
+        Assert.Equal("Benvenuti", form.messageTextMsg_Standby_up.Text)
+        Assert.True(form.MessageCheckWait.Checked)
+        Assert.False(form.MessageCheckInput1.Checked)
+    End Sub
+#End Region
+
 #Region "Servizi"
     <Fact>
     Public Sub ServiceAddedFromTheScreen()

@@ -742,6 +742,20 @@ Partial Public Class OnlySetup
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Testo Messaggi: i messaggi del lettore scelto (le sue risorse cmdTxtMessage) nei campi.
+    ''' </summary>
+    Private Sub TabTxLstRdr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabTxLstRdr.SelectedIndexChanged
+        Dim reader As ListComboBoxView = DirectCast(TabTxLstRdr.SelectedItem, ListComboBoxView)
+        If reader Is Nothing Then
+            Return
+        End If
+        For i As Integer = 0 To storeTxtMessage.Length - 1
+            storeTxtMessage(i) = SqlTBResources.extract_DeviceResource(reader.getDataFromColumn("Id"), cmdTxtMessage(i))(2).ToString
+        Next
+        logisticsTabTxtMess.loadDataLogic(0, 6)
+    End Sub
+
 #Region "Caricamento dei tab"
     ''' <summary>
     ''' Prepara ogni tab: la logica degli oggetti (OnlySetup.2-.5 e servizi), le colonne delle
@@ -754,6 +768,8 @@ Partial Public Class OnlySetup
         ReDim storeReaderData(6)
         ReDim storeServiceData(2)
         ReDim storeTxtMessage(23)
+        ' Le risorse del lettore nell'ordine in cui initLogicObjectTxtMess lega storeTxtMessage (le prime 24).
+        cmdTxtMessage = SetupCommand.enable_messages.Concat(SetupCommand.text_messages).ToArray
         EditDisplayTxtCheckedChanged = AddressOf EditDisplayTxt_CheckedChanged
         ViewDisplayTxtCheckedChanged = AddressOf ViewDisplayTxt_CheckedChanged
         logisticsTabReader = New WorksProperty
@@ -836,6 +852,10 @@ Partial Public Class OnlySetup
         If Tab_Main.SelectedTab.Equals(Tab_RangeTime) And Not (rangeTimeStatus = FormsState.NewState Or rangeTimeStatus = FormsState.EditState) Then showRangeTime()
         If Tab_Main.SelectedTab.Equals(TabReader) Then setTabReader()
         If Tab_Main.SelectedTab.Equals(TabServices) Then setTabServices()
+        If Tab_Main.SelectedTab.Equals(Tab_Message) Then
+            TabTxLstRdr.Items.Clear()
+            TabTxLstRdr.Items.AddRange(SqlTBReaderList.loadComboReaderList())
+        End If
     End Sub
 
     Private Sub OnlySetup_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
