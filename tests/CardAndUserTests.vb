@@ -123,6 +123,9 @@ Public Class CardAndUserTests : Implements IDisposable
         Program.SqlTBClassList.addNewClassList(New String() {"3", "Mattino", "True", "True", "True", "False", "False", "0", "20"})
         Program.SqlServiceClassRelations.newSerClassRelations("3", CStr(service))
         Program.SqlTBResources.addResDefault(Program.SqlTBReaderList.newReaderList("Tornello", "Ingresso"))
+        ' A second service (id 1) on calendar 4.
+        Program.SqlTBClassList.addNewClassList(New String() {"4", "Sera", "True", "True", "True", "False", "False", "0", "20"})
+        Program.SqlServiceClassRelations.newSerClassRelations("4", CStr(Program.SqlService.newServiceList("Palestra", "Sala pesi")))
     End Sub
 
     Private Sub waitFor(done As Func(Of Boolean))
@@ -136,10 +139,11 @@ Public Class CardAndUserTests : Implements IDisposable
 
     ''' <summary>
     ''' A new card for the selected user with the first calendar, its service given a reader and a
-    ''' credit in ConfigService, saved; writeCard presents the card 1A2B3C4D to the reader.
+    ''' credit in ConfigService; writeCard saves it while the card 1A2B3C4D is presented to the reader.
     ''' </summary>
     Private Sub writeCard()
         prepareCard()
+        click(form.SaveCard)
         File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
         waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
     End Sub
@@ -157,22 +161,35 @@ Public Class CardAndUserTests : Implements IDisposable
         config.CreditValue.Text = "25"
         click(config.SaveService)
         form.CardWMessageTxt.Text = "Benvenuto"
-        click(form.SaveCard)
     End Sub
 
     <Fact>
     Public Sub ACardIsWrittenThroughTheReaderAndReadBackToItsOwner()
         calendarAndReader()
         Dim id As String = newUser("Rossi", "Mario")
-        writeCard()
+        prepareCard()
+        ' The second service too, credit 7.
+        form.AllCalendar.CurrentCell = form.AllCalendar.Rows(1).Cells(2)
+        click(form.AddCalendar)
+        form.SelectCalendar.CurrentCell = form.SelectCalendar.Rows(1).Cells(2)
+        click(form.SelectCalendar)
+        Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
+        config.Reader1.SelectedIndex = 0
+        config.Reader2.SelectedIndex = 0
+        config.CreditValue.Text = "7"
+        click(config.SaveService)
+        click(form.SaveCard)
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
         ' The card id is the reader's number for 1A2B3C4D.
         Assert.Equal(id, query("select IdUL from UserCardRelations where IdCL = '439041101'").Rows(0)(0))
         Assert.Equal("Benvenuto", query("select WarningMessage from CardList").Rows(0)(0))
-        Assert.Equal("25", CStr(query("select CreditValue from CLCLRelations").Rows(0)(0)))
+        Assert.Equal({"25", "7"}, query("select CreditValue from CLCLRelations order by IdClassList").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         ' On the card: the owner's name in sector 1, the service (id 0) in sector 2 with its credit.
         Dim card() As Byte = File.ReadAllBytes(Path.Combine(folder, "card_1A2B3C4D.bin"))
         Assert.Equal("Mario", Text.Encoding.ASCII.GetString(card, 48, 5))
         Assert.Equal(25, card(2 * 48 + 16))
+        Assert.Equal(7, card(3 * 48 + 16))
         ' Leggi card: the presented card finds its owner on the users tab.
         messages.Clear()
         click(form.ReadCard)
@@ -349,6 +366,7 @@ Public Class CardAndUserTests : Implements IDisposable
         calendarAndReader()
         newUser("Rossi", "Mario")
         prepareCard()
+        click(form.SaveCard)
         Dim wait As Form = Program.ShareForms.WaitForm(False)
         Threading.Thread.Sleep(600)
         Application.DoEvents()

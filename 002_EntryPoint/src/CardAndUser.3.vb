@@ -520,10 +520,8 @@ Partial Public Class CardAndUser
                     Else
                         WStateCard = WriteCardState.readId_step2
                         ShareCommunicationDev.startIdReadKey(ClearTimerPresenceCard.reset)
-                        ' Column index 1 is read here, while the first service is read from the
-                        ' "IdServ" column by name. Both must address the same column or later
-                        ' services go to the wrong sector.
-                        serToWrite = CInt(SelectCalendar.Rows(posToWrite).Cells(1).Value)
+                        ' The next service's id, read from the "IdServ" column like the first one.
+                        serToWrite = CInt(SelectCalendar.Rows(posToWrite).Cells("IdServ").Value)
                     End If
                 End If
 
