@@ -98,8 +98,8 @@ Public Class OnlySetupTests : Implements IDisposable
         click(form.ClassListART)
     End Sub
 
-    Private Shared Sub doubleClick(grid As DataGridView)
-        grid.CurrentCell = grid.Rows(0).Cells(1)
+    Private Shared Sub doubleClick(grid As DataGridView, Optional row As Integer = 0)
+        grid.CurrentCell = grid.Rows(row).Cells(1)
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
         Application.DoEvents()
     End Sub
@@ -142,6 +142,31 @@ Public Class OnlySetupTests : Implements IDisposable
         click(form.ClassListSave)
         Assert.Equal({"Selezione mancante", "Selezione mancante"}, messages.ToArray())
         Assert.Equal(0, query("select * from ClassList").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CalendarWithUsersIsKeptAndTheirReportOfferedElseRemoved()
+        Program.SqlTBClassList.addNewClassList({"0", "Corso nuoto", "True", "False", "False", "False", "False", "0", "20"})
+        Program.SqlTBClassList.addNewClassList({"1", "Sauna", "True", "False", "False", "False", "False", "0", "20"})
+        Dim db As ManagementDbFile.DbSdf = Program.ShareData.dbGestione._userDB
+        db.executeNonQuery("insert into UserList (Id, Surname, Name, Sex) values ('U1', 'Rossi', 'Mario', 'True')")
+        db.executeNonQuery("insert into CardList (Id, StateCard) values ('C1', 0)")
+        Program.ShareSql.newRelations("U1", "C1")
+        db.executeNonQuery("insert into CLCLRelations values ('C1', 0, 0, 0, 0, 0, 0, 0, '')")
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+
+        ' The report of the users is offered; the answer here declines it.
+        doubleClick(form.ClassListDV.DataGridViewObject, 0)
+        click(form.ClassListRemove)
+        Assert.Equal({"Controllo utenti"}, messages.ToArray())
+        Assert.Equal(2, query("select * from ClassList").Rows.Count)
+
+        answer = "OK"
+        doubleClick(form.ClassListDV.DataGridViewObject, 1)
+        click(form.ClassListRemove)
+        Assert.Equal({"Controllo utenti", "Conferma rimozione calendario", "Aggiornamento lettori!"}, messages.ToArray())
+        Assert.Equal("Corso nuoto", query("select description from ClassList").Rows(0)(0))
+        Assert.Equal(1, form.ClassListDV.DataGridViewObject.Rows.Count)
     End Sub
 
     <Fact>
