@@ -104,6 +104,11 @@ Public Class OnlySetupTests : Implements IDisposable
         Application.DoEvents()
     End Sub
 
+    Private Shared Sub readerDoubleClick(form As Program.OnlySetup)
+        GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.ReaderListBox, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
 #Region "Calendari"
     <Fact>
     Public Sub CalendarSavedWithTwoTimeRangesIsReadBack()
@@ -231,6 +236,34 @@ Public Class OnlySetupTests : Implements IDisposable
         Assert.Equal("Palestra", Program.SqlTBResources.extract_DeviceResource("0", H680Protocol.SetupCommand.message_rdr_down)(2))
         Assert.Equal(0, Program.SqlTBReaderList.getServiceByIdReader("0"))
         Assert.Single(form.ReaderListBox.Items)
+    End Sub
+
+    <Fact>
+    Public Sub ReaderEditedThenRemoved()
+        Program.SqlService.newServiceList("Palestra", "Sala pesi")
+        Program.SqlService.newServiceList("Sauna", "Bagno turco")
+        Program.SqlTBResources.addResDefault(Program.SqlTBReaderList.newReaderList("Ingresso", "Porta nord"))
+        Program.SqlServiceReaderRelations.updateReaderService(0, 0)
+        Dim form As Program.OnlySetup = setup(Function(f) f.TabReader)
+
+        form.ReaderListBox.SelectedIndex = 0
+        readerDoubleClick(form)
+        Assert.Equal("Palestra", find(Of ComboBox)(form, "ComboServiceReader").Text)
+        click(form.ReaderEdit)
+        form.NameReaderTxt.Text = "Uscita"
+        find(Of ComboBox)(form, "ComboServiceReader").SelectedIndex = 1
+        click(form.ReaderSave)
+        Assert.Equal("Uscita", query("select nservice from ReaderList where Id = 0").Rows(0)(0))
+        Assert.Equal(1, Program.SqlTBReaderList.getServiceByIdReader("0"))
+
+        answer = "OK"
+        click(form.ReaderTrash)
+        form.ReaderListBox.SelectedIndex = 0
+        readerDoubleClick(form)
+        click(form.ReaderRemove)
+        Assert.Equal(0, query("select * from ReaderList where Id < 15").Rows.Count)
+        Assert.Equal(0, query("select * from Resources where Id_reader = 0").Rows.Count)
+        Assert.Empty(form.ReaderListBox.Items)
     End Sub
 
     <Fact>
