@@ -7,7 +7,9 @@ Module ShareDefault
         Dim r As System.Random = New System.Random()
         Dim chiave As Double = r.NextDouble()
         chiave *= 10000000000
-        chiave = Double.Parse(chiave.ToString.Substring(0, 10))
+        ' Only the whole part: below 1e9 the first 10 characters reach past the decimal point, and a
+        ' plant id with decimals fails loadPublicData (UInt32.Parse) on the next opening.
+        chiave = Math.Floor(Double.Parse(chiave.ToString.Substring(0, 10)))
         Dim itemp As UInt32 = UInt32.Parse(plantDefault)
         ' Brings the id within the UInt32 range. For example, 9876543210 loses 4294967295
         ' twice and becomes 1286608620.
