@@ -7,66 +7,32 @@ Imports Program = EntryPoint
 ''' The users and cards screen (CardAndUser), opened from the main menu on a working database made
 ''' with newDbUser, writing and reading cards through the simulated reader.
 ''' </summary>
-Public Class CardAndUserTests : Implements IDisposable
+Public Class CardAndUserTests : Inherits ProgramStart
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "cau" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    Private ReadOnly messages As New List(Of String)
-    Private WithEvents closer As New Timer With {.Interval = 100}
-    Private main As Program.EntryPoint
     Private form As Program.CardAndUser
 
+    ''' <summary>The message boxes are answered Yes (or OK).</summary>
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
-        closer.Start()
+        MyBase.New("cau", 100)
+        answer = "Yes"
         ' The working database is made and stored, then opened by the next start.
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
+        start()
         Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf"))
         Program.ShareData.dbGestione.setUserDbPath(Path.Combine(folder, "work.sdf"))
         finish()
         messages.Clear()
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
+        start()
         main.MenuCardAndUser.PerformClick()
         form = Program.ShareForms.CardAndUser(False)
         Application.DoEvents()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        finish()
-        closer.Stop()
-        Program.ShareData.dbGestione.closeAllDbConnection()
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    Private Sub finish()
-        ' The reader watch of each start must not reach later starts.
-        Program.ShareData.h680P.disableHandler()
+    ''' <summary>The screens go with the start that opened them.</summary>
+    Protected Overrides Sub finish()
         For Each f As Form In Program.ShareForms.forms
             If f IsNot Nothing Then f.Dispose()
         Next
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
-    End Sub
-
-    ''' <summary>Answers the message boxes Yes (or OK), keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = "Yes")
-                If b Is Nothing Then f.Close() Else b.PerformClick()
-            End If
-        Next
+        MyBase.finish()
     End Sub
 
     ''' <summary>A click as the user makes it: the control's own OnClick raises its Click.</summary>

@@ -6,74 +6,32 @@ Imports Program = EntryPoint
 ''' The program's start (002): the main window EntryPoint opens the application database, the
 ''' working database and the readers, as My.Application does when the program runs.
 ''' </summary>
-Public Class EntryPointTests : Implements IDisposable
+Public Class EntryPointTests : Inherits ProgramStart
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "entry" & Guid.NewGuid().ToString("N"))
     Private ReadOnly work As String = Path.Combine(folder, "work.sdf")
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    Private ReadOnly messages As New List(Of String)
-    Private WithEvents closer As New Timer With {.Interval = 200}
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        ' dbFile.sdf is a relative name: the program restores it in the current folder.
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
-        closer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
-        Program.ShareData.dbGestione.closeAllDbConnection()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    ''' <summary>Closes the message boxes the start shows, keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Function start() As Program.EntryPoint
-        Dim main As New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
-        Return main
-    End Function
-
-    Private Sub finish(main As Program.EntryPoint)
-        Program.ShareData.h680P.disableHandler()
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+        MyBase.New("entry")
     End Sub
 
     ''' <summary>A working database made with newDbUser and stored as the one to open.</summary>
     Private Sub storeNewWorkingDb()
-        Dim main As Program.EntryPoint = start()
+        start()
         Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(work))
         Program.ShareData.dbGestione.setUserDbPath(work)
-        finish(main)
+        finish()
     End Sub
 
     <Fact>
     Public Sub StartInAFreshFolderRestoresTheApplicationDb()
-        Dim main As Program.EntryPoint = start()
+        start()
         Assert.True(File.Exists(Path.Combine(folder, "dbFile.sdf")))
         Assert.Equal(ConnectionState.Open, Program.ShareData.dbGestione._appliDB._State)
         Assert.Equal(New String() {"Roma", "RM", "00100"}, Program.SqlListCountry.selectListCountryByIstat("058091"))
         ' No working database yet: the title has no path and ManDbFile is open to choose one.
         Assert.Equal(main.nameForm, main.Text)
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is Program.ManDbFile AndAlso f.Visible)
-        finish(main)
+        finish()
     End Sub
 
     <Fact>
@@ -81,34 +39,34 @@ Public Class EntryPointTests : Implements IDisposable
         storeNewWorkingDb()
         Dim plant As UInteger = Program.ShareData.publicIdPlant
         Program.ShareData.publicIdPlant = 0
-        Dim main As Program.EntryPoint = start()
+        start()
         Assert.Equal(main.nameForm & " file di lavoro: " & work, main.Text)
         Assert.Equal(ConnectionState.Open, Program.ShareData.dbGestione._userDB._State)
         ' checkOpenDb read the plant id back from the working database.
         Assert.Equal(plant, Program.ShareData.publicIdPlant)
         Assert.Empty(messages)
-        finish(main)
+        finish()
     End Sub
 
     <Fact>
     Public Sub WindowPlaceAndSizeComeBackOnTheNextStart()
-        Dim main As Program.EntryPoint = start()
+        start()
         main.Location = New Point(40, 30)
         main.Size = New Size(700, 520)
-        finish(main)
-        main = start()
+        finish()
+        start()
         Assert.Equal(New Point(40, 30), main.Location)
         Assert.Equal(New Size(700, 520), main.Size)
-        finish(main)
+        finish()
     End Sub
 
     <Fact>
     Public Sub StartFindsTheSimulatedReader()
         Program.ShareData.deviceAttachedList.Clear()
-        Dim main As Program.EntryPoint = start()
+        start()
         Assert.Single(Program.ShareData.deviceAttachedList)
         Assert.Equal(16, Program.ShareData.sectList.Length)
-        finish(main)
+        finish()
     End Sub
 
     Private Sub pumpUntil(done As Func(Of Boolean))
@@ -130,7 +88,7 @@ Public Class EntryPointTests : Implements IDisposable
     <Fact>
     Public Sub UnpluggedAndPluggedReaderLeavesAndRejoinsTheList()
         Program.ShareData.deviceAttachedList.Clear()
-        Dim main As Program.EntryPoint = start()
+        start()
         AddHandler Program.ShareData.PostMan.PutIntoMailbox, AddressOf PutIntoMailbox
         File.WriteAllText(Path.Combine(folder, "unplugged"), "")
         pumpUntil(Function() Program.ShareData.deviceAttachedList.Count = 0)
@@ -141,21 +99,21 @@ Public Class EntryPointTests : Implements IDisposable
         ' Each change reaches the open screens as a ConnDevices envelope.
         pumpUntil(Function() messages.Count = 2)
         Assert.Equal(New String() {"ConnDevices", "ConnDevices"}, messages.ToArray())
-        finish(main)
+        finish()
     End Sub
 
     <Fact>
     Public Sub StartRefusesAWorkingDbWithAnotherSignature()
         storeNewWorkingDb()
-        Dim main As Program.EntryPoint = start()
+        start()
         Program.SqlTBParameters.updateDataParameters(CStr(Program.GestioneDb.User_Setup.IdDbSignature), "another")
         Assert.False(Program.ShareData.checkSignature())
-        finish(main)
-        main = start()
+        finish()
+        start()
         ' checkOpenDb refused it: its message, no path in the title, ManDbFile open instead.
         Assert.Equal(New String() {"Message"}, messages.ToArray())
         Assert.Equal(main.nameForm, main.Text)
         Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is Program.ManDbFile AndAlso f.Visible)
-        finish(main)
+        finish()
     End Sub
 End Class

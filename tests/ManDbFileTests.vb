@@ -7,45 +7,20 @@ Imports Program = EntryPoint
 ''' or from the menu: "Nuovo file", "Seleziona file" and "Conferma", with the folder and file
 ''' dialogs answered as a user would.
 ''' </summary>
-Public Class ManDbFileTests : Implements IDisposable
+Public Class ManDbFileTests : Inherits ProgramStart
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "mandb" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    Private ReadOnly messages As New List(Of String)
     Private ReadOnly letters As New List(Of Object)
-    Private WithEvents closer As New Timer With {.Interval = 200}
-    Private main As Program.EntryPoint
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
-        closer.Start()
+        MyBase.New("mandb")
         start()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
-        finish()
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    ''' <summary>
-    ''' Closes the message boxes, keeping their captions, and answers the folder and file dialogs
-    ''' with the path set on them beforehand.
-    ''' </summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                f.Close()
-            ElseIf f.GetType().Assembly Is GetType(Form).Assembly Then
-                buttons(f).First(Function(b) b.Text = "OK" OrElse b.Text = "Open").PerformClick()
-            End If
-        Next
+    ''' <summary>Answers the folder and file dialogs with the path set on them beforehand.</summary>
+    Protected Overrides Sub otherForm(f As Form)
+        If f.GetType().Assembly Is GetType(Form).Assembly Then
+            buttons(f).First(Function(b) b.Text = "OK" OrElse b.Text = "Open").PerformClick()
+        End If
     End Sub
 
     Private Function buttons(c As Control) As IEnumerable(Of Button)
@@ -58,20 +33,12 @@ Public Class ManDbFileTests : Implements IDisposable
         End SyncLock
     End Sub
 
-    Private Sub start()
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
+    ''' <summary>Each start has its own post office: its letters are kept.</summary>
+    Protected Overrides Function start() As Program.EntryPoint
+        MyBase.start()
         AddHandler Program.ShareData.PostMan.PutIntoMailbox, AddressOf mailbox
-    End Sub
-
-    Private Sub finish()
-        Program.ShareData.h680P.disableHandler()
-        main.Close()
-        main.Dispose()
-        Program.ShareData.dbGestione.closeAllDbConnection()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
-    End Sub
+        Return main
+    End Function
 
     ''' <summary>ManDbFile as the menu opens it.</summary>
     Private Function screen() As Program.ManDbFile

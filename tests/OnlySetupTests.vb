@@ -7,59 +7,17 @@ Imports Program = EntryPoint
 ''' The setup screen (OnlySetup, menu Gestione > Setup): calendars, readers and services, worked
 ''' through its controls against a working database made with newDbUser.
 ''' </summary>
-Public Class OnlySetupTests : Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "setup" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    Private ReadOnly messages As New List(Of String)
-    ''' <summary>The button the next message boxes get; with none, the box is closed.</summary>
-    Private answer As String = "Cancel"
-    Private WithEvents closer As New Timer With {.Interval = 100}
-    Private ReadOnly main As Program.EntryPoint
+Public Class OnlySetupTests : Inherits ProgramStart
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
-        closer.Start()
+        MyBase.New("setup", 100)
+        answer = "Cancel"
         ' A working database stored on one start and opened on the next, as the program does.
-        main = New Program.EntryPoint
-        main.Show()
+        start()
         Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf"))
         Program.ShareData.dbGestione.setUserDbPath(Path.Combine(folder, "work.sdf"))
         finish()
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        finish()
-        closer.Stop()
-        Program.ShareData.dbGestione.closeAllDbConnection()
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    Private Sub finish()
-        ' The reader watch of this start must not reach later starts.
-        Program.ShareData.h680P.disableHandler()
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
-    End Sub
-
-    ''' <summary>Answers the message boxes the screen shows, keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = answer)
-                If b IsNot Nothing Then b.PerformClick() Else f.Close()
-            End If
-        Next
+        start()
     End Sub
 
     ''' <summary>The screen as the menu opens it, on the given tab.</summary>

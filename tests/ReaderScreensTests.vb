@@ -6,53 +6,18 @@ Imports Program = EntryPoint
 ''' The reader screens (002) against the simulated reader: Lettore sends the setup, ConfigureClock,
 ''' LogSd with ViewLog, UpdatingForm, OperationSummary and Info, each opened as the menu opens it.
 ''' </summary>
-Public Class ReaderScreensTests : Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "reader" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    Private ReadOnly messages As New List(Of String)
-    Private WithEvents closer As New Timer With {.Interval = 200}
-    Private ReadOnly main As Program.EntryPoint
+Public Class ReaderScreensTests : Inherits ProgramStart
 
     ''' <summary>
     ''' The program started in a fresh folder with a new working database and the simulated reader
     ''' chosen in Lettore, which opens the communication with it.
     ''' </summary>
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
-        closer.Start()
+        MyBase.New("reader")
         Program.ShareData.deviceAttachedList.Clear()
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
+        start()
         Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf"))
         messages.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
-        ' The reader watch of this start stays behind: it must not reach later starts.
-        Program.ShareData.h680P.disableHandler()
-        Program.ShareData.h680P.closeConnection()
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    ''' <summary>Closes the message boxes the screens show, keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                f.Close()
-            End If
-        Next
     End Sub
 
     ''' <summary>Lettore as the menu opens it, with the simulated reader chosen.</summary>

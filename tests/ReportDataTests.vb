@@ -7,69 +7,39 @@ Imports Program = EntryPoint
 ''' The report screens (issue 10) from the program's start on a working database with users:
 ''' ReportData with its AdvReport tabs, ReportTable, LReportLData.
 ''' </summary>
-Public Class ReportDataTests : Implements IDisposable
+Public Class ReportDataTests : Inherits ProgramStart
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "report" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
-    ' the captions of the message boxes and dialogs the screens open, and what their handlers throw
-    Private ReadOnly messages As New List(Of String)
+    ' what the screens' handlers throw
     Private ReadOnly errors As New List(Of Exception)
-    Private WithEvents closer As New System.Windows.Forms.Timer With {.Interval = 200}
-    Private main As Program.EntryPoint
 
     ' a query longer than the 100 characters of ValuesData.ValueData: it is stored in chunks
     Private Const usersSql As String = "select UserList.Surname, UserList.Name, UserList.Birthday from UserList where UserList.Removed = 0 order by UserList.Surname"
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
+        MyBase.New("report")
         AddHandler Application.ThreadException, AddressOf handlerError
-        closer.Start()
-        main = start()
+        start()
         Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf")))
         Program.ShareData.dbGestione.setUserDbPath(Path.Combine(folder, "work.sdf"))
         addUser("u1", "Rossi", "Mario")
         addUser("u2", "Bianchi", "Laura")
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
+    Public Overrides Sub Dispose()
         RemoveHandler Application.ThreadException, AddressOf handlerError
-        finish()
-        Program.ShareData.dbGestione.closeAllDbConnection()
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
+        MyBase.Dispose()
     End Sub
 
     Private Sub handlerError(sender As Object, e As ThreadExceptionEventArgs)
         errors.Add(e.Exception)
     End Sub
 
-    ''' <summary>Closes message boxes and the print dialog, keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm" Then
-                messages.Add(f.Text)
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Function start() As Program.EntryPoint
-        Dim m As New Program.EntryPoint
-        m.Show()
-        Application.DoEvents()
-        Return m
-    End Function
-
-    Private Sub finish()
-        Program.ShareData.h680P.disableHandler()
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+    ''' <summary>The print dialog is closed, keeping its caption.</summary>
+    Protected Overrides Sub otherForm(f As Form)
+        If f.GetType().Name = "DialogForm" Then
+            messages.Add(f.Text)
+            f.Close()
+        End If
     End Sub
 
     Private Sub addUser(id As String, surname As String, name As String)

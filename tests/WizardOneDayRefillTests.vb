@@ -9,56 +9,27 @@ Imports Program = EntryPoint
 ''' menu of a started program with a new working database and the simulated reader. The
 ''' program writes and reads card dates in the Italian format.
 ''' </summary>
-Public Class WizardOneDayRefillTests : Implements IDisposable
+Public Class WizardOneDayRefillTests : Inherits ProgramStart
 
     Private Const cardHex As String = "1A2B3C4D"
     Private ReadOnly cardId As String = UInteger.Parse(cardHex, NumberStyles.HexNumber).ToString()
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "wodr" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
-    Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
     Private ReadOnly oldCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
-    Private ReadOnly messages As New List(Of String)
-    Private WithEvents closer As New Windows.Forms.Timer With {.Interval = 200}
-    Private ReadOnly main As Program.EntryPoint
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = folder
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", folder)
+        MyBase.New("wodr")
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
         ' Readers watched by earlier tests' main windows see the folder change within a second and
         ' send ConnDevices: let them reach a post office no screen listens to, so that two
         ' deliveries in a row cannot meet a screen waiting on this thread.
         Program.ShareData.PostMan = New GlobalEvents.Postman
         waitFor(Function() False, 1.2)
-        closer.Start()
-        main = New Program.EntryPoint
-        main.Show()
-        Application.DoEvents()
+        start()
         Assert.Equal(Program.GestioneDb.NewDbUserMessage.createOk, Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf")))
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
-        Program.ShareData.h680P.closeConnection()
-        Program.ShareData.h680P.disableHandler()
-        main.Close()
-        main.Dispose()
-        Array.Clear(Program.ShareForms.forms, 0, Program.ShareForms.forms.Length)
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         Thread.CurrentThread.CurrentCulture = oldCulture
-        Environment.CurrentDirectory = oldDirectory
-        Environment.SetEnvironmentVariable("HIDDLL_DIR", oldHid)
-        Directory.Delete(folder, True)
-    End Sub
-
-    ''' <summary>Closes the message boxes the screens show, keeping their captions.</summary>
-    Private Sub closer_Tick(sender As Object, e As EventArgs) Handles closer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                messages.Add(f.Text)
-                f.Close()
-            End If
-        Next
     End Sub
 
     ''' <summary>Lets the screens' timers run until cond holds (at most 20 s).</summary>
