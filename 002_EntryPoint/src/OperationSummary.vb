@@ -60,7 +60,7 @@ Public Class OperationSummary
 
     Private Sub operations_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles operations.SelectionChanged
         details.Rows.Clear()
-        If operations.CurrentRow Is Nothing Then Exit Sub
+        If operations.CurrentRow Is Nothing OrElse Disposing Then Exit Sub
         Dim ds As DataSet = ShareSql.getOperationDetailed(CStr(operations.CurrentRow.Cells(0).Value))
         If ds Is Nothing OrElse ds.Tables(0) Is Nothing Then Exit Sub
         For Each row As DataRow In ds.Tables(0).Rows
