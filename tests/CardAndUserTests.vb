@@ -312,6 +312,40 @@ Public Class CardAndUserTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub TheStoredCardDefaultsOpenInConfigServiceAndTheCardIsWritten()
+        calendarAndReader()
+        newUser("Rossi", "Mario")
+        ' Card defaults stored in Wizard: the first calendar with credit 50.
+        main.MenuTools.PerformClick()
+        Dim wiz As Program.Wizard = Program.ShareForms.Tools(False)
+        CType(wiz.TabDataCard.Parent, TabControl).SelectedTab = wiz.TabDataCard
+        wiz.AllCalendar.CurrentCell = wiz.AllCalendar.Rows(0).Cells(2)
+        wiz.AddCalendar.PerformClick()
+        wiz.SelectCalendar.CurrentCell = wiz.SelectCalendar.Rows(0).Cells(2)
+        wiz.SelectCalendar.GetType().GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wiz.SelectCalendar, {EventArgs.Empty})
+        Dim config As Program.ConfigService = Program.ShareForms.ConfigService(False)
+        config.CreditValue.Text = "50"
+        click(config.SaveService)
+        wiz.stopValidCard.Text = "30"
+        wiz.SaveCard.PerformClick()
+        ' The Wizard button of the card tab fills the services; a click opens the default service.
+        click(form.User_List)
+        click(form.NewCardUser)
+        click(form.NewCard)
+        click(form.AddWizard)
+        click(form.SelectCalendar)
+        Assert.True(config.Visible)
+        Assert.Equal("50", config.CreditValue.Text)
+        config.Reader1.SelectedIndex = 0
+        config.Reader2.SelectedIndex = 0
+        click(config.SaveService)
+        click(form.SaveCard)
+        File.WriteAllText(Path.Combine(folder, "card"), "1A2B3C4D")
+        waitFor(Function() query("select * from LoggerCard").Rows.Count = 1)
+        Assert.Equal(50, File.ReadAllBytes(Path.Combine(folder, "card_1A2B3C4D.bin"))(2 * 48 + 16))
+    End Sub
+
+    <Fact>
     Public Sub AnEditedUserKeepsItsIdAndLosesItsPhotoOnElimina()
         Dim id As String = newUser("Rossi", "Mario")
         Program.SqlTBImages.addNewImage(id, Program.ShareFunctions.getImageArray(New Bitmap(8, 8)))

@@ -57,8 +57,9 @@ Partial Public Class ConfigService
             If Reader1.Enabled Then
                 selectReader(Reader1, row.Cells("IdReader1").Value)
                 selectReader(Reader2, row.Cells("IdReader2").Value)
-                VCStart.Text = CStr(row.Cells("VCStart").Value)
-                VCStop.Text = CStr(row.Cells("VCStop").Value)
+                ' I valori predefiniti di Wizard lasciano lettori e VC vuoti (DBNull).
+                VCStart.Text = Convert.ToString(row.Cells("VCStart").Value)
+                VCStop.Text = Convert.ToString(row.Cells("VCStop").Value)
             End If
             CreditValue.Text = CStr(row.Cells("CreditValue").Value)
             CheckSector.Value = If(IsNumeric(row.Cells("CheckSector").Value), CDec(row.Cells("CheckSector").Value), 15)
@@ -68,7 +69,7 @@ Partial Public Class ConfigService
     Private Sub selectReader(combo As ComboBox, id As Object)
         combo.SelectedIndex = -1
         For i As Integer = 0 To combo.Items.Count - 1
-            If CStr(readerId(combo.Items(i))) = CStr(id) Then combo.SelectedIndex = i
+            If readerId(combo.Items(i)) = Convert.ToString(id) Then combo.SelectedIndex = i
         Next
     End Sub
 
