@@ -83,6 +83,18 @@ Public Class CardAndUserTests : Inherits ProgramStart
         Assert.Empty(messages)
     End Sub
 
+    <Fact>
+    Public Sub ACityChosenWithDownAndEnterInItsListFillsProvinceAndCap()
+        click(form.NewUser)
+        form.city.Focus()
+        form.city.Text = "Mil"
+        key(form.city, Keys.Down)
+        Dim list As ListBox = form.city.Tag
+        Assert.Equal(0, list.SelectedIndex)
+        key(list, Keys.Enter)
+        Assert.Equal({"Milano", "MI", "20100"}, {form.city.Text, form.province.Text, form.cap.Text})
+    End Sub
+
     ''' <summary>A calendar with its service and a reader, as the setup screen stores them.</summary>
     Private Sub calendarAndReader()
         Dim service As Short = Program.SqlService.newServiceList("Piscina", "Nuoto libero")
@@ -174,6 +186,7 @@ Public Class CardAndUserTests : Inherits ProgramStart
         messages.Clear()
         click(form.RemoveUser)
         Assert.Equal(New String() {"Conferma operazione", "Info"}, messages.ToArray())
+        Assert.Equal("Si e' sicuri di voler eliminare l'utente: Rossi Mario", texts(texts.Count - 2))
         Assert.Equal(1, query("select * from UserList").Rows.Count)
         ' Rimuovi card: links, logger rows and the card go; then the user can go too.
         form.MainTab.SelectedIndex = 1

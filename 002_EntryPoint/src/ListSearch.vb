@@ -323,7 +323,12 @@ Public Class ListSearch
     Private Sub txt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
         If state = InternalState.Standby Then Exit Sub
         ' Moving focus to the list with the Down key also fires LostFocus. The items are kept in
-        ' that case so the list stays usable.
+        ' that case so the list stays usable. Under Mono the list counts as focused only after
+        ' this event, so the check runs once it has been handled.
+        txt.BeginInvoke(New MethodInvoker(AddressOf clearUnlessFocused))
+    End Sub
+
+    Private Sub clearUnlessFocused()
         If Not Me.Focused Then
             Me.Items.Clear()
             Me.Visible = False
