@@ -12,6 +12,8 @@ Public MustInherit Class ProgramStart : Implements IDisposable
     Private ReadOnly oldDirectory As String = Environment.CurrentDirectory
     Private ReadOnly oldHid As String = Environment.GetEnvironmentVariable("HIDDLL_DIR")
     Protected ReadOnly messages As New List(Of String)
+    ''' <summary>The texts of those message boxes.</summary>
+    Protected ReadOnly texts As New List(Of String)
     ''' <summary>The button the next message boxes get; with none, the box is closed.</summary>
     Protected answer As String
     Private WithEvents closer As New Timer
@@ -65,6 +67,7 @@ Public MustInherit Class ProgramStart : Implements IDisposable
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.GetType().Name = "MessageBoxForm" Then
                 messages.Add(f.Text)
+                texts.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                 Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = answer)
                 If b IsNot Nothing Then b.PerformClick() Else f.Close()
             Else

@@ -591,7 +591,7 @@ Partial Public Class CardAndUser
             ShareMessageBox.userNotSelected()
             Exit Sub
         End If
-        Dim message = String.Format("Si e' sicuri di voler eliminare l'utente: {0} {1}", currentr.Cells(1).Value, currentr.Cells(2).Value)
+        Dim message = String.Format("Si e' sicuri di voler eliminare l'utente: {0} {1}", currentr.Cells(2).Value, currentr.Cells(3).Value)
         If MessageBox.Show(message, "Conferma operazione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Dim dset As System.Data.DataSet = SqlTBUserList.readAllCardForUser(currentr.Cells(0).Value)
             If dset.Tables(0) IsNot Nothing Then
