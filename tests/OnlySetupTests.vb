@@ -95,6 +95,25 @@ Public Class OnlySetupTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub CalendarSavedWithoutServiceIsLinkedWhenEditedWithOne()
+        Program.SqlService.newServiceList("Piscina", "Vasca coperta")
+        addRangeTime("Mattina")
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+        click(form.ClassListNew)
+        form.ClassListDesc.Text = "Corso nuoto"
+        addToCalendar(form, 0)
+        answer = "Yes"
+        click(form.ClassListSave)
+        Assert.Equal(0, query("select * from ServiceClassRelations").Rows.Count)
+
+        doubleClick(form.ClassListDV.DataGridViewObject)
+        click(form.ClassListEdit)
+        find(Of ComboBox)(form, "ServiceList").SelectedIndex = 0
+        click(form.ClassListSave)
+        Assert.Equal(1, query("select * from ServiceClassRelations where IdClass = 0 and IdService = 0").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub CalendarSaveRefusedWithoutTimeRangeOrWhenNoServiceIsDeclined()
         addRangeTime("Mattina")
         Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
