@@ -304,6 +304,35 @@ Public Class OnlySetupTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub ReportsShownOneAfterAnotherShowTheirOwnColumns()
+        Program.SqlTBClassList.addNewClassList({"0", "Corso nuoto", "True", "False", "False", "False", "False", "0", "20"})
+        Dim db As ManagementDbFile.DbSdf = Program.ShareData.dbGestione._userDB
+        db.executeNonQuery("insert into UserList (Id, Surname, Name, Sex) values ('U1', 'Rossi', 'Mario', 'True')")
+        db.executeNonQuery("insert into CardList (Id, StateCard) values ('C1', 0)")
+        Program.ShareSql.newRelations("U1", "C1")
+        db.executeNonQuery("insert into CLCLRelations values ('C1', 0, 0, 0, 0, 0, 0, 0, '')")
+        Program.SqlService.newServiceList("Palestra", "Sala pesi")
+        Program.SqlTBReaderList.newReaderList("Ingresso", "Porta nord")
+        Program.SqlServiceReaderRelations.updateReaderService(0, 0)
+        answer = "OK"
+        ' The users' report, offered when the calendar is refused removal, then closed.
+        Dim form As Program.OnlySetup = setup(Function(f) f.Tab_Calendar)
+        doubleClick(form.ClassListDV.DataGridViewObject, 0)
+        click(form.ClassListRemove)
+        Dim report As Reports.ReportTable = Program.ShareForms.ReportTable(False)
+        Dim grid As DataGridView = find(Of DataGridView)(report, "ReportPrint")
+        Assert.Equal("Rossi", grid.Rows(0).Cells("Surname").Value)
+        report.Close()
+        ' The readers' report of the service refused removal.
+        form.Tab_Main.SelectedTab = form.TabServices
+        form.ListBoxServices.SelectedIndex = 0
+        click(form.ServicesRemove)
+        Assert.True(report.Visible)
+        Assert.Equal({"Id", "nservice", "description"}, grid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToArray())
+        Assert.Equal("Ingresso", grid.Rows(0).Cells("nservice").Value)
+    End Sub
+
+    <Fact>
     Public Sub FifteenthServiceIsRefused()
         For i As Integer = 0 To 13
             Program.SqlService.newServiceList("S" & i, "")

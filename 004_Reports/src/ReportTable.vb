@@ -144,7 +144,9 @@ Public Class ReportTable
 
     Private Sub ReportTable_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         If Me.Visible Then
-            ' Rebinding on every show picks up a table set through dataSource since the last show.
+            ' Rebinding on every show picks up a table set through dataSource since the last show,
+            ' with its own columns: the grid keeps its old ones when the column counts match.
+            ReportPrint.Columns.Clear()
             ReportPrint.DataSource = table
             If headerRep Is Nothing Then
                 headerRep = "No name"
