@@ -126,6 +126,23 @@ Public Class ReportDataTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub MarginWarningOnlyForColumnsWiderThanThePaper()
+        Dim report As Reports.ReportTable = Program.ShareForms.ReportTable(False)
+        Dim table As New DataTable
+        table.Columns.Add("Cognome") : table.Columns.Add("Nome") : table.Columns.Add("Citta") : table.Columns.Add("CAP")
+        table.Rows.Add("Rossi", "Mario", "Roma", "00100")
+        report.dataSource = table
+        report.Show()
+        Application.DoEvents()
+        Assert.Empty(messages)
+        report.Close()
+        table.Rows.Add(New String("W"c, 120), "Laura", "Milano", "20100")
+        report.Show()
+        Application.DoEvents()
+        Assert.Equal({"Margini non validi"}, messages.ToArray)
+    End Sub
+
+    <Fact>
     Public Sub SummaryReportOpensFromTheMenuEmptyAndPrintReachesThePrintDialog()
         main.MenuLReportLData.PerformClick()
         Dim summary = main.MdiChildren.OfType(Of Reports.LReportLData).Single

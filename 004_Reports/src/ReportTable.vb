@@ -30,14 +30,15 @@ Public Class ReportTable
     End Function
 
     ''' <summary>
-    ''' Compares the summed column widths, in whole inches, with the paper width between the
-    ''' margins, rounded to inches: 850 - 39 - 39 = 772 gives 8. With info set it only warns and
-    ''' returns True. Otherwise it returns the user's OK or Cancel.
+    ''' Compares the summed column widths, in pixels, with the paper width between the margins
+    ''' turned into pixels: 850 - 39 - 39 = 772 hundredths of an inch give 741 at 96 dpi. Mono
+    ''' measures text in pixels whatever the PageUnit. With info set it only warns and returns
+    ''' True. Otherwise it returns the user's OK or Cancel.
     ''' </summary>
     Private Function checkPaperSizeColumn(ByRef pageSett As Printing.PageSettings, ByRef info As Boolean) As Boolean
         Dim lenGrid As Integer = PageSetup.PageSettings.PaperSize.Width - pageSett.Margins.Left - pageSett.Margins.Right
-        lenGrid = Math.Round(lenGrid / 100)
-        loadColumnsParameters(Drawing.GraphicsUnit.Inch)
+        lenGrid = Math.Round(lenGrid / 100 * Drawing.Graphics.FromHwnd(Me.Handle).DpiX)
+        loadColumnsParameters(Drawing.GraphicsUnit.Pixel)
         Dim text1, text2, caption As String
         text1 = "I margini impostati non permettono la stampa corretta dei dati."
         text2 = vbCrLf + "Procedere con l'operazione di stampa ?"
@@ -161,7 +162,7 @@ Public Class ReportTable
 
     Private Sub Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Print.Click
         If checkPaperSizeColumn(PageSetup.PageSettings, False) = False Then Exit Sub
-        ' The margin check above leaves maxString and lenStrings in inches. This call must come
+        ' The margin check above leaves maxString and lenStrings in pixels. This call must come
         ' after it so that page drawing gets widths in display units.
         loadColumnsParameters(Drawing.GraphicsUnit.Display)
 
