@@ -107,6 +107,29 @@ Public Class ReportsTests
         End Try
     End Sub
 
+    ' the mouse of the X display, moved by xdotool from one point of the screen to another
+    Private Sub DragWithTheMouse(source As Point, target As Point)
+        Dim move = Function(p As Point) String.Format("mousemove {0} {1} sleep 0.3 ", p.X, p.Y)
+        Dim mouse = Process.Start("xdotool", move(source) & "mousedown 1 " & move(source + New Size(20, 0)) & move(target) & move(target + New Size(2, 0)) & "mouseup 1")
+        While Not mouse.HasExited
+            Application.DoEvents()
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub DraggedCellCarriesItsOwnColumn()
+        form.Size = New Size(900, 800)
+        ShowReport()
+        Try
+            Dim cell = Grid.GetCellDisplayRectangle(1, 1, False)
+            Dim box = Find(Of TextBox)("SelColumn")
+            DragWithTheMouse(Grid.PointToScreen(New Point(cell.X + 5, cell.Y + 5)), box.PointToScreen(New Point(5, 5)))
+            Assert.Equal("Nome", box.Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DateBoundsAndConversions()
         ShowReport()

@@ -237,9 +237,10 @@ Public Class AdvReport
 #End Region
 
     Private Sub ListDataView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListDataView.MouseDown
-        ' The drag carries CurrentCellAddress, a Point whose X is the column index. Both drop
-        ' targets accept only a Point.
-        ListDataView.DoDragDrop(ListDataView.CurrentCellAddress, DragDropEffects.Copy)
+        ' The drag carries the cell under the mouse, a Point whose X is the column index: under
+        ' Mono CurrentCellAddress has not moved to it yet. Both drop targets accept only a Point.
+        Dim hit As DataGridView.HitTestInfo = ListDataView.HitTest(e.X, e.Y)
+        ListDataView.DoDragDrop(New Point(hit.ColumnIndex, hit.RowIndex), DragDropEffects.Copy)
     End Sub
 
     Private Sub OperationList_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles OperationList.DragEnter
