@@ -65,10 +65,22 @@ Public Class ReaderScreensTests : Inherits ProgramStart
 
     <Fact>
     Public Sub SdLogIsDownloadedIntoTheWorkingDbAndShownInViewLog()
-        Program.SqlTBClassList.addNewClassList(New String() {"0", "Ingresso libero", "True", "False", "False", "False", "False", "0", "0"})
+        Program.SqlTBClassList.addNewClassList(New String() {"1", "Ingresso libero", "True", "False", "False", "False", "False", "0", "0"})
+        ' The reader works service 1, which the program writes into sector 3 of the card: credit 25,
+        ' calendar 1.
+        Program.SqlTBReaderList.newReaderList("Ingresso", "Porta principale")
+        Program.SqlTBResources.addResDefault(0)
+        Program.ShareSql.updateData_DeviceResources(0, H680Protocol.SetupCommand.sect_block_work, "1")
+        Dim reader As Program.Lettore = openReader()
+        reader.readerDb.SelectedIndex = 0
+        reader.sendSetup.PerformClick()
+        Dim card(16 * 48 + 16 * 6 - 1) As Byte
+        BitConverter.GetBytes(&H11223344).CopyTo(card, 0)
+        BitConverter.GetBytes(25).CopyTo(card, 3 * 48 + 16)
+        card(3 * 48 + 20) = 1
+        File.WriteAllBytes(Path.Combine(folder, "card_11223344.bin"), card)
         ' A card read in stand-alone goes into the reader's SD log.
         File.WriteAllText(Path.Combine(folder, "card"), "11223344")
-        openReader()
         Program.ShareForms.LogSdCard(True)
         Dim form As Program.LogSd = Program.ShareForms.LogSdCard(False)
         form.downloadLog.PerformClick()
@@ -78,6 +90,7 @@ Public Class ReaderScreensTests : Inherits ProgramStart
         Dim rows As DataTable = Program.SqlTBDataSdLog.selectEventSdLog(CStr(events.Rows(0)("Id")))
         Assert.Equal(1, rows.Rows.Count)
         Assert.Equal(&H11223344L, CLng(rows.Rows(0)("CN")))
+        Assert.Equal({"25", "1"}, {CStr(rows.Rows(0)("CR")), CStr(rows.Rows(0)("CL"))})
         ' The reader's log was cleaned, and ViewLog shows the event with the calendar's name.
         Assert.Equal(0L, New FileInfo(Path.Combine(folder, "sdlog.txt")).Length)
         Dim view As Program.ViewLog = Program.ShareForms.ViewLog(False)

@@ -45,7 +45,7 @@ Namespace HID
         Private Const sdNoPresence As Byte = 0, sdReady As Byte = 4, sdStartReadLog As Byte = 7
         ' Offsets nel setup (come li dispone la libreria RfidSetup): id_reader 0-1, id_plant 4-7, big-endian
         Private Const posIdReader As Integer = 0, posIdPlant As Integer = 4
-        ' sect_block_work all'8; rule[0] al 393, 31 byte per regola, enabled dopo i 16 della descrizione
+        ' sect_block_work (il servizio del lettore) all'8; rule[0] al 393, 31 byte per regola, enabled dopo i 16 della descrizione
         Private Const posSectWork As Integer = 8, posRules As Integer = 393, lenRule As Integer = 31
 
         Private Shared readers As New Dictionary(Of String, SimulatedReader)
@@ -265,13 +265,14 @@ Namespace HID
 
         ''' <summary>
         ''' Una riga per card letta: data e ora;lettore;id card;credito;regola;esito. Credito (byte
-        ''' 16-19) e regola (byte 20, BCD) vengono dal settore di lavoro della card (sect_block_work
-        ''' del setup); l'esito e' 1 quando quella regola e' abilitata nel setup.
+        ''' 16-19) e regola (byte 20, BCD) vengono dal settore del servizio del lettore (sect_block_work
+        ''' del setup): il programma scrive il servizio n nel settore n + 2. L'esito e' 1 quando quella
+        ''' regola e' abilitata nel setup.
         ''' </summary>
         Private Sub appendLog(ByVal id As String)
             If sdStatus() <> sdReady Then Return
             Dim card() As Byte = loadCard(id)
-            Dim work As Integer = ((ram(posSectWork) >> 2) And 15) * 48
+            Dim work As Integer = (ram(posSectWork) + 2) * 48
             Dim rule As Integer = fromBcd(card(work + 20))
             Dim ok As Integer = If(rule < 32 AndAlso ram(posRules + rule * lenRule + 16) <> 0, 1, 0)
             File.AppendAllText(logFile(), String.Format("{0:dd/MM/yyyy HH:mm:ss};{1};{2};{3};{4};{5}" & vbCrLf, clock(), readerId(), id,
