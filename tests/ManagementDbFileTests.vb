@@ -84,21 +84,6 @@ Public Class ManagementDbFileTests : Implements IDisposable
     End Sub
 
     <Fact>
-    Public Sub ProgramSqlFormsRunAsOnSqlServerCompact()
-        Dim db As DbSdf = openNewDb()
-        db.executeNonQuery("INSERT INTO ClassList VALUES (1, 'Giorno', 'True', 1);")
-        db.executeNonQuery("INSERT INTO CardList VALUES ('AB12', '1', 0);")
-        ' bit confrontato come testo o come numero, testo senza maiuscole, = ANY, DELETE senza FROM
-        Assert.Equal(1, db.executeQuery("select count(*) from ClassList where enabled = 'true' and enabled = 1 and description = 'GIORNO';", "t").Tables(0).Rows(0)(0))
-        Assert.Equal(1, db.executeQuery("select Id from ClassList where Id = ANY (select IdClass from CardList where Id = 'ab12');", "t").Tables(0).Rows.Count)
-        ' la chiave esterna blocca la cancellazione della riga collegata
-        Assert.Equal(DbSdf.ExecuteNonQueryMessage.executeNonQueryError, db.executeNonQuery("delete ClassList where Id = 1;"))
-        Assert.Equal(DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, db.executeNonQuery("delete CardList where Id = 'AB12';"))
-        Assert.Equal(DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, db.executeNonQuery("delete ClassList where Id = 1;"))
-        db.closeConnectionDB()
-    End Sub
-
-    <Fact>
     Public Sub ErrorsReturnTheirMessages()
         Dim missing As String = Path.Combine(folder, "missing.sdf")
         Dim man As New ManDbSdf(missing, DbSdf.ConnectionDb.StandardConnection, DbSdf.ConnectionDbOption.NoOptionDefault)

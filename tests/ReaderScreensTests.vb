@@ -8,16 +8,26 @@ Imports Program = EntryPoint
 ''' </summary>
 Public Class ReaderScreensTests : Inherits ProgramStart
 
+    Private ReadOnly oldCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
     ''' <summary>
     ''' The program started in a fresh folder with a new working database and the simulated reader
     ''' chosen in Lettore, which opens the communication with it.
     ''' </summary>
     Public Sub New()
         MyBase.New("reader")
+        ' ViewLog reads the stored log dates with the decimal comma of the Italian locale that the
+        ' README's start sets.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         Program.ShareData.deviceAttachedList.Clear()
         start()
         Program.ShareData.dbGestione.newDbUser(Path.Combine(folder, "work.sdf"))
         messages.Clear()
+    End Sub
+
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
+        Threading.Thread.CurrentThread.CurrentCulture = oldCulture
     End Sub
 
     ''' <summary>Lettore as the menu opens it, with the simulated reader chosen.</summary>

@@ -85,7 +85,8 @@ Public Class LogSd
 
     ''' <summary>
     ''' Ogni riga del log (data e ora;lettore;card;credito;regola;esito) diventa una riga DataSdLog
-    ''' del nuovo evento; la data va come data OLE in testo invariante, come ViewLog la rilegge.
+    ''' del nuovo evento; la data va come data OLE in testo invariante, che ViewLog rilegge con la
+    ''' virgola decimale della cultura italiana.
     ''' Nothing quando il log e' vuoto o l'evento non si registra.
     ''' </summary>
     Private Function storeLog(ByVal text As String) As String

@@ -58,9 +58,9 @@ Public Class ViewLog
         '####### Carica i dati 
         For Each row As DataRow In lTableDataLog.Rows
 
-            ' LDate holds an OLE Automation date as invariant text (LogSd writes it so). The
-            ' fraction is the time of day, so 0.5 is noon.
-            Dim lDateTime As DateTime = DateTime.FromOADate(Double.Parse(CType(row.Item("LDate"), String), Globalization.CultureInfo.InvariantCulture))
+            ' LDate holds an OLE Automation date as text. The dot becomes a comma because CDbl
+            ' parses with the current culture. The fraction is the time of day, so 0.5 is noon.
+            Dim lDateTime As DateTime = DateTime.FromOADate(CDbl(CType(row.Item("LDate"), String).Replace(".", ",")))
 
             lRowPrintTable(0) = lDateTime.ToString 'lo converte 
             lRowPrintTable(1) = CType(row.Item("CN"), String)

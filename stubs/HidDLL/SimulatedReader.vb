@@ -26,20 +26,19 @@ Namespace HID
         Public Const setupSize As Integer = 2048
 
         ' Codici comando (quelli di HidDataProtocol.MainCommand in H680Protocol)
-        Private Const cmdDisplay As Integer = &H3E8, cmdRemote As Integer = &H3E9, cmdStandAlone As Integer = &H3EA
-        Private Const cmdTestRTX As Integer = &H3EB, cmdSetClock As Integer = &H3EC, cmdGetClock As Integer = &H3ED
+        Private Const cmdRemote As Integer = &H3E9, cmdStandAlone As Integer = &H3EA
+        Private Const cmdSetClock As Integer = &H3EC, cmdGetClock As Integer = &H3ED
         Private Const cmdStatus As Integer = &H3EE, cmdReadSectors As Integer = &H3EF, cmdTempKey As Integer = &H3F0
         Private Const cmdDownload As Integer = &H3F1, cmdWriteSectors As Integer = &H3F2, cmdWriteKey As Integer = &H3F3
-        Private Const cmdPn532 As Integer = &H3F4, cmdDownloadId As Integer = &H3F5, cmdStartReadId As Integer = &H3F6
+        Private Const cmdDownloadId As Integer = &H3F5, cmdStartReadId As Integer = &H3F6
         Private Const cmdRelease As Integer = &H3F7, cmdWriteRam As Integer = &H3FD, cmdSaveFlash As Integer = &H3FE
         Private Const cmdReadRam As Integer = &H3FF, cmdStatusSD As Integer = &H400, cmdSendFirmware As Integer = &H401
         Private Const cmdStartUpdate As Integer = &H402, cmdWorkId As Integer = &H403, cmdInfoLog As Integer = &H405
         Private Const cmdReadLog As Integer = &H406, cmdTransferLog As Integer = &H407, cmdCleanLog As Integer = &H408
-        Private Const cmdTestMode As Integer = &H409, cmdDataTesting As Integer = &H40A
 
         ' RemoteResultStatus
         Private Const rStop As Byte = 0, rStartRead As Byte = 1, rReadOk As Byte = 3, rErrorAuth As Byte = 4
-        Private Const rErrorPn532 As Byte = 5, rWriteOk As Byte = 6, rWriteError As Byte = 7, rWriteBusy As Byte = 8
+        Private Const rWriteOk As Byte = 6, rWriteError As Byte = 7, rWriteBusy As Byte = 8
         Private Const rWriteKeyBusy As Byte = 9, rStartReadId As Byte = 10, rReadIdOk As Byte = 12, rStandAlone As Byte = 13
         ' StatusSdCard
         Private Const sdNoPresence As Byte = 0, sdReady As Byte = 4, sdStartReadLog As Byte = 7
@@ -55,23 +54,18 @@ Namespace HID
         Private replies As New Queue(Of Byte())
 
         Private remote As Boolean = False
-        Private rows As String = New String(" "c, 32)
         Private status As Byte = rStop
         Private pending As Integer = 0          ' comando dell'operazione sulla card in attesa di una card
         Private opData() As Byte
         Private servedId As String = Nothing     ' in stand-alone: card già registrata nel log
         Private lastId As UInteger
         Private readBuffer(16 * 48 - 1) As Byte
-        Private pn532On As Boolean = True
         Private pn532Step As Byte = 14, pn532Cmd As Byte = 0, pn532Err As Byte = 0
         Private clockOffset As TimeSpan = TimeSpan.Zero
-        Private tempKeys As New Dictionary(Of Integer, Byte())
         Private ram(setupSize - 1) As Byte
         Private firmware As New SortedDictionary(Of UInteger, Byte())
         Private releaseMajor As Byte = 1, releaseMinor As Byte = 0
         Private logChunk() As Byte = New Byte() {}
-        Private testData(1) As Byte
-        Private testStatus As Byte = 0
 
         Private Sub New(ByVal path As String)
             Me.path = path
@@ -153,7 +147,6 @@ Namespace HID
 #Region "Card nel campo"
         ''' <summary>Id (testo esadecimale) della card nel campo, Nothing se non c'è.</summary>
         Private Function cardInField() As String
-            If Not pn532On Then Return Nothing
             Dim f As String = IO.Path.Combine(folder(), "card")
             If Not File.Exists(f) Then Return Nothing
             Dim t As String = File.ReadAllText(f).Trim().ToUpperInvariant()
@@ -242,7 +235,6 @@ Namespace HID
         ''' <summary>Avvia un'operazione sulla card: sarà eseguita alla prima card servibile.</summary>
         Private Function start(ByVal command As Integer, ByVal data() As Byte, ByVal result As Byte) As Byte
             If Not remote Then Return rStandAlone
-            If Not pn532On Then Return rErrorPn532
             pending = command
             opData = data
             status = result
@@ -320,13 +312,8 @@ Namespace HID
             Dim r As New List(Of Byte)(New Byte() {req(0), req(1)})
             advance()
             Select Case cmd
-                Case cmdDisplay
-                    Dim shown As String = rows
-                    If Not remote Then shown = clock().ToString("dd/MM/yyyy").PadRight(16) & clock().ToString("HH:mm:ss").PadLeft(16)
-                    r.AddRange(Encoding.GetEncoding(28591).GetBytes(shown))
                 Case cmdRemote
                     remote = True
-                    rows = Encoding.GetEncoding(28591).GetString(p, 0, 32)
                     pending = 0
                     status = rStop
                     r.Add(status)
@@ -334,7 +321,6 @@ Namespace HID
                     remote = False
                     pending = 0
                     r.Add(rStandAlone)
-                Case cmdTestRTX
                 Case cmdSetClock
                     Dim d As New DateTime(2000 + fromBcd(p(6)), fromBcd(p(5)), fromBcd(p(4)), fromBcd(p(2)), fromBcd(p(1)), fromBcd(p(0)))
                     clockOffset = d - DateTime.Now
@@ -347,7 +333,7 @@ Namespace HID
                     Dim present As Boolean = cardInField() IsNot Nothing
                     Dim ssa As Byte = 0 ' STAND_ALONE_START_UP in remoto
                     If Not remote Then ssa = If(present, CByte(4), CByte(2)) ' READ_OK / START_READ
-                    r.AddRange(New Byte() {ssa, currentStatus(), If(pn532On, pn532Step, CByte(0)), pn532Cmd, pn532Err, If(present, CByte(1), CByte(0))})
+                    r.AddRange(New Byte() {ssa, currentStatus(), pn532Step, pn532Cmd, pn532Err, If(present, CByte(1), CByte(0))})
                 Case cmdReadSectors
                     If p(0) > p(1) OrElse p(1) > 15 Then
                         r.Add(rWriteError)
@@ -356,11 +342,6 @@ Namespace HID
                         r.Add(start(cmd, New Byte() {p(0), p(1)}, rStartRead))
                     End If
                 Case cmdTempKey
-                    For s As Integer = p(0) To Math.Min(CInt(p(1)), 15)
-                        Dim k(5) As Byte
-                        Array.Copy(p, 2 + (s - p(0)) * 6, k, 0, 6)
-                        tempKeys(s) = k
-                    Next
                     r.Add(currentStatus())
                 Case cmdDownload
                     r.Add(currentStatus())
@@ -384,12 +365,6 @@ Namespace HID
                         Array.Copy(p, data, 13)
                         r.AddRange(New Byte() {start(cmd, data, rWriteKeyBusy), 1})
                     End If
-                Case cmdPn532
-                    pn532On = p(0) = 1
-                    pn532Step = If(pn532On, CByte(14), CByte(0))
-                    pn532Cmd = If(pn532On, CByte(11), CByte(0)) ' PN532_COMMAND_RESTART / OFF
-                    If Not pn532On Then pending = 0
-                    r.Add(currentStatus())
                 Case cmdDownloadId
                     r.Add(currentStatus())
                     r.AddRange(BitConverter.GetBytes(lastId))
@@ -469,14 +444,6 @@ Namespace HID
                 Case cmdCleanLog
                     If sdStatus() = sdReady Then File.WriteAllBytes(logFile(), New Byte() {})
                     r.Add(sdStatus())
-                Case cmdTestMode
-                    rows = Encoding.GetEncoding(28591).GetString(p, 0, 32)
-                    testStatus = 0
-                    r.Add(testStatus)
-                Case cmdDataTesting
-                    testStatus = p(0)
-                    If p(0) = 1 Then Array.Copy(p, 1, testData, 0, 2) : testStatus = 3
-                    r.AddRange(New Byte() {testStatus, testData(0), testData(1)})
                 Case Else
                     ' Comando sconosciuto: risponde solo con il comando.
             End Select
