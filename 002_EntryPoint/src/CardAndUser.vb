@@ -33,7 +33,7 @@ Partial Public Class CardAndUser
         eReadOnlyTrue.addSetProperty(Properties.ManProperties.ReadOnlyProperty, False)
         eReadOnlyTrue.addSetProperty(Properties.ManProperties.EnabledProperty, True)
         eReadOnlyTrue.addSetProperty(Properties.ManProperties.BackColorProperty, SystemColors.Window)
-        ' Same as the previous set but with no FillText entry, so the current text is left in
+        ' Same as the previous set but with no TextProperty entry, so the current text is left in
         ' place while the field becomes editable.
         Dim eTabStopFalse As Properties = New Properties
         eTabStopFalse.addSetProperty(Properties.ManProperties.ReadOnlyProperty, False)
@@ -260,8 +260,8 @@ Partial Public Class CardAndUser
         logicUserList.updateDataLogic(4, eText)
         logicUserList.updateDataLogic(5, sText)
 
-        ' From here on the controls are check and radio boxes, so the sets use Checked_ instead of
-        ' FillText and ReadOnly_. New instances keep the text-field sets unchanged for the
+        ' From here on the controls are check and radio boxes, so the sets use CheckedProperty instead of
+        ' TextProperty and ReadOnlyProperty. New instances keep the text-field sets unchanged for the
         ' controls already registered.
         eReadOnlyFalse = New Properties
         eReadOnlyFalse.addSetProperty(Properties.ManProperties.CheckedProperty, False)
@@ -269,7 +269,7 @@ Partial Public Class CardAndUser
         eReadOnlyTrue = New Properties
         eReadOnlyTrue.addSetProperty(Properties.ManProperties.CheckedProperty, False)
         eReadOnlyTrue.addSetProperty(Properties.ManProperties.EnabledProperty, True)
-        ' Unlike the text version, this set touches neither the value nor ReadOnly_. It only
+        ' Unlike the text version, this set touches neither the value nor ReadOnlyProperty. It only
         ' enables the control and sets the Window background.
         eTabStopFalse = New Properties
         eTabStopFalse.addSetProperty(Properties.ManProperties.EnabledProperty, True)

@@ -701,7 +701,7 @@ Partial Public Class GestioneDb
             MessageBox.Show(Me.dbUser._getErrorMessage.Message, "Errore lettura dati configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return NewDbUserMessage.createNotOk
         End If
-        ' Reached when openConnectionDB does not report connected after creation. No message box
+        ' Reached when openConnectionDB does not report openOk after creation. No message box
         ' is shown for that case.
         Return NewDbUserMessage.createNotOk
     End Function

@@ -181,7 +181,7 @@ Partial Public Class ReportData
 
     Public Sub removeReport(ByRef idReport As String, ByRef advReport As Reports.AdvReport) Implements Reports.ComReport.removeReport
         Dim nM As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = TabReportDefault.remTabReport(idReport)
-        ' The tab is removed only when the delete did not return Query_Error.
+        ' The tab is removed only when the delete did not return executeNonQueryError.
         If nM = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError Then
             MessageBox.Show("Errore", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else

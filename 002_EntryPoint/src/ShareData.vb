@@ -58,7 +58,7 @@ Module ShareData
     ''' </summary>
     Public db_signature As String = "A6sFZ9Uv6hHcqdBAAUWJmcvkngrT9cdNEWwWxmY6"
     ''' <summary>
-    ''' Written as kDbVersion into each new database by defaultNewDB.
+    ''' Written as IdVersionDb into each new database by defaultNewDB.
     ''' </summary>
     Public db_version As String = "1"
     ''' <summary>

@@ -81,7 +81,7 @@ Module SqlTBClassList
             With .getInfoTableForSqlScript(Table_ClassList.tableName, Nothing)
                 v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
-                ' The insert runs only when the script reports sqlDataUpdated. Any other result
+                ' The insert runs only when the script reports SqlScriptInsertCompleted. Any other result
                 ' returns False without touching the database.
                 Select Case .sqlInsertScript
                     Case SqlScript.SqlInsertScriptMessage.SqlScriptInsertCompleted
@@ -112,7 +112,7 @@ Module SqlTBClassList
             With .getInfoTableForSqlScript(Table_ClassList.tableName, Nothing)
                 v = .loadDataIntoTableForGenericSqlCommand(Table_ClassList._AllColumnsName, data, ManagementDbFile.SqlScript.LoadDataOption.LoadAuto)
 
-                ' This follows the same rule as the insert: only sqlDataUpdated runs the update,
+                ' This follows the same rule as the insert: only SqlScriptUpdateCompleted runs the update,
                 ' and anything else returns False.
                 Select Case .sqlUpdateScript
                     Case SqlScript.SqlUpdateScriptMessage.SqlScriptUpdateCompleted

@@ -61,7 +61,7 @@ Module SqlTBComponent
     End Class
 
     ''' <summary>
-    ''' vls holds one value per column, in _AllColumnsName order. Only sqlDataUpdated executes the
+    ''' vls holds one value per column, in _AllColumnsName order. Only SqlScriptInsertCompleted executes the
     ''' insert.
     ''' </summary>
     Public Function addNewComponent(ByRef vls() As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage

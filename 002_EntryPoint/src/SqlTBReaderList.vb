@@ -110,7 +110,7 @@ Module SqlTBReaderList
 
     ''' <summary>
     ''' UInt16.Parse throws on a non-numeric or out-of-range id before any SQL runs. Returns True
-    ''' only when the update reports Excecuted.
+    ''' only when the update reports executeNonQueryOk.
     ''' </summary>
     Public Function editReaderList(ByRef id As String, ByRef name As String, ByRef description As String) As Boolean
         Dim result As Boolean

@@ -169,7 +169,7 @@ Module SqlTBUserList
     End Function
 
     ''' <summary>
-    ''' data must hold one value per column in _AllColumnsName order. Returns ExecutionFailed when
+    ''' data must hold one value per column in _AllColumnsName order. Returns executeNonQueryError when
     ''' no insert script could be generated.
     ''' </summary>
     Public Function addNewUser(ByRef data() As String) As DbSdf.ExecuteNonQueryMessage
@@ -192,7 +192,7 @@ Module SqlTBUserList
     End Function
 
     ''' <summary>
-    ''' data must follow the same column order as in addNewUser. Returns ExecutionFailed when no
+    ''' data must follow the same column order as in addNewUser. Returns executeNonQueryError when no
     ''' update script could be generated.
     ''' </summary>
     Public Function updateUser(ByRef data() As String) As DbSdf.ExecuteNonQueryMessage

@@ -59,7 +59,7 @@ Module SqlTBValuesData
 
     Private Const AUTO_GENERATE As String = "AUTO_GENERATE"
     ''' <summary>
-    ''' Inserts one row from dataRel, taken in _AllColumnsName order. Returns CannotInsertValue if
+    ''' Inserts one row from dataRel, taken in _AllColumnsName order. Returns executeNonQueryError if
     ''' either loading the parameters or building the insert script fails.
     ''' </summary>
     Public Function addNewValuesData(ByRef dataRel() As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage

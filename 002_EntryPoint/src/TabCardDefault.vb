@@ -59,7 +59,7 @@ Module TabCardDefault
                 ' Every cell is stored with the type tag "String" and its value as text.
                 dati(3) = "String"
                 dati(4) = cella.Value
-                ' The first failed insert ends the loop with CommandGenericError. The delete and
+                ' The first failed insert ends the loop with executeNonQueryError. The delete and
                 ' any cells already written stay in place.
                 If ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk <> SqlTBValuesData.addNewValuesData(dati) Then
                     Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError
