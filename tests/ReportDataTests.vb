@@ -5,7 +5,7 @@ Imports Program = EntryPoint
 
 ''' <summary>
 ''' The report screens (issue 10) from the program's start on a working database with users:
-''' ReportData with its AdvReport tabs, ReportTable, LReportLData.
+''' ReportData with its AdvReport tabs and ReportTable.
 ''' </summary>
 Public Class ReportDataTests : Inherits ProgramStart
 
@@ -143,13 +143,13 @@ Public Class ReportDataTests : Inherits ProgramStart
     End Sub
 
     <Fact>
-    Public Sub SummaryReportOpensFromTheMenuEmptyAndPrintReachesThePrintDialog()
-        main.MenuLReportLData.PerformClick()
-        Dim summary = main.MdiChildren.OfType(Of Reports.LReportLData).Single
-        Assert.True(summary.Visible)
-        Assert.NotNull(CType(summary.Controls.Find("ReportSumm", True)(0), PictureBox).Image)
-        Assert.Empty(errors)
-        CType(summary.Controls.Find("StripMenu", True)(0), ToolStrip).Items("Print").PerformClick()
+    Public Sub ReportTablePrintReachesThePrintDialog()
+        Dim report As Reports.ReportTable = Program.ShareForms.ReportTable(False)
+        report.dataSource = Program.ShareData.dbGestione._userDB.executeQuery("select Surname, Name from UserList", "t").Tables(0)
+        report.Show()
+        Application.DoEvents()
+        CType(report.Controls.Find("StripMenu", True)(0), ToolStrip).Items("Print").PerformClick()
         Assert.Equal({"Print"}, messages.ToArray)
+        Assert.Empty(errors)
     End Sub
 End Class

@@ -34,8 +34,6 @@ Partial Class EntryPoint
         Me.MenuRefillMoney = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuReport = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuReportData = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuReportTable = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuLReportLData = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuLettore = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuReader = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuInfoFirmware = New System.Windows.Forms.ToolStripMenuItem
@@ -106,7 +104,7 @@ Partial Class EntryPoint
         '
         'MenuReport
         '
-        Me.MenuReport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuReportData, Me.MenuReportTable, Me.MenuLReportLData})
+        Me.MenuReport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuReportData})
         Me.MenuReport.Name = "MenuReport"
         Me.MenuReport.Text = "&Report"
         '
@@ -114,16 +112,6 @@ Partial Class EntryPoint
         '
         Me.MenuReportData.Name = "MenuReportData"
         Me.MenuReportData.Text = "&Reports"
-        '
-        'MenuReportTable
-        '
-        Me.MenuReportTable.Name = "MenuReportTable"
-        Me.MenuReportTable.Text = "&Tabella dati"
-        '
-        'MenuLReportLData
-        '
-        Me.MenuLReportLData.Name = "MenuLReportLData"
-        Me.MenuLReportLData.Text = "&Lista report"
         '
         'MenuLettore
         '
@@ -205,8 +193,6 @@ Partial Class EntryPoint
     Friend WithEvents MenuRefillMoney As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuReport As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuReportData As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuReportTable As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuLReportLData As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuLettore As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuReader As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuInfoFirmware As System.Windows.Forms.ToolStripMenuItem

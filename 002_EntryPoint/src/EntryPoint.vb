@@ -137,14 +137,6 @@ Public Class EntryPoint
         ShareForms.ReportData(True)
     End Sub
 
-    Private Sub MenuReportTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuReportTable.Click
-        ShareForms.ReportTable(True)
-    End Sub
-
-    Private Sub MenuLReportLData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuLReportLData.Click
-        ShareForms.LReportLData(True)
-    End Sub
-
     Private Sub MenuReader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuReader.Click
         ShareForms.Reader(True)
     End Sub

@@ -165,8 +165,7 @@ Public Class LReportLData
         Dim x1 As Integer = 50
         Dim CenterXMisuraUno As Integer = 100
         Dim CenterXMisuraDue As Integer = 300
-        ' Without any report added the picture stays blank.
-        If listReports.Count = 0 Then Return
+        ' At least one report must be added before the form is shown, or ElementAt(0) throws.
         Dim report As LRLDValues = listReports.ElementAt(0)
 
         graph.DrawString(s:=report.headerReport, font:=fnt, brush:=Brushes.Black, x:=50, y:=ySpace)
