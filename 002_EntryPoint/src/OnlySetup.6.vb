@@ -178,11 +178,13 @@ Partial Public Class OnlySetup
                 Dim idrsp As Integer
                 spp = DirectCast(DirectCast(ServiceList.SelectedItem, ListComboBoxView).getObject, DataRow)
                 idrsp = CInt(spp("Id"))
-                ok = SqlServiceClassRelations.updateSerClassRelations(idlettore, idrsp.ToString)
+                ' The class's relations are replaced, so a calendar saved without a service gets one.
+                SqlServiceClassRelations.removeSerClassRelations(idlettore)
+                ok = SqlServiceClassRelations.newSerClassRelations(idlettore, idrsp.ToString)
 
             End If
             ' Only the result of updateClassList decides whether the links are rewritten; the
-            ' value from updateSerClassRelations above is overwritten.
+            ' value from newSerClassRelations above is overwritten.
             ok = SqlTBClassList.updateClassList(calendarSupport)
             If ok Then
                 Dim ListRuleTime As New List(Of String)
@@ -222,7 +224,8 @@ Partial Public Class OnlySetup
             Dim ok As Boolean
             Dim newL As ListComboBoxView
             newL = DirectCast(ServiceList.SelectedItem, ListComboBoxView)
-            ok = SqlServiceClassRelations.updateSerClassRelations(calendarSupport(0), DirectCast(newL.getObject, DataRow)(0).ToString)
+            SqlServiceClassRelations.removeSerClassRelations(calendarSupport(0))
+            ok = SqlServiceClassRelations.newSerClassRelations(calendarSupport(0), DirectCast(newL.getObject, DataRow)(0).ToString)
         End If
     End Sub
 

@@ -18,14 +18,18 @@ Module SqlServiceClassRelations
     End Function
 
     ''' <summary>
-    ''' Links the class to the given service alone: its earlier relations are removed and the new
-    ''' one is written, so a class saved without a service gets one too.
+    ''' Points every relation of the class at the given service.
     ''' </summary>
     Public Function updateSerClassRelations(ByRef idClass As String,
                                             ByRef idService As String) As Boolean
 
-        removeSerClassRelations(idClass)
-        Return newSerClassRelations(idClass, idService)
+        Dim sql As String = String.Format("update ServiceClassRelations set IdService = '{0}' where IdClass = '{1}'",
+                                          Replace(idService, "'", "''"),
+                                          Replace(idClass, "'", "''"))
+
+        Dim res As ManagementDbFile.DbSdf.ExecuteNonQueryMessage = dbGestione._userDB.executeNonQuery(sql)
+
+        Return (res = ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk)
 
     End Function
 
