@@ -17,7 +17,7 @@ Public Class ExtractData
 
 
         If start > data.Length Then Return Nothing
-        If endd > data.Length Then Return Nothing
+        If endd >= data.Length Then Return Nothing
 
 
         Dim temp As String() = New String(endd - start) {}
