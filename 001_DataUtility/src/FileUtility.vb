@@ -61,7 +61,7 @@ Public Class FileUtility
     'rimuove un file dal disco
     Public Shared Function deleteFile(ByVal value As String) As FileUtility.isExistFileMessage
         Try
-            If isExistFile(value) Then
+            If isExistFile(value) = isExistFileMessage.filePreset Then
                 Dim fileToDelete As System.IO.FileInfo = New System.IO.FileInfo(value)
                 fileToDelete.Delete()
                 Return DeleteFileMessage.DeleteOk
