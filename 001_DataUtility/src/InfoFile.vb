@@ -57,7 +57,7 @@ Public Class InfoFile
         info(6) = fvi.LegalCopyright
         info(7) = fvi.LegalTrademarks
 
-        info(8) = fvi.FileDescription.ToString
+        info(8) = fvi.FileDescription
         info(9) = fvi.InternalName
 
         info(10) = fi.Attributes.ToString
