@@ -169,9 +169,9 @@ Partial Public Class CardAndUser
                 Next
             Next
         End If
-        ' Pending removals make the check pass even with an empty grid or blank cells. Any message
-        ' above has already been shown by then.
-        If remListServ.Count > 0 Then ris = True
+        ' Pending removals make the check pass with an empty grid, but not with blank cells. Any
+        ' message above has already been shown by then.
+        If remListServ.Count > 0 AndAlso SelectCalendar.Rows.Count = 0 Then ris = True
         Return ris
     End Function
     ''' <summary>
