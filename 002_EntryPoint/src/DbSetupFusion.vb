@@ -258,7 +258,6 @@ Public Class DbSetupFusion
                 ' Each value is read back right after it is written.
                 msgd = New H680Protocol.MessageSetup(_keyCmd)
                 msgd = rfidSetup.readSetup(msgd)
-                Dim dataValue As String = msgd.dataValueString
                 If msgd Is Nothing Then
                     MessageBox.Show("Errore in : loadDataConfigDeviceFromDbIntoSetup", "Errore setup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
