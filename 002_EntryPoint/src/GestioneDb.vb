@@ -81,8 +81,8 @@ Partial Public Class GestioneDb
         Public Const operationTime As String = "OperationTime"
         Public Const nameTWCIdCL As String = tableName & "." & idCL
         Public Const nameTWCOperationType As String = tableName & "." & operationType
-        Public Const nameTWCOperationTime As String = tableName & "." & iDOperationValue
-        Public Const nameTWCOperationValue As String = tableName & "." & operationTime
+        Public Const nameTWCOperationTime As String = tableName & "." & operationTime
+        Public Const nameTWCOperationValue As String = tableName & "." & iDOperationValue
         Public Const nameTWAC As String = tableName & ".*"
         Public Enum ColumnsPosition As Integer
             idCL
