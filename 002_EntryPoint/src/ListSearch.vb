@@ -261,8 +261,8 @@ Public Class ListSearch
         If state = InternalState.Standby Then Exit Sub
         If e.KeyCode = Keys.Down Then
             If Items.Count > 0 Then
-                Me.Focus()
                 Me.Visible = True
+                Me.Focus()
                 Me.BringToFront()
                 Me.SelectedIndex = 0
             End If
