@@ -244,7 +244,7 @@ Public Class OnlySetupTests : Inherits ProgramStart
     End Sub
 
     <Fact>
-    Public Sub ReaderSaveRefusedWithoutServiceOrInEditView()
+    Public Sub ReaderSaveRefusedWithoutServiceInEditViewOrWithAWrongId()
         Program.SqlService.newServiceList("Palestra", "Sala pesi")
         Dim form As Program.OnlySetup = setup(Function(f) f.TabReader)
         click(form.ReaderNew)
@@ -252,7 +252,10 @@ Public Class OnlySetupTests : Inherits ProgramStart
         click(form.ReaderSave)
         find(Of ComboBox)(form, "ComboServiceReader").SelectedIndex = 0
         click(form.ReaderSave)
-        Assert.Equal({"Seleziona servizio", "Visualizza servizio"}, messages.ToArray())
+        form.ViewDisplayTxt.Checked = True
+        form.IdReaderTxt.Text = "uno"
+        click(form.ReaderSave)
+        Assert.Equal({"Seleziona servizio", "Visualizza servizio", "Identificativo non valido"}, messages.ToArray())
         Assert.Equal(0, query("select * from ReaderList where Id < 15").Rows.Count)
     End Sub
 #End Region

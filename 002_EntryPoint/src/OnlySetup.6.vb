@@ -265,7 +265,9 @@ Partial Public Class OnlySetup
     End Sub
 
     Private Sub ClassListRRT_Click(sender As Object, e As EventArgs) Handles ClassListRRT.Click
-        RTimeAss.Rows.RemoveAt(RTimeAss.CurrentCellAddress.Y)
+        If RTimeAss.CurrentCellAddress.Y >= 0 Then
+            RTimeAss.Rows.RemoveAt(RTimeAss.CurrentCellAddress.Y)
+        End If
     End Sub
 
     Private Sub CLassListClose_Click(sender As Object, e As EventArgs) Handles Button22.Click
@@ -367,8 +369,9 @@ Partial Public Class OnlySetup
         End If
 
         ' The reader number is later parsed as UInt16, so values above 65535 are refused here.
-        ' Integer.Parse throws on empty or non-numeric text.
-        If Integer.Parse(IdReaderTxt.Text) > UInt16.MaxValue Then
+        ' Empty, non-numeric or out-of-range text is refused as well.
+        Dim idReaderVal As Integer
+        If Not Integer.TryParse(IdReaderTxt.Text, idReaderVal) OrElse idReaderVal > UInt16.MaxValue Then
             MessBoxReader.readerIdNotValid()
             Return
         End If
