@@ -306,6 +306,7 @@ Partial Class OnlySetup
         '
         'stripMenuDOwn
         '
+        Me.stripMenuDOwn.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.messageTextStatusLabel})
         Me.stripMenuDOwn.Location = New System.Drawing.Point(0, 769)
         Me.stripMenuDOwn.Name = "stripMenuDOwn"
         Me.stripMenuDOwn.Size = New System.Drawing.Size(1037, 22)
