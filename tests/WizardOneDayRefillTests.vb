@@ -251,13 +251,14 @@ Public Class WizardOneDayRefillTests : Inherits ProgramStart
     Public Sub WrongCreditsAreRefused()
         addUserCard(65000)
         Dim refill As Program.RefillMoney = openRefill()
-        ' Empty, not a number, over the cap, over the cap once added to the credit on the card.
-        For Each credit As String In {"", "dieci", "70000", "600"}
+        ' Empty, not a number, over the cap, over the cap once added to the credit on the card,
+        ' below zero.
+        For Each credit As String In {"", "dieci", "70000", "600", "-5"}
             refill.moneyTextNew.Text = credit
             refill.refillMoneyButton.PerformClick()
         Next
-        Assert.True(waitFor(Function() messages.Count = 4))
-        Assert.Equal({"Errore credito", "Valore errato", "Valore credito", "Valore credito"}, messages.ToArray())
+        Assert.True(waitFor(Function() messages.Count = 5))
+        Assert.Equal({"Errore credito", "Valore errato", "Valore credito", "Valore credito", "Valore credito"}, messages.ToArray())
         Assert.Equal(65000UI, New H680Protocol.FormatCard0001(cardSector(2), Nothing).getDataCredit())
     End Sub
 
@@ -270,6 +271,21 @@ Public Class WizardOneDayRefillTests : Inherits ProgramStart
         Assert.Equal("Errore card", messages(0))
         Assert.False(refill.refillMoneyButton.Enabled)
         Assert.Equal("", refill.cardIdText.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ACardWithoutServicesIsNotLoaded()
+        Dim user(18) As String
+        user(0) = "U1" : user(1) = "RSSMRA80A01H501U" : user(2) = "Rossi" : user(3) = "Mario" : user(4) = "True" : user(18) = "False"
+        Program.SqlTBUserList.addNewUser(user)
+        Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing})
+        Program.ShareSql.addNewRelationUserCard("U1", cardId)
+        main.MenuRefillMoney.PerformClick()
+        Dim refill As Program.RefillMoney = Program.ShareForms.RefillMoney(False)
+        present(cardHex)
+        Assert.True(waitFor(Function() messages.Count = 1))
+        Assert.Equal("Errore card", messages(0))
+        Assert.False(refill.refillMoneyButton.Enabled)
     End Sub
 #End Region
 

@@ -174,7 +174,7 @@ Public Class RefillMoney
                     creditValueNotNumber()
                     Exit Sub
                 End Try
-                If (Integer.Parse(moneyTextNew.Text) > 65535) Then
+                If (Integer.Parse(moneyTextNew.Text) > 65535 OrElse Integer.Parse(moneyTextNew.Text) < 0) Then
                     creditValueOutRange()
                     Exit Sub
                 End If
@@ -268,6 +268,12 @@ Public Class RefillMoney
 
                     ReaderList.Items.Clear()
                     ReaderList.Items.AddRange(SqlClClRelations.getAllServiceByIdCard(strId))
+                    If (ReaderList.Items.Count = 0) Then
+                        startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
+                        stateCard = StateMachineCard.waitCardNoPresent
+                        MessageBox.Show("Nessun servizio associato alla card", "Errore card", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Exit Sub
+                    End If
                     ReaderList.SelectedIndex = 0
                     strId = getUserByCard(strId)
                     'carica i dati essenziali dell'utente
@@ -301,6 +307,8 @@ Public Class RefillMoney
                     startIdReadKey(HidDataProtocol.ClearTimerPresenceCard.reset)
                     MessageBox.Show("Credito aggiornato!", "Credito aggiornato", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     stateCard = StateMachineCard.activeFlash
+                ElseIf Not isCardPresent() Then
+                    stateCard = StateMachineCard.waitCardNoPresent
                 End If
             Case StateMachineCard.activeFlash
                 ' Flashing runs at 200 ms per tick. Each toggle counts once, so five toggles take
@@ -376,6 +384,9 @@ Public Class RefillMoney
                         stateCard = StateMachineCard.readDate
                     End If
 
+                ElseIf Not isCardPresent() Then
+                    TimerCheckState.Interval = 1000
+                    stateCard = StateMachineCard.waitCardNoPresent
                 End If
         End Select
     End Sub
