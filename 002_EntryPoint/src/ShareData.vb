@@ -71,7 +71,7 @@ Module ShareData
     ''' </summary>
     Friend targetUpgrade As String = "DX300D Upgrade   "
     Friend allColorsCard As System.Drawing.Color() = {Drawing.Color.AliceBlue, Drawing.Color.AntiqueWhite, Drawing.Color.Aqua,
-    Drawing.Color.Aquamarine, Drawing.Color.Azure, Drawing.Color.Beige, Drawing.Color.Bisque, Drawing.Color.Beige,
+    Drawing.Color.Aquamarine, Drawing.Color.Azure, Drawing.Color.Beige, Drawing.Color.Bisque, Drawing.Color.BlueViolet,
     Drawing.Color.SeaGreen, Drawing.Color.BlanchedAlmond, Drawing.Color.Coral, Drawing.Color.CornflowerBlue,
     Drawing.Color.Cornsilk, Drawing.Color.Crimson, Drawing.Color.Cyan, Drawing.Color.DarkBlue, Drawing.Color.DarkCyan,
     Drawing.Color.DarkGoldenrod, Drawing.Color.DarkGray, Drawing.Color.DarkGreen, Drawing.Color.DarkKhaki,
@@ -213,17 +213,22 @@ Module ShareData
         ' search EnumProduct
         Dim counter As UInteger = 0
         Dim key As Microsoft.Win32.RegistryKey
-        key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Installer").OpenSubKey("Products")
+        Dim keyInstaller As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Installer")
+        key = keyInstaller.OpenSubKey("Products")
+        keyInstaller.Close()
         Dim arrayAllInstall() As String = key.GetSubKeyNames
         While counter < arrayAllInstall.Length
             Dim keyProd As Microsoft.Win32.RegistryKey = key.OpenSubKey(arrayAllInstall(counter))
             Dim valueName As String = keyProd.GetValue("ProductName")
+            keyProd.Close()
             ' Both substrings must appear, and Contains is case-sensitive.
-            If valueName.Contains("Microsoft Visual C++") And valueName.Contains("Redistributable") Then
+            If valueName IsNot Nothing AndAlso valueName.Contains("Microsoft Visual C++") AndAlso valueName.Contains("Redistributable") Then
+                key.Close()
                 Return True
             End If
             counter += 1
         End While
+        key.Close()
         Return False
     End Function
 
