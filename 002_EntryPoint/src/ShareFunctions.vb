@@ -9,7 +9,7 @@ Module ShareFunctions
         Using mstream As New MemoryStream()
             image.Save(mstream, Imaging.ImageFormat.Jpeg)
 
-            byteImage = mstream.GetBuffer()
+            byteImage = mstream.ToArray()
             Return byteImage
         End Using
     End Function
