@@ -131,7 +131,7 @@ Module ShareSql
         sqlCmd = sqlCmd & "WHERE (ClassList.Id = '" & sqlValue(idCL) & "')"
 
         Dim dsData = ShareData.dbGestione._userDB.executeQuery(sqlCmd, "ww")
-        If dsData.Tables(0) Is Nothing Then
+        If dsData Is Nothing OrElse dsData.Tables(0) Is Nothing Then
             Return Nothing
         End If
 
@@ -213,7 +213,7 @@ Module ShareSql
         Dim sqlCmd As String = String.Format("SELECT ServiceList.Id FROM ServiceList INNER JOIN ServiceClassRelations ON ServiceList.Id = ServiceClassRelations.IdService WHERE(IdClass = {0})", idCalendar)
         Dim dsData As DataSet = ShareData.dbGestione._userDB.executeQuery(sqlCmd, "table")
 
-        If Not dsData.Tables(0) Is Nothing Then
+        If Not dsData Is Nothing AndAlso Not dsData.Tables(0) Is Nothing Then
             If Not dsData.Tables(0).Rows.Count = 0 Then
                 ' Returns the id of the first service linked to the class. The query has no order,
                 ' so with several services the one returned is not fixed.
@@ -348,7 +348,7 @@ Module ShareSql
         Dim sqlCmd As String = "select nservice, description from ReaderList where Id= " & idDev & ";"
         Dim dsData = ShareData.dbGestione._userDB.executeQuery(sqlCmd, "table")
 
-        If Not dsData.Tables(0) Is Nothing Then
+        If Not dsData Is Nothing AndAlso Not dsData.Tables(0) Is Nothing Then
             If dsData.Tables(0).Rows.Count > 0 Then
                 If TypeOf dsData.Tables(0).Rows(0)(0) Is String Then
                     ' The text is "nservice - description". Nothing is returned when nservice is
@@ -547,9 +547,9 @@ Module ShareSql
     End Function
 
     Public Function isEmptyDataClass(ByRef idClass As String) As DataTable
-        ' Users are linked here through UserList.CF rather than UserList.Id. = ANY keeps cards
+        ' Users are linked here through UserList.Id. = ANY keeps cards
         ' whose ClassId equals idClass.
-        Dim sqlCmd As String = String.Format("SELECT UserList.Name, UserList.Surname FROM CardList INNER JOIN UserCardRelations ON CardList.Id = UserCardRelations.IdCL INNER JOIN UserList ON UserCardRelations.IdUL = UserList.CF WHERE(CardList.Id = ANY (SELECT Id FROM CardList WHERE(ClassId = '{0}')))", sqlValue(idClass))
+        Dim sqlCmd As String = String.Format("SELECT UserList.Name, UserList.Surname FROM CardList INNER JOIN UserCardRelations ON CardList.Id = UserCardRelations.IdCL INNER JOIN UserList ON UserCardRelations.IdUL = UserList.Id WHERE(CardList.Id = ANY (SELECT Id FROM CardList WHERE(ClassId = '{0}')))", sqlValue(idClass))
         Dim dsData As DataSet = ShareData.dbGestione._userDB.executeQuery(sqlCmd, "tb")
 
         If dsData Is Nothing Then
