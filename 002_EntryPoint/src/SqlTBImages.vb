@@ -77,17 +77,20 @@ Module SqlTBImages
         s = String.Format("Select * From Images Where IdUser = '{0}'", Replace(idUser, "'", "''"))
         c = New SqlCeCommand(s)
         r = ShareData.dbGestione._userDB.executeReader(c)
+        Try
+            If r.Read() Then
+                Dim img() As Byte = DirectCast(r("Image"), Byte())
+                ' The stream is left open because Image.FromStream needs it to stay open for as
+                ' long as the image is used.
+                Dim ms As New MemoryStream(img)
 
-        If r.Read() Then
-            Dim img() As Byte = DirectCast(r("Image"), Byte())
-            ' The stream is left open because Image.FromStream needs it to stay open for as long
-            ' as the image is used.
-            Dim ms As New MemoryStream(img)
-
-            Return Image.FromStream(ms)
-        Else
-            Return Nothing
-        End If
+                Return Image.FromStream(ms)
+            Else
+                Return Nothing
+            End If
+        Finally
+            r.Close()
+        End Try
 
     End Function
     Public Function removeImage(ByVal id As String) As ManagementDbFile.DbSdf.ExecuteNonQueryMessage

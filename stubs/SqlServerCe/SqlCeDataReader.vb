@@ -47,6 +47,12 @@ Namespace System.Data.SqlServerCe
             Return index < rows.Count
         End Function
 
+        ''' <summary>
+        ''' Le righe sono gia' state lette tutte dal costruttore: non resta nulla da chiudere.
+        ''' </summary>
+        Public Sub Close()
+        End Sub
+
         Default Public ReadOnly Property Item(ByVal name As String) As Object
             Get
                 Dim i As Integer = names.FindIndex(Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase))
