@@ -77,6 +77,7 @@ Module SqlTBReaderList
 
         Dim mysql As String = "select [Id] from ReaderList ORDER BY [Id];"
         Dim ds As DataSet = DbGestione._userDB.executeQuery(mysql, "sql")
+        If ds Is Nothing Then Return &HFFFF
         Dim tb As DataTable = ds.Tables(0)
         If tb IsNot Nothing And tb.Rows.Count.Equals(0) = False Then
             For result = 0 To tb.Rows.Count - 1
