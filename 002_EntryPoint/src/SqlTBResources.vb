@@ -74,6 +74,7 @@ Public Module SqlTBResources
         type = "2"
         addData_DeviceResources(id, keys, type, defValues)
 
+        Return True
     End Function
 
     'raddoppia gli apici per l'uso in una stringa sql
