@@ -96,6 +96,19 @@ Public Class ReportDataTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub LongReportIsReadBackInTheOrderOfItsChunks()
+        ' twelve chunks: chunk 10 comes after chunk 9, not after chunk 1
+        Dim longSql As String = usersSql.Replace(" order by", String.Concat(Enumerable.Repeat(" and UserList.Id <> 'u9'", 40)) & " order by")
+        storeReport(openReports(), "Lunga", longSql)
+        finish()
+
+        main = start()
+        Dim adv As Reports.AdvReport = showTab(openReports(), "Lunga")
+        Assert.Equal({"Bianchi", "Rossi"}, gridNames(adv))
+        Assert.Empty(messages)
+    End Sub
+
+    <Fact>
     Public Sub ReportWithWrongSqlGetsTheMessageAndCanBeRemoved()
         Dim reports As Program.ReportData = openReports()
         storeReport(reports, "Errato", "select Nome from Nessuna")

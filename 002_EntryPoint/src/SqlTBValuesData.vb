@@ -155,14 +155,15 @@ Module SqlTBValuesData
             Next
             row(idColValueData) = queryString
         Next
+        Return True
     End Function
     ''' <summary>
-    ''' Returns only the chunk rows of one IdCom, with ValueData as column 0, in the order produced
-    ''' by "order by Id".
+    ''' Returns only the chunk rows of one IdCom, with ValueData as column 0, in numeric order of
+    ''' Id.
     ''' </summary>
     Private Function suppAutoGenerate(ByRef idCom As String) As DataTable
         ' Single quotes are doubled so the id stays inside the SQL string literal.
-        Dim strQuery As String = String.Format("select {0} FROM {1} WHERE ({2} = '{3}' and {4} = '{5}') order by {6};", Table_ValuesData.ValueData, Table_ValuesData.tableName, Table_ValuesData.IdCom, Replace(idCom, "'", "''"), Table_ValuesData.KeyData, AUTO_GENERATE, Table_ValuesData.Id)
+        Dim strQuery As String = String.Format("select {0} FROM {1} WHERE ({2} = '{3}' and {4} = '{5}') order by CAST({6} AS int);", Table_ValuesData.ValueData, Table_ValuesData.tableName, Table_ValuesData.IdCom, Replace(idCom, "'", "''"), Table_ValuesData.KeyData, AUTO_GENERATE, Table_ValuesData.Id)
         Dim ds As DataSet = ShareData.dbGestione._userDB.executeQuery(strQuery, "my")
         If ds.Tables(0) IsNot Nothing Then
             Return ds.Tables(0)
