@@ -32,10 +32,12 @@ Public Class TaskDoneForm
     End Sub
 
     Private Sub TaskDoneForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is cancelled and the form only hidden, so one instance can be shown again; the
-        ' timer's Close ends up here.
-        e.Cancel = True
-        Me.Visible = False
+        ' Closing by the user or the timer is cancelled and the form only hidden, so one instance
+        ' can be shown again; the timer's Close ends up here.
+        If e.CloseReason = CloseReason.UserClosing OrElse e.CloseReason = CloseReason.None Then
+            e.Cancel = True
+            Me.Visible = False
+        End If
     End Sub
 
     Private Sub TaskDoneForm_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
