@@ -58,9 +58,9 @@ Public Class ViewLog
         '####### Carica i dati 
         For Each row As DataRow In lTableDataLog.Rows
 
-            ' LDate holds an OLE Automation date as text. The dot becomes a comma because CDbl
-            ' parses with the current culture. The fraction is the time of day, so 0.5 is noon.
-            Dim lDateTime As DateTime = DateTime.FromOADate(CDbl(CType(row.Item("LDate"), String).Replace(".", ",")))
+            ' LDate holds an OLE Automation date as text. It is parsed with the invariant culture,
+            ' so a comma becomes a dot. The fraction is the time of day, so 0.5 is noon.
+            Dim lDateTime As DateTime = DateTime.FromOADate(Double.Parse(CType(row.Item("LDate"), String).Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
 
             lRowPrintTable(0) = lDateTime.ToString 'lo converte 
             lRowPrintTable(1) = CType(row.Item("CN"), String)
@@ -99,10 +99,12 @@ Public Class ViewLog
 
 #Region "Evento finestra"
     Private Sub ViewLog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is cancelled and the form only hidden, so the same instance is shown again and
-        ' reloads its data.
-        e.Cancel = True
-        MyClass.Visible = False
+        ' When the user closes it, closing is cancelled and the form only hidden, so the same
+        ' instance is shown again and reloads its data.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            MyClass.Visible = False
+        End If
     End Sub
 
     Private Sub ViewLog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
