@@ -20,8 +20,8 @@ Public Class WaitForm
             Me.ClientSize = New System.Drawing.Size(370, 122)
             ProgBar.Visible = progWaitSt
         Else
-            ' Height 100 cuts off the bar's area, which starts at y 87.
-            Me.ClientSize = New System.Drawing.Size(370, 100)
+            ' Height 87 cuts off the bar's area, which starts at y 87.
+            Me.ClientSize = New System.Drawing.Size(370, 87)
             ProgBar.Visible = progWaitSt
         End If
     End Sub
