@@ -295,14 +295,18 @@ Public Class Wizard
         If ToolMainTab.SelectedIndex = e.Index Then ' tab attivo
             currentBrush = New SolidBrush(Color.BurlyWood)
             g.FillEllipse(currentBrush, e.Bounds)
+            currentBrush.Dispose()
             currentBrush = New SolidBrush(Color.Black)
             g.DrawString(txt, ToolMainTab.Font, currentBrush, drawRecF, style)
         Else
             currentBrush = New SolidBrush(Color.Wheat)
             g.FillRectangle(currentBrush, e.Bounds)
+            currentBrush.Dispose()
             currentBrush = New SolidBrush(Color.Black)
             g.DrawString(txt, ToolMainTab.Font, currentBrush, drawRecF, style)
         End If
+        currentBrush.Dispose()
+        style.Dispose()
 
     End Sub
 
@@ -421,7 +425,7 @@ Public Class Wizard
             Return
         Else
             rowCopy = AllCalendar.CurrentRow
-            cell = rowCopy.Cells(0).Style
+            cell = rowCopy.DefaultCellStyle.Clone()
             ' verifica presenza elemento nella tabella
             If checkService(rowCopy.Cells(0).Value, SelectCalendar) Then
                 MessageBox.Show("Servizio gia' utilizzato. Aiutati tramite i colori utilizzati per l'identificazione dei servizi", "Errore di associazione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
