@@ -13,7 +13,9 @@ Public Class Postman
     Public Event PutIntoMailbox(ByRef message As Envelope)
 
     Public Sub loadEnvelope(ByRef message As Envelope)
-        Me.messages.Add(message)
+        SyncLock Me
+            Me.messages.Add(message)
+        End SyncLock
     End Sub
 
     ''' <summary>
