@@ -274,6 +274,7 @@ Public Class AdvReport
 
     Private Sub SelColumn_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SelColumn.DragDrop
         Dim index As Point = CType(e.Data.GetData(GetType(Point)), Point)
+        If index.X < 0 Then Return
         selObj = New ObjectBox(0, table.Columns(index.X).ColumnName, table.Columns(index.X).DataType.FullName)
         SelColumn.Text = table.Columns(index.X).ColumnName
     End Sub
@@ -288,7 +289,7 @@ Public Class AdvReport
         If selObj.selectData.Contains("String") Then str1 = String.Format("'{0}'", str1)
         ' Index 0 marks a start bound and index 1 a stop bound. If an entry already Equals this
         ' one, its expression is replaced instead of a second entry being added.
-        Dim FilterObj As New ObjectBox(0, SelColumn.Text, SelColumn.Text & " >= " & str1)
+        Dim FilterObj As New ObjectBox(0, SelColumn.Text, "[" & SelColumn.Text & "]" & " >= " & str1)
         For Each obj As ObjectBox In listSelect
             If obj.Equals(FilterObj) Then
                 obj.selectData = FilterObj.selectData
@@ -304,7 +305,7 @@ Public Class AdvReport
         If selObj Is Nothing Then Return
         Dim str1 As String = DateTimeStop.Value.ToOADate.ToString.Replace(",", ".")
         If selObj.selectData.Contains("String") Then str1 = String.Format("'{0}'", str1)
-        Dim FilterObj As New ObjectBox(1, SelColumn.Text, SelColumn.Text & " <= " & str1)
+        Dim FilterObj As New ObjectBox(1, SelColumn.Text, "[" & SelColumn.Text & "]" & " <= " & str1)
         For Each obj As ObjectBox In listSelect
             If obj.Equals(FilterObj) Then
                 obj.selectData = FilterObj.selectData
@@ -343,11 +344,16 @@ Public Class AdvReport
                 fil = String.Format("'*{0}*'", fil.Replace("'", "''"))
             Else : Return
             End If
-            FilterObj.selectData = SelColumn.Text & op.selectData & fil
+            FilterObj.selectData = "[" & SelColumn.Text & "]" & op.selectData & fil
         Else
             If selObj.selectData.Contains("String") Then fil = String.Format("'{0}'", fil.Replace("'", "''"))
-            FilterObj.selectData = SelColumn.Text & op.selectData & fil
+            FilterObj.selectData = "[" & SelColumn.Text & "]" & op.selectData & fil
         End If
+        Try
+            table.Select(FilterObj.selectData)
+        Catch ex As Exception
+            Return
+        End Try
 
 
         For Each obj As ObjectBox In listSelect
