@@ -47,6 +47,7 @@ Public Class LReportLData
             ' This parse only validates the input. PrintPage parses the same text again and relies
             ' on this check having passed.
             Dim x As Integer = Integer.Parse(NumForPage.Text)
+            If x < 1 Then Throw New FormatException()
         Catch ex
             NumForPage.Text = "Non Valido"
             Exit Sub
@@ -67,6 +68,7 @@ Public Class LReportLData
         i = 0
         Try
             Dim x As Integer = Integer.Parse(NumForPage.Text)
+            If x < 1 Then Throw New FormatException()
         Catch ex
             NumForPage.Text = "Non Valido"
             Exit Sub
@@ -87,6 +89,11 @@ Public Class LReportLData
             PrintDoc.DefaultPageSettings = PageSetup.PageSettings
 
         End If
+    End Sub
+
+    ' ogni lavoro di stampa riparte dal primo report
+    Private Sub PrintDoc_BeginPrint(ByVal sender As System.Object, ByVal e As PrintEventArgs) Handles PrintDoc.BeginPrint
+        i = 0
     End Sub
 
     ' passo le informazione da mettere nel file di stampa
@@ -134,7 +141,7 @@ Public Class LReportLData
                 Dim totInRep As Integer = 0
                 For Each riga As DataRow In rows.Rows
                     e.Graphics.DrawString(s:=riga(0), font:=fntTable, brush:=Brushes.Black, x:=CenterXMisuraUno + 20, y:=ySpace)
-                    x1 = CenterXMisuraDue - e.Graphics.MeasureString(text:=riga(1), font:=fntTable).Width
+                    x1 = CenterXMisuraDue - e.Graphics.MeasureString(text:=riga(col), font:=fntTable).Width
                     e.Graphics.DrawString(s:=riga(col), font:=fntTable, brush:=Brushes.Black, x:=x1, y:=ySpace)
                     totInRep = totInRep + Integer.Parse(riga(col))
                     ySpace = ySpace + (fntTable.GetHeight() + 4)
@@ -150,14 +157,19 @@ Public Class LReportLData
         Next
         ' tutti da stampare
         e.HasMorePages = (listReports.Count > i)
+        fnt.Dispose()
+        fntTable.Dispose()
     End Sub
 
     'Sub che mostra il documento nel picture quando
     Private Sub previewData()
         ' The bitmap is rebuilt at the picture box's current size each time the form is shown.
+        If graph IsNot Nothing Then graph.Dispose()
+        Dim oldBitmap As Bitmap = drawbitmap
         drawbitmap = New Bitmap(Me.ReportSumm.Width, Me.ReportSumm.Height)
         graph = Graphics.FromImage(drawbitmap)
         Me.ReportSumm.Image = drawbitmap
+        If oldBitmap IsNot Nothing Then oldBitmap.Dispose()
         graph.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         Dim fnt As New Font("Arial Black", 18)
         Dim fntTable As New Font("Arial", 16, FontStyle.Bold)
@@ -181,7 +193,7 @@ Public Class LReportLData
         Dim totInRep As Integer = 0
         For Each riga As DataRow In rows.Rows
             graph.DrawString(s:=riga(0), font:=fntTable, brush:=Brushes.Black, x:=CenterXMisuraUno + 20, y:=ySpace)
-            x1 = (CenterXMisuraDue - graph.MeasureString(text:=riga(1), font:=fntTable).Width)
+            x1 = (CenterXMisuraDue - graph.MeasureString(text:=riga(col), font:=fntTable).Width)
             graph.DrawString(s:=riga(col), font:=fntTable, brush:=Brushes.Black, x:=x1, y:=ySpace)
             totInRep = totInRep + Integer.Parse(riga(col))
             ySpace = (ySpace + (fntTable.GetHeight() + 4))
