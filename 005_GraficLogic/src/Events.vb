@@ -36,8 +36,8 @@ Public Class Events
         Dim rowsP() As DataRow = listEvents.Select(sel)
         If rowsP.Length = 0 Then
             Dim rw As DataRow = listEvents.NewRow
-            rw(0) = CStr(manEv)
-            rw(1) = CStr(endis)
+            rw(0) = manEv
+            rw(1) = endis
             rw(2) = handler
             listEvents.Rows.Add(rw)
         End If
