@@ -74,11 +74,15 @@ Public Class WorksCategory
         For Each row As DataRow In categoryTable.Rows
             Dim obj As ObjBox = row(nameCol)
             Console.Write($"|{obj.Category}|")
-            ' The loop starts at 1 because column 0 is the name column. It assumes every state
-            ' cell holds a Properties.
+            ' The loop starts at 1 because column 0 is the name column. A state cell that was
+            ' never set is printed empty.
             For i = 1 To categoryTable.Columns.Count - 1
-                Dim v As Properties = row(i)
-                Console.Write($"|{v.tagObject}|")
+                If IsDBNull(row(i)) Then
+                    Console.Write("||")
+                Else
+                    Dim v As Properties = row(i)
+                    Console.Write($"|{v.tagObject}|")
+                End If
             Next
             Console.WriteLine()
         Next
