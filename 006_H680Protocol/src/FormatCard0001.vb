@@ -234,7 +234,7 @@ Public Class FormatCard0001
             Return Nothing
         End If
         Dim sursName(15) As Char
-        Array.Copy(sector1, 17, sursName, 0, 16)
+        Array.Copy(sector1, 16, sursName, 0, 16)
         Return New String(sursName).Trim
     End Function
     ''' <summary>
