@@ -31,6 +31,7 @@ Public Class DbMdb
         ' dbFile is set only by createNewDB or pathDbFile_; before either, Open fails and
         ' dbNotOpen is returned.
         Dim data As String = Me.dataDBString & dbFile & ";"
+        closeConnectionDB()
         connDB = New OleDbConnection(data)
         Try
             connDB.Open()
@@ -79,9 +80,9 @@ Public Class DbMdb
 
         Try
             ' Needs connDB already open; any error returns 0, success returns 1.
-            Dim cmdSql As New OleDbCommand(sql, connDB)
-            cmdSql.ExecuteNonQuery()
-            cmdSql.Dispose()
+            Using cmdSql As New OleDbCommand(sql, connDB)
+                cmdSql.ExecuteNonQuery()
+            End Using
             Return 1
         Catch ex As Exception
             Return 0
@@ -97,12 +98,13 @@ Public Class DbMdb
         Try
             Dim catalog As ADOX.Catalog = CreateObject("ADOX.Catalog")
             catalog.Create(dataDBString & data)
+            catalog.ActiveConnection.Close()
             catalog = Nothing
             ' The path is kept only after the file was created.
             Me.dbFile = data
             Return fileCreated
         Catch ex As Exception
-            Return 0
+            Return fileNotCreated
         End Try
 
     End Function
