@@ -310,9 +310,9 @@ Public Class DbSdf
             If Not connDB Is Nothing Then
                 If connDB.State = ConnectionState.Open Then
                     connDB.Close()
-                    connDB.Dispose()
-                    connDB = Nothing
                 End If
+                connDB.Dispose()
+                connDB = Nothing
             End If
             connDB = New SqlCeConnection(dataDBString)
             connDB.Open()
@@ -364,7 +364,7 @@ Public Class DbSdf
             End If
         Catch exp As System.Exception
             exceptionError = exp
-            RaiseEvent eventCloseConnectionDB(CloseConnectionDbMessage.closedAlready, New DbMessage(DbMessage.message.closeError, exp.Message))
+            RaiseEvent eventCloseConnectionDB(CloseConnectionDbMessage.closeError, New DbMessage(DbMessage.message.closeError, exp.Message))
             Return CloseConnectionDbMessage.closeError
         End Try
     End Function
@@ -443,7 +443,7 @@ Public Class DbSdf
         Dim myCommand As DataTable = Me.getInfoTable(NameTable, nameTable1)
         If myCommand Is Nothing Then Return Nothing
 
-        Dim row2() = myCommand.Select("COLUMN_NAME = '" & NameColumn & "'")
+        Dim row2() = myCommand.Select("COLUMN_NAME = '" & Replace(NameColumn, "'", "''") & "'")
         ' The joins give one row per key constraint a column belongs to, so a column in both a
         ' primary and a foreign key matches more than once. Only the first matching row is read.
         If row2.Count = 0 Then
@@ -453,6 +453,7 @@ Public Class DbSdf
             ' match the alias order in getInfoTable. So ORDINAL_NAME (2) reads the
             ' ORDINAL_POSITION column and CONSTRAINT_TYPE (7) reads the last one. Reordering
             ' either list changes what every caller gets back.
+            If IsDBNull(row2(0)(parameter)) Then Return Nothing
             Return row2(0)(parameter)
         End If
 
@@ -707,6 +708,7 @@ Public Class DbSdf
                 ' The exception is stored after the event is raised, so a handler that reads
                 ' _getErrorMessage during the event still sees the previous error.
                 exceptionError = exp
+                command.Dispose()
                 Return ExecuteNonQueryMessage.executeNonQueryError
             End Try
         Else
@@ -840,6 +842,7 @@ Public Class DbSdf
                 command.ExecuteNonQuery()
             Catch exp As System.Exception
                 result = False
+                command.Dispose()
                 Dim messages As String
                 messages = exp.Message & vbCrLf & "Sql script:" & sqlstring
                 ' The stored error carries the failing script after the engine message, while the
@@ -852,6 +855,7 @@ Public Class DbSdf
                 Return CreateTablesMessage.createTablesErrorSql
             End Try
         Next
+        command.Dispose()
         If result Then
             Try
                 RaiseEvent eventCreateTables(CreateTablesMessage.createTablesOk, New DbMessage(DbMessage.message.createTablesOk))
