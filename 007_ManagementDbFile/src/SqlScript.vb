@@ -200,6 +200,10 @@ skip:
                 End If
                 index += 1
             Loop
+            If Not stampaKey Then
+                sql = ""
+                Return SqlUpdateScriptMessage.TableDataNotValid
+            End If
             index = 0
             stopIndex = keyIndex.Length
             ' The where clause uses the stored key value, not the new one. For example, key id
@@ -246,14 +250,14 @@ skip:
         Dim control As Boolean = False
         Do While index < stopIndex
             If Not IsDBNull(table.Rows(index)(dataValue)) Then
-                Dim stemC As String = CStr(setSqlData(table.Rows(index)(dataType), table.Rows(index)(dataValue)))
+                Dim stemC As String = CStr(setSqlData(CStr(table.Rows(index)(dataType)), CStr(table.Rows(index)(dataValue))))
                 stem(CInt(indexS)) = stemC
                 indexS += CUInt(1)
                 ' A row with a value but no column name gives back its slot, so the next value
                 ' overwrites it and the two lists stay the same length.
                 If IsDBNull(table.Rows(index)(columnName)) Then
-                    stem(CInt(indexS)) = ""
                     indexS -= CUInt(1)
+                    stem(CInt(indexS)) = ""
                 Else
                     If control Then
                         sql &= ", "
@@ -332,6 +336,7 @@ noKeyError:
             If keyPresent Then
                 GoTo noKeyError
             Else
+                sql = ""
                 Return SqlDeleteScriptMessage.TableDataNotValid
             End If
         Else
