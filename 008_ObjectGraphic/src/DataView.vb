@@ -255,7 +255,7 @@ Public Class DataView
         For i = 0 To Me.Rows.Count - 1
             ' The cell value is compared as an object with a String, so only cells holding an
             ' equal String match. Numbers never match here.
-            If Me.Rows(i).Cells(col).Value.Equals(id) Then
+            If Me.Rows(i).Cells(col).Value IsNot Nothing AndAlso Me.Rows(i).Cells(col).Value.Equals(id) Then
                 ' Scrolls so the match is the top visible row.
                 Me.FirstDisplayedScrollingRowIndex = i
                 Dim x As Integer
@@ -297,7 +297,7 @@ Public Class DataView
 
             ' Compares the text form of the value, case-sensitive, so non-string values can match
             ' by their printed form.
-            If row.Cells(columnCheck).Value.ToString().Equals(columnValue) Then
+            If row.Cells(columnCheck).Value IsNot Nothing AndAlso row.Cells(columnCheck).Value.ToString().Equals(columnValue) Then
                 res.Add(row)
             End If
 
