@@ -42,14 +42,14 @@ Public Class FasciaOrariaOnlyReadSelect
                 ch.Checked = dayWeek(count)
                 count += 1
             Next
-            '-----------------------------------------caricamento Orari--------------------------------
-            count = 0
-            If time.Length = Times.Length Then
-                For Each tx As Label In time
-                    tx.Text = Times(count)
-                    count += 1
-                Next
-            End If
+        End If
+        '-----------------------------------------caricamento Orari--------------------------------
+        count = 0
+        If time.Length = Times.Length Then
+            For Each tx As Label In time
+                tx.Text = Times(count)
+                count += 1
+            Next
         End If
     End Sub
     Private Sub loadToolTips()
