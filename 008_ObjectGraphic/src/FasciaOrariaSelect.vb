@@ -14,7 +14,7 @@ Public Class FasciaOrariaSelect
         Dim tab_m As String() = loadMinute() 'sistema il tab_m
 
         ' Array order fixes which _week flag, _time value and tooltip goes to each control. These
-        ' arrays exist only after Load.
+        ' arrays are also built on first use if a property is set before Load.
         week = {d1, d2, d3, d4, d5, d6, d7}
         time = {startH, startM, endH, endM}
 
@@ -73,10 +73,16 @@ Public Class FasciaOrariaSelect
         Next
     End Sub
 
+    Private Sub ensureArrays()
+        If week Is Nothing Then week = {d1, d2, d3, d4, d5, d6, d7}
+        If time Is Nothing Then time = {startH, startM, endH, endM}
+    End Sub
+
     Private Sub loadConfigDataTimeIntoObjects(ByVal pos As Integer)
         Dim lW As Boolean() = configDataTimes(pos)._week
         Dim lHM As String() = configDataTimes(pos)._time
         Dim cnt As Integer = 0
+        ensureArrays()
 
         ' If the stored lengths differ from 7 flags or 4 times, that group keeps its previous
         ' values.
@@ -130,6 +136,7 @@ Public Class FasciaOrariaSelect
         End If
 
         If (Not toolTips Is Nothing) Then
+            ensureArrays()
             ToolTipData.RemoveAll()
             For Each w As CheckBox In week
                 ToolTipData.SetToolTip(w, toolTips(cout))
@@ -192,6 +199,7 @@ Public Class FasciaOrariaSelect
             VScrollBar.Value = 0
             ' Each item's index must match its index in configDataTimes, because the combo's
             ' SelectedIndex is used directly as the array position.
+            ComboBoxListDataTime.Items.Clear()
             ComboBoxListDataTime.Items.AddRange(configDataTimes)
             ComboBoxListDataTime.SelectedIndex = 0
             loadConfigDataTimeIntoObjects(0)
