@@ -707,7 +707,7 @@ Public Class ManagementDataGridView
                 End Try
                 If eveShowMessage Then
                     Dim message As Object = "Operazione di rimozione conclusa con successo."
-                    MessageBox.Show(message, "Remove ok", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(message, "Remove ok", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
             Me.addEventHandler(stateEvent)
@@ -773,7 +773,7 @@ Public Class ManagementDataGridView
         For Each row As DataGridViewRow In Me.DataGridViewObject.Rows
             ' Compares the cell's ToString with case-sensitive ordinal equality, so the number 5
             ' matches "5". Rows hidden by removeRow are included.
-            If row.Cells(columnCheck).Value.ToString.Equals(columnValue) Then
+            If row.Cells(columnCheck).Value IsNot Nothing AndAlso row.Cells(columnCheck).Value.ToString.Equals(columnValue) Then
                 generateArray.Add(row)
             End If
         Next
@@ -1345,7 +1345,7 @@ Public Class ManagementDataGridView
     ''' <remarks></remarks>
     Private Function extractPositionPrimaryKeys() As Boolean()
         'genero la lista delle chiavi primarie
-        Dim enumPosArray As Integer = Me.dataTablesInfo.Length
+        Dim enumPosArray As Integer = If(Me.dataTablesInfo Is Nothing, 0, Me.dataTablesInfo.Length)
         Dim posArray As Integer = 0
         Dim listPk As New List(Of String)
         Dim rdim As Integer
@@ -1444,8 +1444,8 @@ Public Class ManagementDataGridView
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function formatSqlNumber(ByVal value As Object) As Object
-        ' Nothing and DBNull come back unchanged, not as the text NULL.
-        If value Is Nothing OrElse IsDBNull(value) Then Return value
+        ' Nothing and DBNull come back as the text NULL.
+        If value Is Nothing OrElse IsDBNull(value) Then Return "NULL"
         Dim text As String
         If TypeOf value Is IFormattable Then
             ' The invariant culture keeps a dot as the decimal separator whatever the thread
@@ -1766,8 +1766,8 @@ Public Class ManagementDataGridView
     End Function
 
     Public Sub dataGridViewTextBoxColumnHeaderText(ByRef value As String())
-        Me.removeEventHandler(Me.stateEvent)
         If value Is Nothing Then Exit Sub
+        Me.removeEventHandler(EventAutoManagementSetup.Disable)
         ' value needs one entry per text column created so far, in creation order. These positions
         ' are independent of grid positions.
         If value.Length = Me.columsDataGridViewTextBoxColumn.Length Then
@@ -1884,7 +1884,8 @@ Public Class ManagementDataGridView
     End Function
 
     Public Sub dataGridViewComboBoxColumnHeaderText(ByRef value As String())
-        Me.removeEventHandler(Me.stateEvent)
+        If Me.columsDataGridViewComboBoxColumn Is Nothing Then Exit Sub
+        Me.removeEventHandler(EventAutoManagementSetup.Disable)
         If value.Length = Me.columsDataGridViewComboBoxColumn.Length Then
             Dim indexColumn As Integer = 0
             Try
@@ -1911,7 +1912,7 @@ Public Class ManagementDataGridView
         For i As Integer = 0 To Me.DataGridViewObject.Rows.Count - 1
             ' Object.Equals with a String id matches only cells that hold a String, so a numeric
             ' cell never matches.
-            If Me.DataGridViewObject.Rows(i).Cells(col).Value.Equals(id) Then
+            If Me.DataGridViewObject.Rows(i).Cells(col).Value IsNot Nothing AndAlso Me.DataGridViewObject.Rows(i).Cells(col).Value.Equals(id) Then
                 Me.DataGridViewObject.FirstDisplayedScrollingRowIndex = i
                 For j As Integer = 0 To Me.DataGridViewObject.Rows(i).Cells.Count - 1
                     ' Cell.Visible is False for the hidden state column, so it is skipped. The
@@ -2064,7 +2065,7 @@ Public Class ManagementDataGridView
                     listCells.Add(cellCehck)
                 End If
             Else
-                If cellCehck.Value.Equals(value) Then
+                If cellCehck.Value IsNot Nothing AndAlso cellCehck.Value.Equals(value) Then
                     listCells.Add(cellCehck)
                 End If
             End If
@@ -2318,7 +2319,7 @@ Public Class ManagementDataGridView
                 counterColumn = 0
                 Dim counterFromVColumn As Integer = Me.virtualColumnsName.Length
                 While counterColumn < endColumn
-                    newRow.Item(counterColumn) = row.Cells(counterFromVColumn).Value
+                    newRow.Item(counterColumn) = If(row.Cells(counterFromVColumn).Value, DBNull.Value)
                     counterFromVColumn += 1
                     counterColumn += 1
                 End While
