@@ -4,7 +4,7 @@ Imports Xunit
 Imports Program = EntryPoint
 
 ''' <summary>
-''' The report screens (issue 10) from the program's start on a working database with users:
+''' The report screens from the program's start on a working database with users:
 ''' ReportData with its AdvReport tabs and ReportTable.
 ''' </summary>
 Public Class ReportDataTests : Inherits ProgramStart
