@@ -764,8 +764,9 @@ Partial Public Class OnlySetup
 
 #Region "Caricamento dei tab"
     ''' <summary>
-    ''' Prepara ogni tab: la logica degli oggetti (OnlySetup.2-.5 e servizi), le colonne delle
-    ''' griglie e la posta. I dati di ogni tab si caricano quando il tab viene mostrato.
+    ''' Prepara ogni tab: la logica degli oggetti (OnlySetup.RangeTimeLogic, .CalendarLogic,
+    ''' .ReaderLogic, .MessageTextLogic e servizi), le colonne delle griglie e la posta. I dati di
+    ''' ogni tab si caricano quando il tab viene mostrato.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
