@@ -1,6 +1,6 @@
 /*
  * Stand-in for the native RfidSetup library (RfidMap\RfidSetup.dll) that ManDataSetup in
- * 006_H680Protocol calls. It keeps the reader's setup image with the named fields SetupCommand.vb
+ * H680Protocol calls. It keeps the reader's setup image with the named fields SetupCommand.vb
  * lists, and the reader's release table; values go in and out as hex text, two digits a byte.
  * Numbers are big-endian, as the callers send them. Reached under Mono through the dllmap in
  * H680Protocol.dll.config. The simulated reader (stubs/HidDLL) reads id_reader at offset 0 and
