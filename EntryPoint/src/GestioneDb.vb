@@ -128,8 +128,8 @@ Partial Public Class GestioneDb
         Public Const KeyData As String = "KeyData"
         Public Const TypeData As String = "TypeData"
         Public Const ValueData As String = "ValueData"
-        Public Const nameTWCIdCL As String = tableName & "." & idOC
-        Public Const nameTWCOperationType As String = tableName & "." & IdField
+        Public Const nameTWCIdOC As String = tableName & "." & idOC
+        Public Const nameTWCIdField As String = tableName & "." & IdField
         Public Const nameTWCKeyData As String = tableName & "." & KeyData
         Public Const nameTWCTypeData As String = tableName & "." & TypeData
         Public Const nameTWCValueData As String = tableName & "." & ValueData
@@ -245,7 +245,7 @@ Partial Public Class GestioneDb
         Public Const tableName As String = "ServiceReaderRelations"
         Public Const IdService As String = "IdService"
         Public Const IdReader As String = "IdReader"
-        Public Const nameTWCId As String = tableName & "." & IdService
+        Public Const nameTWCIdService As String = tableName & "." & IdService
         Public Const nameTWCIdReader As String = tableName & "." & IdReader
         Public Const nameTWAC As String = tableName & ".*"
         Public Enum ColumnsPosition As Integer
@@ -284,7 +284,7 @@ Partial Public Class GestioneDb
         ''' </summary>
         Public Const idClassList As String = "IdCL"
         Public Const idRangeTime As String = "IdRT"
-        Public Const nameTWCIdRulesList As String = tableName & "." & idClassList
+        Public Const nameTWCIdClassList As String = tableName & "." & idClassList
         Public Const nameTWCIdRangeTime As String = tableName & "." & idRangeTime
         Public Const nameTWAC As String = tableName & ".*"
         Public Enum ColumnsPosition As Integer

@@ -25,7 +25,7 @@ Module SqlTBCardList
 
         Public Const nameTWCId As String = tableName & "." & id
         Public Const nameTWCWarningMessage As String = tableName & "." & WarningMessage
-        Public Const nameTWCStopCard As String = tableName & "." & StateCard
+        Public Const nameTWCStateCard As String = tableName & "." & StateCard
         Public Const nameTWCValidStartTime As String = tableName & "." & ValidStartTime
         Public Const nameTWCValidStopTime As String = tableName & "." & ValidStopTime
         Public Const nameTWCEndDataWarning As String = tableName & "." & EndDataWarning

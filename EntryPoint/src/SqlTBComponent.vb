@@ -24,7 +24,7 @@ Module SqlTBComponent
         Public Const ValueData As String = "ValueData"
 
         Public Const nameTWCId As String = tableName & "." & Id
-        Public Const nameTWCForm As String = tableName & "." & IdForm
+        Public Const nameTWCIdForm As String = tableName & "." & IdForm
         Public Const nameTWCName As String = tableName & "." & Name
         Public Const nameTWCValueData As String = tableName & "." & ValueData
 

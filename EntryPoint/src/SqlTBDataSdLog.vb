@@ -31,8 +31,8 @@ Module SqlTBDataSdLog
         Public Const CL As String = "CL"
         Public Const YN As String = "YN"
 
-        Public Const nameTWCId As String = tableName & "." & IdSdLog
-        Public Const nameTWCTimeDate As String = tableName & "." & IdDataLog
+        Public Const nameTWCIdSdLog As String = tableName & "." & IdSdLog
+        Public Const nameTWCIdDataLog As String = tableName & "." & IdDataLog
 
         Public Const nameTWAC As String = tableName & ".*"
 

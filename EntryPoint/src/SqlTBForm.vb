@@ -22,7 +22,7 @@ Module SqlTBForm
         Public Const Id As String = "Id"
         Public Const Name As String = "Name"
 
-        Public Const nameTWCIdCL As String = tableName & "." & Id
+        Public Const nameTWCId As String = tableName & "." & Id
         Public Const nameTWCName As String = tableName & "." & Name
 
         Public Const nameTWAC As String = tableName & ".*"

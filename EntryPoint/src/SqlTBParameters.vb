@@ -23,7 +23,7 @@ Module SqlTBParameters
         Public Const type As String = "TypeData"
         Public Const value As String = "ValueData"
 
-        Public Const nameTWCIdReader As String = tableName & "." & idConfig
+        Public Const nameTWCIdConfig As String = tableName & "." & idConfig
         Public Const nameTWCType As String = tableName & "." & type
         Public Const nameTWCValue As String = tableName & "." & value
 

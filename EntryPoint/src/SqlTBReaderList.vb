@@ -15,7 +15,7 @@ Module SqlTBReaderList
         Public Const description = "description"
 
         Public Const nameTWCId = tableName & "." & Id
-        Public Const nameTWCNameService = tableName & "." & nameReader
+        Public Const nameTWCNameReader = tableName & "." & nameReader
         Public Const nameTWCDescription = tableName & "." & description
         Public Const nameTWAC = tableName & "." & "*"
 

@@ -16,8 +16,8 @@ Module SqlTBValuesData
         Public Const ValueData As String = "ValueData"
 
 
-        Public Const nameTWCIdCL As String = tableName & "." & IdCom
-        Public Const nameTWCOperationType As String = tableName & "." & Id
+        Public Const nameTWCIdCom As String = tableName & "." & IdCom
+        Public Const nameTWCId As String = tableName & "." & Id
         Public Const nameTWCKeyData As String = tableName & "." & KeyData
         Public Const nameTWCTypeData As String = tableName & "." & TypeData
         Public Const nameTWCValueData As String = tableName & "." & ValueData

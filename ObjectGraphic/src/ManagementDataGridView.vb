@@ -2057,16 +2057,16 @@ Public Class ManagementDataGridView
         Dim maxColumns As Integer = rowColumns.Length
         While indexColumns < maxColumns
 
-            Dim cellCehck As DataGridViewCell = row.Cells(rowColumns(indexColumns))
+            Dim cellCheck As DataGridViewCell = row.Cells(rowColumns(indexColumns))
             ' Nothing matches only cells whose value is Nothing. Otherwise Equals compares type
             ' and value, so 1 as Integer does not match 1 as Long.
             If value Is Nothing Then
-                If cellCehck.Value Is value Then
-                    listCells.Add(cellCehck)
+                If cellCheck.Value Is value Then
+                    listCells.Add(cellCheck)
                 End If
             Else
-                If cellCehck.Value IsNot Nothing AndAlso cellCehck.Value.Equals(value) Then
-                    listCells.Add(cellCehck)
+                If cellCheck.Value IsNot Nothing AndAlso cellCheck.Value.Equals(value) Then
+                    listCells.Add(cellCheck)
                 End If
             End If
             indexColumns += 1
