@@ -185,11 +185,7 @@ Public Class WizardOneDayRefillTests : Inherits ProgramStart
     ''' </summary>
     Private Sub addUserCard(credit As UInteger)
         addService()
-        Dim user(18) As String
-        user(0) = "U1" : user(1) = "RSSMRA80A01H501U" : user(2) = "Rossi" : user(3) = "Mario" : user(4) = "True" : user(18) = "False"
-        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBUserList.addNewUser(user))
-        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing}))
-        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewRelationUserCard("U1", cardId))
+        addUserWithCard()
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlClClRelations.addNewClClRelationCard({cardId, "1", "15", "1", "1", credit.ToString(), "0", "0", Nothing}))
         Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlClClRelations.addNewClClRelationCard({cardId, "2", "15", "1", "1", "0", "0", "0", Nothing}))
         Dim sector(47) As Byte
@@ -203,6 +199,15 @@ Public Class WizardOneDayRefillTests : Inherits ProgramStart
         Array.Copy(BitConverter.GetBytes(UInteger.Parse(cardHex, NumberStyles.HexNumber)), memory, 4)
         Array.Copy(sector, 0, memory, 2 * 48, 48)
         File.WriteAllBytes(Path.Combine(folder, "card_" & cardHex & ".bin"), memory)
+    End Sub
+
+    ''' <summary>User "U1" and the card, linked, with no service yet.</summary>
+    Private Sub addUserWithCard()
+        Dim user(18) As String
+        user(0) = "U1" : user(1) = "RSSMRA80A01H501U" : user(2) = "Rossi" : user(3) = "Mario" : user(4) = "True" : user(18) = "False"
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.SqlTBUserList.addNewUser(user))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing}))
+        Assert.Equal(ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk, Program.ShareSql.addNewRelationUserCard("U1", cardId))
     End Sub
 
     Private Function openRefill() As Program.RefillMoney
@@ -275,11 +280,7 @@ Public Class WizardOneDayRefillTests : Inherits ProgramStart
 
     <Fact>
     Public Sub ACardWithoutServicesIsNotLoaded()
-        Dim user(18) As String
-        user(0) = "U1" : user(1) = "RSSMRA80A01H501U" : user(2) = "Rossi" : user(3) = "Mario" : user(4) = "True" : user(18) = "False"
-        Program.SqlTBUserList.addNewUser(user)
-        Program.ShareSql.addNewCard({cardId, "0", Nothing, Nothing, Nothing, Nothing})
-        Program.ShareSql.addNewRelationUserCard("U1", cardId)
+        addUserWithCard()
         main.MenuRefillMoney.PerformClick()
         Dim refill As Program.RefillMoney = Program.ShareForms.RefillMoney(False)
         present(cardHex)

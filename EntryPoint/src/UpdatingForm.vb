@@ -18,7 +18,7 @@ Public Class UpdatingForm
     Private Sub UpdatingForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Cancelling and hiding keeps the form alive, so it can be shown again for the next
         ' update.
-        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Me.Visible = False
         End If

@@ -289,7 +289,7 @@ Public Class AdvReport
         If selObj.selectData.Contains("String") Then str1 = String.Format("'{0}'", str1)
         ' Index 0 marks a start bound and index 1 a stop bound. If an entry already Equals this
         ' one, its expression is replaced instead of a second entry being added.
-        Dim FilterObj As New ObjectBox(0, SelColumn.Text, "[" & SelColumn.Text & "]" & " >= " & str1)
+        Dim FilterObj As New ObjectBox(0, SelColumn.Text, "[" & SelColumn.Text & "] >= " & str1)
         For Each obj As ObjectBox In listSelect
             If obj.Equals(FilterObj) Then
                 obj.selectData = FilterObj.selectData
@@ -305,7 +305,7 @@ Public Class AdvReport
         If selObj Is Nothing Then Return
         Dim str1 As String = DateTimeStop.Value.ToOADate.ToString.Replace(",", ".")
         If selObj.selectData.Contains("String") Then str1 = String.Format("'{0}'", str1)
-        Dim FilterObj As New ObjectBox(1, SelColumn.Text, "[" & SelColumn.Text & "]" & " <= " & str1)
+        Dim FilterObj As New ObjectBox(1, SelColumn.Text, "[" & SelColumn.Text & "] <= " & str1)
         For Each obj As ObjectBox In listSelect
             If obj.Equals(FilterObj) Then
                 obj.selectData = FilterObj.selectData
