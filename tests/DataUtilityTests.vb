@@ -61,6 +61,19 @@ Public Class DataUtilityTests
     End Sub
 
     <Fact>
+    Public Sub IncrementsAndTypedCopyKeepEveryRow()
+        Assert.Empty(GenerateData.getValueInc(0))
+        Dim inc As String() = GenerateData.getValueInc(300)
+        Assert.Equal({"00", "09", "10", "299"}, {inc(0), inc(9), inc(10), inc(299)})
+        ' an empty cell and text that is no number stay empty in the Integer column
+        Dim tb As New DataTable
+        tb.Columns.Add("n")
+        tb.Rows.Add("7") : tb.Rows.Add(DBNull.Value) : tb.Rows.Add("x")
+        Dim typed As DataTable = GenerateData.convertColumnType(tb, New Type() {GetType(Integer)})
+        Assert.Equal(New Object() {7, DBNull.Value, DBNull.Value}, typed.Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub AlignmentPadsOrCuts()
         Assert.Equal("   ab", GenerateData.alignmentDataString("ab", 5, GenerateData.AlignmentString.right))
         Assert.Equal("ab   ", GenerateData.alignmentDataString("ab", 5, GenerateData.AlignmentString.left))

@@ -45,10 +45,15 @@ Public Class GenerateData
 
 
     ''' <summary>
+    ''' One generator for every call: a new Random seeded from the clock gives the same double to
+    ''' calls made close together.
+    ''' </summary>
+    Private Shared ReadOnly randomNumber As New Random
+
+    ''' <summary>
     ''' Hashes the text of a random double to get a 32-character name.
     ''' </summary>
     Public Shared Function getMD5() As String
-        Dim randomNumber As New Random
         Return GenerateData.getMD5(randomNumber.NextDouble.ToString)
     End Function
 
@@ -150,7 +155,7 @@ Public Class GenerateData
 
         ReDim sData(data - 1)
 
-        For index As Byte = 0 To data - 1
+        For index As Integer = 0 To data - 1
 
             If index < 10 Then
 
@@ -545,11 +550,11 @@ Public Class GenerateData
                 value = data.Rows(row).Item(column)
                 currentType = type_(column)
 
-                ' DBNull becomes Nothing, values already of the target type pass unchanged,
-                ' and a failed conversion also becomes Nothing. Types not in tempTypes are
+                ' DBNull stays DBNull, values already of the target type pass unchanged,
+                ' and a failed conversion also becomes DBNull. Types not in tempTypes are
                 ' passed on as they are.
                 If IsDBNull(value) = True Then
-                    value = Nothing
+                    value = DBNull.Value
                 ElseIf value.GetType.Equals(currentType) = False Then
 
                     Try
@@ -582,7 +587,7 @@ Public Class GenerateData
 
                         End If
                     Catch ex As Exception
-                        value = Nothing
+                        value = DBNull.Value
                     End Try
 
                 End If
