@@ -177,6 +177,18 @@ Public Class CardAndUserTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub AFreeCardInTheDatabaseIsLinkedToTheUser()
+        calendarAndReader()
+        Dim id As String = newUser("Rossi", "Mario")
+        ' 1A2B3C4D already in CardList, held by no user (state 1, freeCard).
+        Program.ShareData.dbGestione._userDB.executeNonQuery("insert into CardList (Id, StateCard) values ('439041101', 1)")
+        writeCard()
+        Assert.Equal(id, query("select IdUL from UserCardRelations where IdCL = '439041101'").Rows(0)(0))
+        Assert.Equal(0, CInt(query("select StateCard from CardList").Rows(0)(0)))
+        Assert.Equal(1, query("select * from CLCLRelations").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub ALinkedUserIsRefusedRemovalUntilItsCardIsRemoved()
         calendarAndReader()
         newUser("Rossi", "Mario")

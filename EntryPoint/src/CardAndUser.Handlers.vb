@@ -583,14 +583,29 @@ Partial Public Class CardAndUser
                         If (CardTabState = Formstate.NewState) Then
 
                             ' stCard was set at the first read. A freeCard already has a card row,
-                            ' so only the mapping is traced. Any other state adds the card row,
-                            ' its link to the user and the service relations.
+                            ' so that row is updated and the operation is traced as a mapping. Any
+                            ' other state adds the card row. Both link the card to the user and
+                            ' store the service relations.
                             If (stCard = LoggerEnumShare.StateCard.freeCard) Then
                                 waitForm.Close()
+                                endAcquisition()
                                 ShareCommunicationDev.remoteMode("Card associata", "correttamente")
                                 cardTextStatus.Text = "Card associata correttamente"
                                 MessageBox.Show("Card associata correttamente", "Card creata", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                MessageBox.Show("Rimuovere la card dal lettore prima di procedere", "Operazione completata", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                ShareCommunicationDev.standAlone()
+                                logicCardList.loadDataLogic(0, 4)
+                                allCardString(1) = 0
+
+                                updateCard()
+                                addCardToUser()
+                                AddNewCLCLRelations()
+
                                 traceCard(LoggerEnumShare.OperationLoggerCard.MapCard)
+                                CardTabState = Formstate.StartState
+
+                                logicCardList.loadDataLogic(0, 1)
+                                loadCardForUser()
                             Else
                                 waitForm.Close()
                                 endAcquisition()
