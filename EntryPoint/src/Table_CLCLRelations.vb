@@ -103,7 +103,7 @@ Module SqlClClRelations
 
         End If
 
-        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryOk
+        Return ManagementDbFile.DbSdf.ExecuteNonQueryMessage.executeNonQueryError
 
     End Function
 
