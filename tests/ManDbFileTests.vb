@@ -165,6 +165,18 @@ Public Class ManDbFileTests : Inherits ProgramStart
     End Sub
 
     <Fact>
+    Public Sub ChiudiOrClosingAfterNuovoFileKeepsTheFileInUse()
+        Dim path As String = inUse()
+        Dim plant As UInteger = Program.ShareData.publicIdPlant
+        Program.SqlTBReaderList.newReaderList("Tornello", "Ingresso")
+        newFile("nuovo.sdf").toolsButtonClose.PerformClick()
+        Assert.Equal(2, count("ReaderList"))
+        newFile("altro.sdf").Close()
+        Assert.Equal(2, count("ReaderList"))
+        assertStillInUse(path, plant)
+    End Sub
+
+    <Fact>
     Public Sub ADatabaseWithAnotherSignatureIsRefused()
         Dim path As String = inUse()
         Dim plant As UInteger = Program.ShareData.publicIdPlant

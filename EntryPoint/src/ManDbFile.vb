@@ -148,6 +148,7 @@ Public Class ManDbFile
         ' Closing is cancelled and the form is only hidden, so one instance is reused. This
         ' handler is attached only while the form is visible.
         e.Cancel = True
+        If save(SavePosition.urlSave) Then ShareData.dbGestione.openUserDb(ShareData.dbGestione.getUserDbPath)
         Me.Visible = False
     End Sub
 
@@ -162,6 +163,8 @@ Public Class ManDbFile
         ' The handler is removed so hiding is not intercepted. It is added again when the form is
         ' next shown.
         removeEventHandler()
+        ' A new file from Nuovo file is left open until Ok: the file in use is opened again.
+        If save(SavePosition.urlSave) Then ShareData.dbGestione.openUserDb(ShareData.dbGestione.getUserDbPath)
         save = New Boolean(2) {False, False, False}
         Me.Visible = False
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
