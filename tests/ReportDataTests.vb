@@ -34,11 +34,14 @@ Public Class ReportDataTests : Inherits ProgramStart
         errors.Add(e.Exception)
     End Sub
 
-    ''' <summary>The print dialog is closed, keeping its caption.</summary>
+    ' the print dialog is answered OK, not closed
+    Private printing As Boolean
+
+    ''' <summary>The print dialog is closed, or answered OK, keeping its caption.</summary>
     Protected Overrides Sub otherForm(f As Form)
         If f.GetType().Name = "DialogForm" Then
             messages.Add(f.Text)
-            f.Close()
+            If printing Then f.AcceptButton.PerformClick() Else f.Close()
         End If
     End Sub
 
@@ -163,6 +166,39 @@ Public Class ReportDataTests : Inherits ProgramStart
         Application.DoEvents()
         CType(report.Controls.Find("StripMenu", True)(0), ToolStrip).Items("Print").PerformClick()
         Assert.Equal({"Print"}, messages.ToArray)
+        Assert.Empty(errors)
+    End Sub
+
+    ''' <summary>Stampa, answered OK, into a preview: the pages printed; a full page's row count comes back in rowsPerPage.</summary>
+    Private Function printedPages(report As Reports.ReportTable, ByRef rowsPerPage As Integer) As Integer
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim controller As New Drawing.Printing.PreviewPrintController
+        CType(GetType(Reports.ReportTable).GetField("_PrintDoc", flags).GetValue(report), Drawing.Printing.PrintDocument).PrintController = controller
+        printing = True
+        CType(report.Controls.Find("StripMenu", True)(0), ToolStrip).Items("Print").PerformClick()
+        rowsPerPage = CInt(GetType(Reports.ReportTable).GetField("rowPage", flags).GetValue(report))
+        Return controller.GetPreviewPageInfo().Length
+    End Function
+
+    <Fact>
+    Public Sub ReportTablePrintsNoBlankPageAfterTwoFullOnes()
+        Dim table As New DataTable
+        table.Columns.Add("Surname")
+        For n As Integer = 1 To 150
+            table.Rows.Add("Rossi " & n)
+        Next
+        Dim report As Reports.ReportTable = Program.ShareForms.ReportTable(False)
+        report.dataSource = table
+        report.Show()
+        Application.DoEvents()
+        Dim rows As Integer
+        printedPages(report, rows)
+        ' rows for exactly two pages: two pages, not a third blank one
+        While table.Rows.Count > 2 * rows
+            table.Rows.RemoveAt(table.Rows.Count - 1)
+        End While
+        Assert.Equal(2, printedPages(report, rows))
+        Assert.Equal({"Print", "Print"}, messages.ToArray)
         Assert.Empty(errors)
     End Sub
 End Class

@@ -327,7 +327,7 @@ Public Class ReportTable
                 posy = posy + 1
                 i += 1
                 j1 += 1
-                page.HasMorePages = True
+                page.HasMorePages = i < table.Rows.Count
             Else
                 i = i2
                 page.HasMorePages = False
