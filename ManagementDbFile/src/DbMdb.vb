@@ -110,11 +110,13 @@ Public Class DbMdb
     End Function
 
     ''' <summary>
-    ''' crea le tabelle su file .mdb
+    ''' crea le tabelle su file .mdb: Nothing when every statement ran, otherwise the error that
+    ''' stopped them.
     ''' </summary>
     Public Function createTables(ByRef dataTable() As String)
 
         Dim cmd As OleDbCommand
+        Dim failure As Exception = Nothing
 
         Try
             If Me.connDB Is Nothing Then connDB = New OleDbConnection(Me.dataDBString & Me.dbFile & ";")
@@ -145,7 +147,7 @@ Public Class DbMdb
             Next
 
         Catch ex As Exception
-
+            failure = ex
         End Try
 
         Try
@@ -154,7 +156,7 @@ Public Class DbMdb
 
         End Try
 
-        Return Nothing
+        Return failure
 
     End Function
 
