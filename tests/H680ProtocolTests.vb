@@ -77,7 +77,23 @@ Public Class H680ProtocolTests
         ' Un pacchetto già con la risposta non si rimanda, e senza risposte in coda non si legge nulla.
         Assert.Equal(H680Communication.SendPacketMessage.packetNotComplies, h.sendPacket(p))
         Dim q As Packet = H680Communication.getPacketCommand(MainCommand.getStatusDisplay)
-        h.receivePacket(q)
+        Assert.Equal(H680Communication.ReceivePacketMessage.readError, h.receivePacket(q))
         Assert.Equal(Packet.DisplayStatusMessage.notValidMessage, q.getDisplayStatusMessage(row1, row2))
+    End Sub
+
+    <Fact>
+    Public Sub AnUnpluggedReaderIsReportedRemoved()
+        Dim h As New H680Communication("04D8", "F2A1", New IntPtr(1))
+        Dim reader As String = h.FindTheHid()(0).devicePathName
+        Dim removed As List(Of H680DevInfo) = Nothing
+        AddHandler h.myDeviceRemoved, Sub(ByRef hid As List(Of H680DevInfo)) removed = hid
+        h.enableHandler()
+        File.WriteAllText(Path.Combine(dir, "unplugged"), "")
+        Dim limit As DateTime = DateTime.Now.AddSeconds(5)
+        While removed Is Nothing AndAlso DateTime.Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal(reader, removed.Single().devicePathName)
     End Sub
 End Class

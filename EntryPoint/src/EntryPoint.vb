@@ -77,8 +77,7 @@ Public Class EntryPoint
     End Sub
 
     ''' <summary>
-    ''' H680Communication riporta un lettore tolto solo se risponde ancora: l'elenco diventa quello
-    ''' dei lettori che rispondono ora.
+    ''' L'elenco diventa quello dei lettori che rispondono ora.
     ''' </summary>
     Private Sub h680P_myDeviceRemoved(ByRef hid As List(Of H680Protocol.H680DevInfo))
         ShareData.deviceAttachedList.Clear()

@@ -153,12 +153,14 @@ Public Class H680Communication
     ''' <summary>
     ''' Turns the base list into reader entries by querying each device. A device that cannot be
     ''' opened or does not answer is left out, so the raised list can be shorter than the one
-    ''' received, or empty.
+    ''' received, or empty. A reader already managed stays managed, and open if it was.
     ''' </summary>
     Private Sub H680Communication_myDeviceAttached(ByRef hid As List(Of DeviceInfo))
 
 
         Dim deviceDetected As New List(Of H680DevInfo)
+        Dim managed As DeviceInfo = _rfidManaged
+        Dim wasOpen As Boolean = (getConnectionState() = ConnectionMessageState.connectionOpened)
 
         For Each hidDet As DeviceInfo In hid
 
@@ -187,18 +189,23 @@ Public Class H680Communication
             End If
         Next
 
+        If managed IsNot Nothing Then _rfidManaged = managed
+        If wasOpen Then MyBase.openConnection()
 
         RaiseEvent myDeviceAttached(deviceDetected)
 
     End Sub
 
     ''' <summary>
-    ''' Same query as on attach. A removed device is reported only if it still opens and answers, so
-    ''' the raised list may be shorter than the base list, or empty.
+    ''' Same query as on attach. A removed device that no longer opens is reported without its ids
+    ''' (0); one that still opens is reported only if it answers. A reader already managed stays
+    ''' managed, and open if it was.
     ''' </summary>
     Private Sub H680Communication_myDeviceRemoved(ByRef hid As List(Of DeviceInfo))
 
         Dim deviceDetected As New List(Of H680DevInfo)
+        Dim managed As DeviceInfo = _rfidManaged
+        Dim wasOpen As Boolean = (getConnectionState() = ConnectionMessageState.connectionOpened)
 
         For Each hidDet As DeviceInfo In hid
 
@@ -224,8 +231,13 @@ Public Class H680Communication
 
                 MyBase.closeConnection()
 
+            Else
+                deviceDetected.Add(New H680DevInfo(hidDet, 0, 0))
             End If
         Next
+
+        If managed IsNot Nothing Then _rfidManaged = managed
+        If wasOpen Then MyBase.openConnection()
 
         RaiseEvent myDeviceRemoved(deviceDetected)
 
@@ -313,7 +325,7 @@ Public Class H680Communication
             res = MessageConnection.okReadWrite
 
             ' Reads until a frame's index (byte 2) reaches its count (byte 3) or a read fails.
-            ' Frames collected before a failure are still assembled.
+            ' A failed read leaves the packet unanswered.
             Do
                 res = Me.readData(dataIn)
 
@@ -323,6 +335,10 @@ Public Class H680Communication
                 End If
 
             Loop While (dataIn(2) < dataIn(3) And res <> MessageConnection.faultRead)
+
+            If res = MessageConnection.faultRead Then
+                Return ReceivePacketMessage.readError
+            End If
 
             packet.startDataToReceive(rfidManaged.deviceCapabilities(HidDeviceCapabilites.readDataSize), datas)
 
